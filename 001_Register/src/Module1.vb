@@ -1,0 +1,549 @@
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Management
+
+Module Module1
+    Private Const Ini_String_Cipher As String = "1uHJKLZ7ohjkcvfgerabqt3lnm4IOPVASDzpNQWs89di2ERTY0FGx6wUB5yXCM"
+    Private Const Ini_Cipher As String = "1uHJKLZ7ohjkcvfgerabqt3lnm4IOPVASDzpNQWs89dERTY0FGx6wUB5yXCM"
+    Dim IP As String = "203.0.113.10"
+    Dim PORT As String = "9001"
+
+    Public PubName As String
+    Public PubPW As String
+    Public PubGouPW As String = "PUBGOU_PASSWORD_PLACEHOLDER"
+
+    Public Function FIni_Cipher_in(ByVal st As String) As String 'st 加密
+        Dim s As String = ""
+        If st = Nothing Then
+            Return s
+        End If
+        Dim a As Char = Nothing
+        Dim n As Integer = 0
+        For n = 0 To st.Length - 1
+            a = FIni_Cipher_char_in(st.Chars(n))
+            s = s & a
+        Next
+        Return s
+    End Function
+    Public Function FIni_Cipher_out(ByVal st As String) As String 'st 解密
+        Dim s As String = ""
+        If st = Nothing Then
+            Return s
+        End If
+        Dim a As Char = Nothing
+        Dim n As Integer = 0
+        For n = 0 To st.Length - 1
+            a = FIni_Cipher_char_out(st.Chars(n))
+            s = s & a
+        Next
+        Return s
+    End Function
+    Public Function FIni_Cipher_char_in(ByVal p As Char) As Char 'char 加密
+        Dim c As Char = Nothing
+        If p = Nothing Then
+            Return c
+        End If
+        Dim n As Integer
+        Dim m As Integer = 5
+        Dim t As Integer = Ini_String_Cipher.Length - 1
+        n = Ini_String_Cipher.IndexOf(p)
+        If t - n >= m Then
+            n = n + m
+        Else
+            n = m - (t - n)
+        End If
+        c = Ini_String_Cipher.Chars(n)
+        Return c
+    End Function
+
+    Public Function FIni_Cipher_char_out(ByVal p As Char) As Char 'char 解密
+        Dim c As Char = Nothing
+        If p = Nothing Then
+            Return c
+        End If
+        Dim n As Integer
+        Dim m As Integer = 5
+        Dim t As Integer = Ini_String_Cipher.Length - 1
+        n = Ini_String_Cipher.IndexOf(p)
+        If n - m >= 0 Then
+            n = n - m
+        Else
+            n = t - (m - n)
+        End If
+        c = Ini_String_Cipher.Chars(n)
+        Return c
+    End Function
+
+    Function TestNet() As Boolean
+        Dim netstate As Boolean = False
+        Dim st As String = "111|test"
+        st = SocktSendStr(st)
+        If st = "" Then '没有数据
+            netstate = False
+        Else '有数据
+            netstate = True
+        End If
+        Return netstate
+    End Function
+
+    Function SocktSendStr(ByVal p As String) As String
+        Dim st As String = ""
+        Try
+
+            Dim tcpClient As New System.Net.Sockets.TcpClient()
+
+            tcpClient.Connect(IP, Convert.ToInt16(PORT))
+
+            Dim networkStream As NetworkStream = tcpClient.GetStream()
+
+            Dim sendBytes As [Byte]()
+            Dim encoder As New System.Text.UTF8Encoding()
+            Dim bytes As [Byte]() = New [Byte](256) {}
+            sendBytes = encoder.GetBytes(p)
+            networkStream.Write(sendBytes, 0, sendBytes.Length)
+
+            networkStream.Read(bytes, 0, 256)
+            System.Console.WriteLine(System.Text.Encoding.Default.GetString(bytes))
+            st = System.Text.Encoding.UTF8.GetString(bytes)
+            tcpClient.Close()
+            Return st
+        Catch ex As Exception
+            st = ""
+            Return st
+        End Try
+
+    End Function
+    Public Function MIni_Right(ByVal str As String, ByVal c As String) As String
+        Dim n As Integer
+        Dim s As String = ""
+        If str = "" Then
+            Return s
+        End If
+        n = InStr(str, c)
+        If n > 0 Then
+            s = Right(str, str.Length - n)
+        End If
+        Return s
+    End Function
+    Public Function MIni_Left(ByVal str As String, ByVal c As String) As String
+        Dim n As Integer
+        Dim s As String = ""
+        If str = "" Then
+            Return s
+        End If
+        n = InStr(str, c)
+        If n > 0 Then
+            s = Left(str, n - 1)
+        End If
+        Return s
+    End Function
+    Public Function GetCurrentPlatform() As String
+        Dim osv As System.OperatingSystem = Environment.OSVersion
+        Dim sResult As String = ""
+
+        '//判断操作系统
+        Select Case (osv.Platform)
+            Case PlatformID.Win32Windows
+
+                '//9x系列
+                Select Case (osv.Version.Minor)
+                    Case 0
+                        sResult = "Windows95"
+
+                    Case 10
+                        If (osv.Version.Revision.ToString() = "2222A") Then
+                            sResult = "Windows982ndEdition"
+                        Else
+                            sResult = "Windows98"
+                        End If
+
+                    Case 90
+                        sResult = "WindowsME"
+
+                    Case Else
+                        sResult = "UnKnown"
+                End Select
+
+            Case PlatformID.Win32NT
+
+                '//NT系列
+                Select Case (osv.Version.Major)
+                    Case 3
+                        sResult = "WindowsNT351"
+
+                    Case 4
+                        sResult = "WindowsNT40"
+
+                    Case 5
+
+                        '//实测：U版Windows2000下，Major=5,Minor=0
+                        '//实测：D版Windows2000下，Major=5,Minor=2
+                        Select Case (osv.Version.Minor)
+                            Case 0
+                                sResult = "Windows2000"
+
+                            Case 1
+                                sResult = "WindowsXP"
+
+                            Case 2
+                                sResult = "Windows2003"
+
+                            Case Else
+                                sResult = "UnKnown"
+                        End Select
+
+                    Case 6
+                        Select Case (osv.Version.Minor)
+                            Case 0
+                                sResult = "WindowsVista"
+
+                            Case 1
+                                sResult = "Windows7"
+
+                            Case Else
+                                sResult = "UnKnown"
+                        End Select
+
+                End Select
+
+            Case PlatformID.WinCE
+                sResult = "WindowsCE"
+
+            Case Else
+                sResult = "UnKnown"
+        End Select
+
+        Return sResult
+    End Function
+#Region "smallfun"
+    Public Function MIni_CheckStr(ByVal str As String, ByVal n As Integer) As Boolean
+        Dim v As Boolean = False
+        If str.IndexOf("'") <> -1 Then
+            Return v
+        End If
+        If str.IndexOf(Chr(34)) <> -1 Then
+            Return v
+        End If
+        If str.Length > n Then
+            Return v
+        End If
+        v = True
+        Return v
+    End Function
+    Public Function CheckStr(ByVal str As String, ByVal n As Integer) As Boolean
+        Dim v As Boolean = False
+        If str = Nothing Or str = "" Then
+            Return v
+        End If
+        If str.IndexOf("'") <> -1 Then
+            Return v
+        End If
+        If str.IndexOf(Chr(34)) <> -1 Then
+            Return v
+        End If
+        If str.Length > n Then
+            Return v
+        End If
+        v = True
+        Return v
+    End Function
+    Public Function StrIsNumeric(ByVal str As String, ByVal n As Integer) As Boolean
+        Dim v As Boolean = False
+        If Not IsNumeric(str) Then
+            Return v
+        End If
+        If str.Length > n Then
+            Return v
+        End If
+        If str = "" Then
+            Return v
+        End If
+        v = True
+        Return v
+    End Function
+    Public Function GetHashID(ByVal p As String) As String
+        Dim h As Integer = p.Length
+        Dim i As Integer = 0
+        For i = 0 To p.Length - 1
+            h = (h << 5) Xor (h >> 27) Xor Asc(p(i))
+        Next
+        Dim h2 As Double = h And Integer.MaxValue
+        Dim q As String = ""
+        q = h2.ToString()
+        Return q
+    End Function
+    ''' <summary>
+    ''' 得到唯一ID
+    ''' </summary>
+    ''' <param name="p"></param>
+    ''' <returns name="q"></returns>
+    ''' <remarks></remarks>
+    Public Function PubGetGoodID(ByVal p As String) As String
+        Dim h As Integer = p.Length
+        Dim i As Integer = 0
+        For i = 0 To p.Length - 1
+            h = (h << 4) Xor (h >> 29) Xor Asc(p(i))
+        Next
+        Dim q As String = ""
+        Dim h2 As Double = h And Integer.MaxValue
+        q = h2.ToString()
+        Return (q)
+    End Function
+    ''' <summary>
+    ''' 功能：去除末尾的空格和空符号
+    ''' </summary>
+    ''' <param name="p"></param>
+    ''' <returns name="remove_str"></returns>
+    ''' <remarks></remarks>
+    Public Function RemoveChar(ByVal p As String) As String
+        Dim remove_str As String = ""
+        Dim temp_str As String = p
+        Dim i As Integer
+        For i = p.Length - 1 To 0 Step -1
+            If p.Chars(i) = Nothing Or p.Chars(i) = " " Then
+                p = p.Remove(i, 1)
+            Else
+                Exit For
+            End If
+        Next
+        remove_str = p
+        Return remove_str
+    End Function
+    Public Function FIni_FindCharNumber(ByVal pStr As String, ByVal p As String) As Integer
+        Dim n As Integer
+        Dim m As Integer = 0
+        Dim s As String = pStr
+        n = 0
+        m = InStr(s, p)
+        While m > 0
+            n = n + 1
+            s = Right(s, s.Length - m)
+            m = InStr(s, p)
+        End While
+        FIni_FindCharNumber = n
+    End Function
+    Private Function GetCodeStr(ByVal p As String, ByVal stn As String) As String
+        Dim j1 As Integer
+        Dim s As String = ""
+        Dim js As Integer
+        js = CInt(stn)
+        j1 = 0
+        If (p.Length - js) > 4 Then
+            s = Right(p, p.Length - js + 1)
+            s = Left(s, 4)
+        ElseIf (p.Length - js) < 4 Then
+            j1 = p.Length - js + 1
+            s = Right(p, j1)
+            s = s & Left(p, 4 - j1)
+        ElseIf (p.Length - js) = 4 Then
+            s = Right(p, 4)
+        End If
+        Return s
+    End Function
+    Private Function GetRID(ByVal pKey As String, ByVal pCode As String) As String
+        Dim n As String = ""
+        Dim j As String = ""
+        Dim j1 As Integer
+        Dim m As Integer
+        j1 = InStr(Ini_Cipher, pKey(0))
+        m = Left(pCode, 1)
+        j1 = j1 + m
+        If j1 > 59 Then
+            j1 = j1 Mod 60
+        End If
+        n = Ini_Cipher(j1)
+        j1 = InStr(Ini_Cipher, pKey(1))
+        j = Right(pCode, 3) 'pCode的后3位
+        m = Left(j, 1)
+        j1 = j1 + m
+        If j1 > 59 Then
+            j1 = j1 Mod 60
+        End If
+        n = n & Ini_Cipher(j1)
+        j1 = InStr(Ini_Cipher, pKey(2))
+        j = Right(pCode, 2) 'pCode的后2位
+        m = Left(j, 1)
+        j1 = j1 + m
+        If j1 > 59 Then
+            j1 = j1 Mod 60
+        End If
+        n = n & Ini_Cipher(j1)
+        j1 = InStr(Ini_Cipher, pKey(3))
+        m = Right(pCode, 1)
+        j1 = j1 + m
+        If j1 > 59 Then
+            j1 = j1 Mod 60
+        End If
+        n = n & Ini_Cipher(j1)
+        GetRID = n
+    End Function
+    Private Function CheckOne(ByVal R1 As String, ByVal id As String, ByVal pKey As String) As Boolean
+
+        Dim b As Boolean = False
+        Dim v1 As String = Right(id, 4)
+        Dim v2 As String = ""
+        Dim key As String = ""
+        Dim rid As String = ""
+        Try
+            key = pKey
+            v2 = Left(v1, 1)
+            v2 = GetCodeStr(id, v2)
+            rid = GetRID(key, v2)
+            If String.Compare(rid, R1) = 0 Then
+                b = True
+            Else
+                b = False
+            End If
+            Return b
+        Catch ex As Exception
+            b = False
+            Return b
+        End Try
+    End Function
+    Private Function CheckTwo(ByVal R1 As String, ByVal id As String, ByVal pKey As String) As Boolean
+
+        Dim b As Boolean = False
+        Dim v1 As String = Right(id, 4)
+        Dim v2 As String = ""
+        Dim key As String = ""
+        Dim rid As String = ""
+        Try
+            key = pKey
+            v2 = Right(v1, 3)
+            v2 = Left(v2, 1)
+            v2 = GetCodeStr(id, v2)
+            rid = GetRID(key, v2)
+            If String.Compare(rid, R1) = 0 Then
+                b = True
+            Else
+                b = False
+            End If
+            Return b
+        Catch ex As Exception
+            b = False
+            Return b
+        End Try
+    End Function
+    Private Function CheckThree(ByVal R1 As String, ByVal id As String, ByVal pKey As String) As Boolean
+
+        Dim b As Boolean = False
+        Dim v1 As String = Right(id, 4)
+        Dim v2 As String = ""
+        Dim key As String = ""
+        Dim rid As String = ""
+        Try
+            key = pKey
+            v2 = Right(v1, 2)
+            v2 = Left(v2, 1)
+            v2 = GetCodeStr(id, v2)
+            rid = GetRID(key, v2)
+            If String.Compare(rid, R1) = 0 Then
+                b = True
+            Else
+                b = False
+            End If
+            Return b
+        Catch ex As Exception
+            b = False
+            Return b
+        End Try
+    End Function
+    Private Function CheckFour(ByVal R1 As String, ByVal id As String, ByVal pKey As String) As Boolean
+
+        Dim b As Boolean = False
+        Dim v1 As String = Right(id, 4)
+        Dim v2 As String = ""
+        Dim key As String = ""
+        Dim rid As String = ""
+        Try
+            key = pKey
+            v2 = Right(v1, 1)
+            v2 = GetCodeStr(id, v2)
+            rid = GetRID(key, v2)
+            If String.Compare(rid, R1) = 0 Then
+                b = True
+            Else
+                b = False
+            End If
+            Return b
+        Catch ex As Exception
+            b = False
+            Return b
+        End Try
+    End Function
+    Private Function GetKeyStr() As String
+        Dim s As String = ""
+        Dim r As Integer
+        Dim rd As New Random()
+        r = rd.Next(0, 59)
+        s = Ini_Cipher(r)
+        r = rd.Next(0, 59)
+        s = s & Ini_Cipher(r)
+        r = rd.Next(0, 59)
+        s = s & Ini_Cipher(r)
+        r = rd.Next(0, 59)
+        s = s & Ini_Cipher(r)
+        Return s
+    End Function
+    Public Function GetRegisterID(ByVal p As String) As String
+        Dim Ini_Register_id As String = ""
+        Dim pV As String = ""
+        Dim v1 As String = ""
+        pV = Right(p, 4)
+        Try
+            Dim key As String = GetKeyStr()
+            Ini_Register_id = key
+            v1 = Left(pV, 1)
+            v1 = GetCodeStr(p, v1)
+            Ini_Register_id = Ini_Register_id & "-" & GetRID(key, v1)
+            v1 = Right(pV, 3)
+            v1 = Left(v1, 1)
+            v1 = GetCodeStr(p, v1)
+            Ini_Register_id = Ini_Register_id & "-" & GetRID(key, v1)
+            v1 = Right(pV, 2)
+            v1 = Left(v1, 1)
+            v1 = GetCodeStr(p, v1)
+            Ini_Register_id = Ini_Register_id & "-" & GetRID(key, v1)
+            v1 = Right(pV, 1)
+            v1 = GetCodeStr(p, v1)
+            Ini_Register_id = Ini_Register_id & "-" & GetRID(key, v1)
+            Return Ini_Register_id
+        Catch ex As Exception
+            Ini_Register_id = ""
+            Return Ini_Register_id
+        End Try
+    End Function
+    Public Function CheckRegisterID(ByVal p As String, ByVal id As String) As Boolean
+        If FIni_FindCharNumber(p, "-") <> 4 Then
+            Return False
+        End If
+        Dim v As String = MIni_Left(p, "-")
+        Dim r1 As String = MIni_Right(p, "-")
+        r1 = MIni_Left(r1, "-")
+        Dim r2 As String = MIni_Right(p, "-")
+        r2 = MIni_Right(r2, "-")
+        r2 = MIni_Left(r2, "-")
+        Dim r3 As String = MIni_Right(p, "-")
+        r3 = MIni_Right(r3, "-")
+        r3 = MIni_Right(r3, "-")
+        r3 = MIni_Left(r3, "-")
+        Dim r4 As String = MIni_Right(p, "-")
+        r4 = MIni_Right(r4, "-")
+        r4 = MIni_Right(r4, "-")
+        r4 = MIni_Right(r4, "-")
+        If CheckOne(r1, id, v) <> True Then
+            Return False
+        End If
+        If CheckTwo(r2, id, v) <> True Then
+            Return False
+        End If
+        If CheckThree(r3, id, v) <> True Then
+            Return False
+        End If
+        If CheckFour(r4, id, v) <> True Then
+            Return False
+        End If
+        Return True
+    End Function
+#End Region
+End Module

@@ -1,0 +1,265 @@
+Partial Public Class XXWH_LYCXXSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button27 As System.Windows.Forms.Button
+    Friend WithEvents Button26 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents MySuperDataView1 As MySuperDataView.MySuperDataView
+
+    ''' <summary>
+    ''' Looked up by the value in column 0 of MySuperDataView1 minus one, so a row showing 3 reads
+    ''' item 2.
+    ''' </summary>
+    Private LBDJ_SizeGroupList As ArrayList  '尺码/杯罩/大杯排序表
+    Private ColorIDList As ArrayList
+    Private nColorFlg As Integer
+    Private nTop, nLeft As Single
+
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
+        Dim myStr, myStr2 As String
+        Dim strColorCName As String
+        ' Set to 1 so clicks on MySuperDataView1 copy the selected colour back into the inputs;
+        ' Button10 sets 0 while editing so the typed text is kept.
+        nColorFlg = 1
+        strColorCName = TextBox2.Text.Trim
+        If Not CheckStr(strColorCName, 4) Then '先检查数据
+            TextBox2.Text = ""
+            TextBox2.Focus()
+            ' The form is reset before the message so the cleared box is not left in edit mode.
+            ColorMiniForm()
+            myMsgBoxInfo(nTop, nLeft, "颜色中文名称输入错误，输入不能为空或包含单双引号。")
+            Exit Sub
+        End If
+        Try
+            ' Button10 disables Button6 to enter edit mode, so an enabled Button6 means a new
+            ' colour is being added.
+            If Button6.Enabled Then
+                myStr2 = "新建"
+                myStr = "insert into  color (ColorName, ColorEName) VALUES ('" & strColorCName _
+                & "', '" & ComboBox1.Text.Replace("'", "''") & "') "
+            Else
+                myStr2 = "修改"
+                myStr = "update  color  set ColorName='" & strColorCName & "', ColorEName='" & ComboBox1.Text.Replace("'", "''") _
+                & "' where ColorID=" & ColorIDList.Item(MySuperDataView2.GetSelectRowNum)
+            End If
+            FIni_DB_Exece(myStr)
+            ' Reload so ColorIDList and the grid again match the table after the insert or update.
+            ColorList_Ini()
+            myMsgBoxOK(nTop, nLeft, myStr2 & "颜色成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+        End Try
+        ' Runs after success and after failure alike, so the colour inputs are always reset.
+        ColorMiniForm()
+    End Sub
+
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+        If MySuperDataView2.GetSelectRowNum = (MySuperDataView2.GetRowsNumber - 1) Then
+            myMsgBoxInfo(nTop, nLeft, "最后一行选择无效，请重新选择。")
+            Exit Sub
+        End If
+        nColorFlg = 0
+        TextBox2.Enabled = True
+        ComboBox1.Enabled = True
+        Button20.Enabled = False
+        Button6.Enabled = False
+        Button19.Enabled = True
+        Button21.Enabled = True
+        MySuperDataView2.SetMeEnable = False
+    End Sub
+
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
+        ColorMiniForm()
+    End Sub
+
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
+        Dim myStr As String
+        ' With one row or fewer there is no colour row to delete.
+        If MySuperDataView2.GetRowsNumber <= 1 Then Exit Sub
+        ' The last grid row is rejected for edit and delete.
+        If MySuperDataView2.GetSelectRowNum = (MySuperDataView2.GetRowsNumber - 1) Then
+            myMsgBoxInfo(nTop, nLeft, "最后一行选择无效，请重新选择。")
+            Exit Sub
+        End If
+        Try
+            myStr = "delete from color  where ColorID=" & ColorIDList.Item(MySuperDataView2.GetSelectRowNum)
+            FIni_DB_Exece(myStr)
+            ColorList_Ini()
+            myMsgBoxOK(nTop, nLeft, "删除颜色成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+        End Try
+        ColorMiniForm()
+    End Sub
+
+
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
+        ' These locals hide the fields of the same name; the division result is rounded to
+        ' Integer, so a gap of 495 gives 247.5 and then 248.
+        Dim nLeft, nTop As Integer
+        nLeft = (Main.Panel1.Width - XXWH_LBSZ_CMZGL.Width) / 2
+        nTop = (Main.Panel1.Height - XXWH_LBSZ_CMZGL.Height) / 2
+        XXWH_LBSZ_CMZGL.XXWH_LBSZ_CMZGL_Ini(nTop, nLeft)
+        XXWH_LBSZ_CMZGL.Show()
+    End Sub
+
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        With XXWH_LBSZ_CMZGL
+            ' Centres the window over this form in screen coordinates rather than over the main
+            ' panel.
+            .XXWH_LBSZ_CMZGL_Ini((Me.Width - XXWH_LBSZ_CMZGL.Width) / 2 + Me.Left, (Me.Height - XXWH_LBSZ_CMZGL.Height) / 2 + Me.Top)
+            .Visible = True
+        End With
+    End Sub
+
+    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
+        SizeCode_Ini()
+    End Sub
+
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        If MySuperDataView3.GetRowsNumber <= 1 Then Exit Sub
+        If MySuperDataView3.GetSelectRowNum = (MySuperDataView3.GetRowsNumber - 1) Then
+            myMsgBoxInfo(nTop, nLeft, "最后一行不能删除，请重新选择。")
+            Exit Sub
+        End If
+        Dim SizeCodeName, Size As String
+        Dim myStr As String
+        Try
+            SizeCodeName = MySuperDataView3.GetSelectRowsData(1).Trim
+            Size = MySuperDataView3.GetSelectRowsData(2).Trim
+            ' Matches on name and content together, so every size-group row with that pair is
+            ' removed.
+            myStr = "DELETE FROM SizeGroup" _
+            & " where Name='" & SizeCodeName.Replace("'", "''") & "' and Content='" & Size.Replace("'", "''") & "'"
+            FIni_DB_Exece(myStr)
+            ' The grid row is removed locally instead of reloading, so the grid matches the table
+            ' only if the delete removed exactly this one row.
+            MySuperDataView3.DeleteRows_X(MySuperDataView3.GetSelectRowNum)
+            myMsgBoxOK(nTop, nLeft, "删除成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxInfo(nTop, nLeft, "删除失败！请返回继续其他操作。")
+        End Try
+    End Sub
+
+    Private Sub MySuperDataView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MySuperDataView1.Click
+        If MySuperDataView1.GetSelectRowNum = (MySuperDataView1.GetRowsNumber - 1) Then
+            Label5.Text = ""
+        Else
+            ' CDbl turns the cell text into a number before the minus one is applied.
+            Label5.Text = LBDJ_SizeGroupList.Item(CDbl(MySuperDataView1.GetSelectRowsData(0)) - 1)
+        End If
+        ' Only copies when the colour grid has rows, so an empty grid is not read.
+        If MySuperDataView2.GetRowsNumber > 0 And nColorFlg = 1 Then
+            TextBox2.Text = MySuperDataView2.GetSelectRowsData(1)
+            ComboBox1.Text = MySuperDataView2.SetCellColor(2, MySuperDataView2.GetSelectRowNum).Name
+        End If
+    End Sub
+
+    Private Sub MySuperDataView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MySuperDataView2.Click
+        '在颜色窗口中选择一行
+        TextBox2.Text = MySuperDataView2.GetSelectRowsData(1)
+    End Sub
+
+    Private Sub MySuperDataView4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MySuperDataView4.Click
+        TextBox1.Text = MySuperDataView4.GetSelectRowsData(1)
+    End Sub
+
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        ' A new unit starts from an empty box; the selected unit's name is not carried over.
+        TextBox1.Text = ""
+        TextBox1.Enabled = True
+        Button23.Enabled = False
+        Button12.Enabled = False
+        Button26.Enabled = True
+        Button27.Enabled = True
+    End Sub
+
+
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+        ' The last grid row cannot be edited.
+        If MySuperDataView4.GetSelectRowNum = (MySuperDataView4.GetRowsNumber - 1) Then
+            myMsgBoxInfo(nTop, nLeft, "最后一行不能修改！请返回继续其他操作。")
+            Exit Sub
+        End If
+        TextBox1.Enabled = True
+        Button23.Enabled = False
+        Button26.Enabled = True
+        Button27.Enabled = True
+        '修改单位
+    End Sub
+
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
+        Dim myStr As String
+        Button23.Enabled = True
+        Button12.Enabled = True
+        Button26.Enabled = False
+        Button27.Enabled = False
+        TextBox1.Enabled = False
+        If Button23.Enabled Then
+            '新增
+            Try
+                myStr = "insert into unit(UnitName) values('" & TextBox1.Text.Trim.Replace("'", "''") & "')"
+                FIni_DB_Exece(myStr)
+                DanWei_InI()
+                myMsgBoxOK(nTop, nLeft, "单位添加成功！请返回继续其他操作。")
+            Catch ex As Exception
+                myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+            End Try
+        Else
+            Try
+                myStr = "update unit set UnitName='" & TextBox1.Text.Trim.Replace("'", "''") _
+                 & "' where UnitName='" & MySuperDataView4.GetSelectRowsData(1).Replace("'", "''") & "'"
+                FIni_DB_Exece(myStr)
+                DanWei_InI()
+                myMsgBoxOK(nTop, nLeft, "单位修改成功！请返回继续其他操作。")
+            Catch ex As Exception
+                myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+            End Try
+        End If
+    End Sub
+
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
+        ' Cancel restores the same button state as after a save, without touching the database.
+        Button23.Enabled = True
+        Button12.Enabled = True
+        Button26.Enabled = False
+        Button27.Enabled = False
+        TextBox1.Enabled = False
+    End Sub
+
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+        If MySuperDataView4.GetRowsNumber <= 1 Then Exit Sub
+        If MySuperDataView4.GetSelectRowNum = (MySuperDataView4.GetRowsNumber - 1) Then
+            myMsgBoxInfo(nTop, nLeft, "最后一行不能删除！请返回继续其他操作。")
+            Exit Sub
+        End If
+        Dim myStr As String
+        Try
+            ' Deleting by name removes every unit that has the same name.
+            myStr = "DELETE from unit where UnitName='" & MySuperDataView4.GetSelectRowsData(1).Replace("'", "''") & "'"
+            FIni_DB_Exece(myStr)
+            DanWei_InI()
+            myMsgBoxOK(nTop, nLeft, "单位修改成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+        End Try
+    End Sub
+
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
+        With XXWH_GPSD
+            .XXWH_GPSD_Ini(Me.Left, Me.Top)
+            .Visible = True
+        End With
+    End Sub
+
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+        JinhuoSang_Ini()
+    End Sub
+
+End Class
