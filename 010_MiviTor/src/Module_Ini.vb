@@ -524,7 +524,7 @@ Module Module_Ini
     ''' <param name="stName">返回数据库名字</param>
     ''' <returns>返回数据库</returns>
     ''' <remarks></remarks>
-    Function FIni_DB_Select(ByVal stSql As String, ByVal stName As String) As DataSet
+    Function FIni_DB_Select(ByVal stSql As String, ByVal stName As String, ByVal ParamArray pValues() As Object) As DataSet
         Dim ds As New DataSet
         Try
             If stSql = Nothing And stName = Nothing Then
@@ -537,6 +537,9 @@ Module Module_Ini
             myConnection.Open()
             Dim selectSql As String = stSql
             Dim dam As OleDbDataAdapter = New OleDbDataAdapter((selectSql), (myConnection))
+            For Each v As Object In pValues
+                dam.SelectCommand.Parameters.AddWithValue("?", v)
+            Next
 
             dam.Fill((ds), (stName))
             myConnection.Close()
@@ -555,7 +558,7 @@ Module Module_Ini
     ''' <param name="stSql">SQL语句</param>
     ''' <returns>成功返回true,失败返回false</returns>
     ''' <remarks></remarks>
-    Function FIni_DB_Exece(ByVal stSql As String) As Boolean
+    Function FIni_DB_Exece(ByVal stSql As String, ByVal ParamArray pValues() As Object) As Boolean
         Dim b As Boolean = False
         Try
             If stSql = Nothing Then
@@ -565,6 +568,9 @@ Module Module_Ini
             Dim myConnection As OleDbConnection = New OleDbConnection((connectionString))
             myConnection.Open()
             Dim cmd As New OleDbCommand(stSql, myConnection)
+            For Each v As Object In pValues
+                cmd.Parameters.AddWithValue("?", v)
+            Next
             cmd.ExecuteNonQuery()
             cmd.Dispose()
             myConnection.Close()

@@ -2,7 +2,7 @@ Imports System.Net.Sockets
 Imports System.Text
 Imports System.Management
 
-Module Module1
+Module Module_Str
     Private Const Ini_String_Cipher As String = "1uHJKLZ7ohjkcvfgerabqt3lnm4IOPVASDzpNQWs89di2ERTY0FGx6wUB5yXCM"
     Private Const Ini_Cipher As String = "1uHJKLZ7ohjkcvfgerabqt3lnm4IOPVASDzpNQWs89dERTY0FGx6wUB5yXCM"
     Dim IP As String = "203.0.113.10"
