@@ -29,6 +29,10 @@ Public Class CAIGOUTUIHUILIST
         End If
     End Sub
 
+    Private Sub Panel10_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' Only the string "1" in Ini_UserRight(6) opens the entry screen; any other value shows
         ' the no-permission message.

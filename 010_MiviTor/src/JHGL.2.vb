@@ -498,22 +498,22 @@ Partial Public Class JHGL
             .SetHead(13, 90)    '时间
             .SetHead(14, 0)
             ' Every column is read-only, so the grid only displays rows.
-            .set_setRowReadOnly(0, True)
-            .set_setColumnsReadOnly(0, True)
-            .set_setColumnsReadOnly(1, True)
-            .set_setColumnsReadOnly(2, True)
-            .set_setColumnsReadOnly(3, True)
-            .set_setColumnsReadOnly(4, True)
-            .set_setColumnsReadOnly(5, True)
-            .set_setColumnsReadOnly(6, True)
-            .set_setColumnsReadOnly(7, True)
-            .set_setColumnsReadOnly(8, True)
-            .set_setColumnsReadOnly(9, True)
-            .set_setColumnsReadOnly(10, True)
-            .set_setColumnsReadOnly(11, True)
-            .set_setColumnsReadOnly(12, True)
-            .set_setColumnsReadOnly(13, True)
-            .set_setColumnsReadOnly(14, True)
+            .setRowReadOnly(0) = True
+            .setColumnsReadOnly(0) = True
+            .setColumnsReadOnly(1) = True
+            .setColumnsReadOnly(2) = True
+            .setColumnsReadOnly(3) = True
+            .setColumnsReadOnly(4) = True
+            .setColumnsReadOnly(5) = True
+            .setColumnsReadOnly(6) = True
+            .setColumnsReadOnly(7) = True
+            .setColumnsReadOnly(8) = True
+            .setColumnsReadOnly(9) = True
+            .setColumnsReadOnly(10) = True
+            .setColumnsReadOnly(11) = True
+            .setColumnsReadOnly(12) = True
+            .setColumnsReadOnly(13) = True
+            .setColumnsReadOnly(14) = True
 
 
         End With

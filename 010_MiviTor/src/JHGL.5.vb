@@ -3,6 +3,7 @@ Partial Public Class JHGL
 
     Private PubRemark As String
     Private PubPICI As String
+    Private Lock_Flg As Boolean
 
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -192,6 +193,18 @@ Partial Public Class JHGL
             End Try
         End If
     End Sub
+    ''' <summary>
+    ''' A new goods code: PubGetGoodID of the current time to the millisecond.
+    ''' </summary>
+    Private Function GetMyGoodCode() As String
+        Return PubGetGoodID(Now.ToString("yyyyMMddHHmmssfff"))
+    End Function
+    ''' <summary>
+    ''' True when the code can be used, that is goodStock has no row for it yet.
+    ''' </summary>
+    Private Function CheckGoodCode(ByVal p As String) As Boolean
+        Return Not CheckPICIinGoodStock(p)
+    End Function
     Private Function SqlText(ByVal p As String) As String
         ' This doubles single quotes so the text fits inside a quoted SQL literal, e.g. O'Neil
         ' becomes O''Neil.

@@ -165,6 +165,10 @@ Public Class MemberJRZF
         End If
     End Sub
 
+    Private Sub MemberJRZF_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub MemberJRZF_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim grafic As Graphics = e.Graphics
         Dim pen = New Pen(Color.Gray)

@@ -177,6 +177,10 @@ Public Class MemberSRZF
             Me.Refresh()
         End If
     End Sub
+
+    Private Sub MemberSRZF_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
     Private Sub MemberSRZF_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim g As Graphics = e.Graphics
         Dim pen As New Drawing.Pen(Color.Gray)

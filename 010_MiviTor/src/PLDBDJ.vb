@@ -29,6 +29,10 @@ Partial Public Class PLDBDJ
             Panel11.Refresh()
         End If
     End Sub
+
+    Private Sub Panel12_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
     Private Sub Panel10_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel10.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             Dim newMouse As Point = MousePosition
@@ -39,6 +43,10 @@ Partial Public Class PLDBDJ
             Panel9.Refresh()
         End If
     End Sub
+
+    Private Sub Panel10_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
     Private Sub Panel6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel6.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             Dim newMouse As Point = MousePosition
@@ -46,6 +54,10 @@ Partial Public Class PLDBDJ
             Panel5.Location = newMouse
             Panel5.Refresh()
         End If
+    End Sub
+
+    Private Sub Panel6_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
     End Sub
 
     ''' <summary>

@@ -33,6 +33,10 @@ Public Class QXJFYGL
         End If
     End Sub
 
+    Private Sub Panel9_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     ''' <summary>
     ''' Draws a 2-pixel 3D border from four labels, centres the panel on the form and hides it. The
     ''' form must already have its final size, and each call adds four more labels.

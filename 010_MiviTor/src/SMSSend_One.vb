@@ -205,6 +205,10 @@ Public Class SMSSend_One
         End If
     End Sub
 
+    Private Sub SMSSend_One_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     '-------------------------------------------------
     '   函数名：SMSSend_One_Paint
     '功  能：描绘窗口边框

@@ -69,6 +69,10 @@ Public Class SystemClose
 
     End Sub
 
+    Private Sub MsgFormInfo_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub SystemClose_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
     End Sub

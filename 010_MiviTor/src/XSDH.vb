@@ -48,6 +48,7 @@ Partial Class XSDH
     Friend WithEvents Label142 As System.Windows.Forms.Label
     Friend WithEvents Label136 As System.Windows.Forms.Label
     Friend WithEvents Button13 As System.Windows.Forms.Button
+    Dim mouse_offset As Point
 
     ''' <summary>
     ''' Drags Panel4 by its Panel6 area while a mouse button is held; the other drag handlers below
@@ -289,6 +290,10 @@ Partial Class XSDH
             Me.Panel10.Location = point
             Me.Panel10.Refresh()
         End If
+    End Sub
+
+    Private Sub Panel11_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel11.MouseDown, Panel6.MouseDown, Panel7.MouseDown, Panel9.MouseDown
+        mouse_offset = New Point(e.X, e.Y)
     End Sub
 
     ''' <summary>

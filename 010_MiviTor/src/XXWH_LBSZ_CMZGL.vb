@@ -199,6 +199,10 @@ Public Class XXWH_LBSZ_CMZGL
             Me.Refresh() '强制重画整个界面
         End If
     End Sub
+
+    Private Sub XXWH_LBSZ_CMZGL_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
     '边框
     Private Sub XXWH_LBSZ_CMZGL_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         '标记A

@@ -146,6 +146,10 @@ Public Class XXWH_OFFREPEAT
         End If
     End Sub
 
+    Private Sub XXWH_OFFREPEAT_MouseDown(sender As Object, e As MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub XXWH_OFFREPEAT_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
 
