@@ -32,7 +32,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     ''' Grid lines, read late-bound through Top and Visible. Snapping only finds a row if they are
     ''' in ascending Top order.
     ''' </summary>
-    Dim NetLineArrayList As ArrayList
+    Dim NetLineArrayList As New ArrayList
 
     Dim WidthLimit As Integer   '运动范围
     Dim TextNumber As Integer   '文本编号

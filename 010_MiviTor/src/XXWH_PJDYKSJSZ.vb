@@ -23,6 +23,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents Label46 As System.Windows.Forms.Label
     Friend WithEvents NumericUpDown6 As System.Windows.Forms.NumericUpDown
+    Private mouse_offset As Point
 
     ''' <summary>
     ''' MousePosition is in screen coordinates. The offset takes away mouse_offset, the fixed 11 and
@@ -97,6 +98,9 @@ Partial Public Class XXWH_PJDYKSJSZ
             Panel27.Location = MyPoint
             Panel27.Refresh()
         End If
+    End Sub
+    Private Sub Panel18_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel9.MouseDown, Panel12.MouseDown, Panel15.MouseDown, Panel18.MouseDown, Panel21.MouseDown, Panel24.MouseDown, Panel29.MouseDown, Panel32.MouseDown
+        mouse_offset = New Point(e.X, e.Y)
     End Sub
     '客户监视信息初始化
     Private Sub CustomerMonitor_Inifo()
