@@ -194,6 +194,9 @@ Partial Public Class XSGL
             Call UpdateSum()
         End If
     End Sub
+    Private Sub Panel16_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel16.MouseDown, Panel18.MouseDown, Panel20.MouseDown, Panel8.MouseDown, Panel10.MouseDown, Panel12.MouseDown, Panel14.MouseDown
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
     Private Sub Panel20_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel20.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             Dim ptLocation As Point = Control.MousePosition
