@@ -161,7 +161,7 @@ Partial Public Class JHGL
                 Dim picName As String
                 ' The photo file name comes from pic_APP under img\HeadPic. A NULL value or a
                 ' missing file ends in the catch after the three labels have already been set.
-                picName = System.Windows.Forms.Application.StartupPath + "\img\HeadPic\" & myDataSet.Tables(dsName).Rows(0).Item(2)
+                picName = System.Windows.Forms.Application.StartupPath + "/img/HeadPic/" & myDataSet.Tables(dsName).Rows(0).Item(2)
                 PictureBox1.BackgroundImage = Image.FromFile(picName)
             End If
 
@@ -669,9 +669,9 @@ Partial Public Class JHGL
 
         End With
         ' Image.FromFile throws if a file is missing, and nothing in this method catches it.
-        jpg1 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "\img\gif_48_034.gif")
-        jpg2 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "\img\gif_48_045.gif")
-        jpg3 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "\img\gif_48_063.gif")
+        jpg1 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "/img/gif_48_034.gif")
+        jpg2 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "/img/gif_48_045.gif")
+        jpg3 = Image.FromFile(System.Windows.Forms.Application.StartupPath & "/img/gif_48_063.gif")
 
         ' Indexes 0 to 2 are the ones TreeView_Ini and the tree defaults refer to, so they are
         ' loaded before it runs.

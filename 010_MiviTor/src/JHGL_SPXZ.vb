@@ -188,9 +188,9 @@ Public Class JHGL_SPXZ
 
         ' Files are loaded from the img folder under the startup path. If one is missing,
         ' Image.FromFile throws and the rest of Load does not run.
-        img1 = Image.FromFile(Application.StartupPath + "\img\" + "gif_48_034.gif")
-        img2 = Image.FromFile(Application.StartupPath + "\img\" + "gif_48_045.gif")
-        img3 = Image.FromFile(Application.StartupPath + "\img\" + "gif_48_063.gif")
+        img1 = Image.FromFile(Application.StartupPath + "/img/" + "gif_48_034.gif")
+        img2 = Image.FromFile(Application.StartupPath + "/img/" + "gif_48_045.gif")
+        img3 = Image.FromFile(Application.StartupPath + "/img/" + "gif_48_063.gif")
 
         With ImageList1
             .Images.Add(0, img1)

@@ -37,7 +37,7 @@ Public Class KCLWZFX
             .Left = 0
             .Width = Me.Width
             .Height = MY_G_Height
-            .HeadPicPath = Application.StartupPath & "\img\dataBC.gif"
+            .HeadPicPath = Application.StartupPath & "/img/dataBC.gif"
             .addKey("批次号") = "商品编号"
             .addKey("批次号") = "单位"
             .addKey("商品编号") = "铭牌单价"
@@ -64,7 +64,7 @@ Public Class KCLWZFX
             .Left = 0
             .Width = Me.Width
             .Height = MY_G_Height
-            .HeadPicPath = Application.StartupPath & "\img\dataBC.gif"
+            .HeadPicPath = Application.StartupPath & "/img/dataBC.gif"
             .addKey("批次号") = "编号"
             .addKey("批次号") = "商品编号"
             .addKey("商品编号") = "批次"
@@ -98,7 +98,7 @@ Public Class KCLWZFX
             .Left = 0
             .Width = Me.Width
             .Height = MY_G_Height
-            .HeadPicPath = Application.StartupPath & "\img\dataBC.gif"
+            .HeadPicPath = Application.StartupPath & "/img/dataBC.gif"
             .addKey("批次号") = "编号"
             .addKey("批次号") = "单号"
             .addKey("商品编号") = "对方"
@@ -131,7 +131,7 @@ Public Class KCLWZFX
             .Left = 0
             .Width = Me.Width
             .Height = MY_G_Height
-            .HeadPicPath = Application.StartupPath & "\img\dataBC.gif"
+            .HeadPicPath = Application.StartupPath & "/img/dataBC.gif"
             .addKey("批次号") = "序号"
             .addKey("批次号") = "收据号"
             .addKey("商品编号") = "销售号"
@@ -181,7 +181,7 @@ Public Class KCLWZFX
             .Left = 0
             .Width = Me.Width
             .Height = MY_G_Height
-            .HeadPicPath = Application.StartupPath & "\img\dataBC.gif"
+            .HeadPicPath = Application.StartupPath & "/img/dataBC.gif"
             .addKey("批次号") = "编号"
             .addKey("批次号") = "变动类型"
             .addKey("商品编号") = "商品编号"

@@ -493,13 +493,13 @@ Partial Public Class XSGL
                 ' Image.FromFile throws if the file is missing, and it keeps the file open until
                 ' the image is disposed, so these files cannot be replaced while the form shows
                 ' them.
-                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "\img\saler.gif")
+                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "/img/saler.gif")
             Case "店长"
-                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "\img\DianZhang.gif")
+                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "/img/DianZhang.gif")
             Case "超级用户"
-                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "\img\super2.gif")
+                Me.PictureBox3.BackgroundImage = Image.FromFile(Application.StartupPath + "/img/super2.gif")
         End Select
-        Me.PictureBox1.BackgroundImage = Image.FromFile(Application.StartupPath + "\img\HeadPic\" + Ini_UserHeadImage)
+        Me.PictureBox1.BackgroundImage = Image.FromFile(Application.StartupPath + "/img/HeadPic/" + Ini_UserHeadImage)
         ' Starting values for the totals, in the same wording that PictureBox4_Click writes later.
         Me.Label9.Text = "0.00"
         Me.Label10.Text = "数量0个 原价0.00元"

@@ -383,35 +383,35 @@ Partial Public Class XXWH_PJDYKSJSZ
     Private Sub PictureBox14_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox14.MouseDown
         ' Shows the pressed image while the button is held down. Image.FromFile throws if the file
         ' under img is missing.
-        PictureBox14.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0782.gif")
+        PictureBox14.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0782.gif")
     End Sub
 
     Private Sub PictureBox14_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox14.MouseUp
-        PictureBox14.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\078.gif")
+        PictureBox14.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/078.gif")
     End Sub
 
     Private Sub PictureBox16_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox16.MouseDown
-        PictureBox16.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0772.gif")
+        PictureBox16.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0772.gif")
     End Sub
 
     Private Sub PictureBox16_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox16.MouseUp
-        PictureBox16.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\077.gif")
+        PictureBox16.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/077.gif")
     End Sub
 
     Private Sub PictureBox18_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox18.MouseDown
-        PictureBox18.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0782.gif")
+        PictureBox18.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0782.gif")
     End Sub
 
     Private Sub PictureBox18_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox18.MouseUp
-        PictureBox18.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\078.gif")
+        PictureBox18.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/078.gif")
     End Sub
 
     Private Sub PictureBox17_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox17.MouseDown
-        PictureBox17.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0772.gif")
+        PictureBox17.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0772.gif")
     End Sub
 
     Private Sub PictureBox17_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox17.MouseUp
-        PictureBox17.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\077.gif")
+        PictureBox17.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/077.gif")
     End Sub
 
     Private Sub PictureBox14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox14.Click

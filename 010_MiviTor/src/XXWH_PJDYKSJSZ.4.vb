@@ -221,35 +221,35 @@ Partial Public Class XXWH_PJDYKSJSZ
     ''' throws from the handler.
     ''' </summary>
     Private Sub PictureBox22_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox22.MouseDown
-        Me.PictureBox22.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\0782.gif")
+        Me.PictureBox22.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/0782.gif")
     End Sub
 
     Private Sub PictureBox22_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox22.MouseUp
-        Me.PictureBox22.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\078.gif")
+        Me.PictureBox22.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/078.gif")
     End Sub
 
     Private Sub PictureBox21_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox21.MouseDown
-        Me.PictureBox21.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\0772.gif")
+        Me.PictureBox21.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/0772.gif")
     End Sub
 
     Private Sub PictureBox21_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox21.MouseUp
-        Me.PictureBox21.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\077.gif")
+        Me.PictureBox21.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/077.gif")
     End Sub
 
     Private Sub PictureBox20_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox20.MouseDown
-        Me.PictureBox20.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\0782.gif")
+        Me.PictureBox20.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/0782.gif")
     End Sub
 
     Private Sub PictureBox20_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox20.MouseUp
-        Me.PictureBox20.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\078.gif")
+        Me.PictureBox20.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/078.gif")
     End Sub
 
     Private Sub PictureBox19_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox19.MouseDown
-        Me.PictureBox19.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\0772.gif")
+        Me.PictureBox19.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/0772.gif")
     End Sub
 
     Private Sub PictureBox19_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox19.MouseUp
-        Me.PictureBox19.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\077.gif")
+        Me.PictureBox19.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "/img/077.gif")
     End Sub
 
     ''' <summary>
