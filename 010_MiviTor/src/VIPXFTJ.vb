@@ -53,7 +53,7 @@ Partial Public Class VIPXFTJ
     Dim NowPagesNumber As Integer
     '总页数
     Dim AllPagesNumber As Integer
-    Private Sub VIPXFTJ_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub VIPXFTJ_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Stays hidden while it is resized and laid out to fill Main.Panel1.
         Me.Visible = False
         Me.MdiParent = Main

@@ -16,8 +16,17 @@ Partial Public Class XXWH_LYCXXSD
     ''' Looked up by the value in column 0 of MySuperDataView1 minus one, so a row showing 3 reads
     ''' item 2.
     ''' </summary>
-    Private LBDJ_SizeGroupList As ArrayList  '尺码/杯罩/大杯排序表
-    Private ColorIDList As ArrayList
+    Private LBDJ_SizeGroupList As New ArrayList  '尺码/杯罩/大杯排序表
+    Private ColorIDList As New ArrayList
+    Private ClassIDList As New ArrayList
+    Private bChiMaFlg As Boolean = True
+    Private bColorFlg As Boolean = True
+    Private bJinHuoShangFlg As Boolean = True
+    Private bKSZLFlg As Boolean = True
+    Private nFlg1, nFlg2, nFlg3, nFlg4, nFlg5 As Boolean
+    Private nClick As Integer
+    Private NowButton As String = ""
+    Private mouse_offset As Point
     Private nColorFlg As Integer
     Private nTop, nLeft As Single
 
@@ -260,6 +269,133 @@ Partial Public Class XXWH_LYCXXSD
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         JinhuoSang_Ini()
+    End Sub
+
+    Private Sub LYCXXSD_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
+    '颜色页：输入框复位
+    Private Sub ColorMiniForm()
+        nColorFlg = 1
+        TextBox2.Text = ""
+        TextBox2.Enabled = False
+        ComboBox1.Enabled = False
+        Button6.Enabled = True
+        Button10.Enabled = True
+        Button20.Enabled = True
+        Button19.Enabled = False
+        Button21.Enabled = False
+        MySuperDataView2.SetMeEnable = True
+    End Sub
+
+    '颜色页：ComboBox1 列出 color.ColorEName 可用的颜色名（Color.FromName）
+    Private Sub filllistboxwithcolors()
+        ComboBox1.Items.Clear()
+        For Each c As KnownColor In [Enum].GetValues(GetType(KnownColor))
+            If Not Color.FromKnownColor(c).IsSystemColor Then ComboBox1.Items.Add(c.ToString)
+        Next
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        nColorFlg = 0
+        TextBox2.Text = ""
+        TextBox2.Enabled = True
+        ComboBox1.Enabled = True
+        Button10.Enabled = False
+        Button20.Enabled = False
+        Button19.Enabled = True
+        Button21.Enabled = True
+    End Sub
+
+    '按名称取 ID（类别或尺码组），没有时为 0
+    Private Function GetNameID(ByVal sql As String, ByVal name As String) As Integer
+        Dim ds As DataSet = FIni_DB_Select(sql, "SYXX", name)
+        GetNameID = 0
+        If ds.Tables("SYXX").Rows.Count > 0 Then GetNameID = ds.Tables("SYXX").Rows(0).Item(0)
+        ds.Dispose()
+    End Function
+
+    Private Function GetSizeContent(ByVal name As String) As String
+        Dim ds As DataSet = FIni_DB_Select("select Content from SizeGroup where Name=?", "SYXX", name)
+        GetSizeContent = ""
+        If ds.Tables("SYXX").Rows.Count > 0 Then GetSizeContent = ds.Tables("SYXX").Rows(0).Item(0).ToString
+        ds.Dispose()
+    End Function
+
+    '修改所选类别的所属类别和尺码组
+    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
+        Dim n As Integer
+        Try
+            n = MySuperDataView1.GetSelectRowNum
+            If n >= ClassIDList.Count Then Exit Sub
+            FIni_DB_Exece("update GoodsTypeManage set uplevel=?, SizeGroupID=? where ID=?", _
+                IIf(CheckBox1.Checked, 0, GetNameID("select ID from GoodsTypeManage where TypeName=?", ComboBox2.Text)), _
+                GetNameID("select ID from SizeGroup where Name=?", ComboBox3.Text), ClassIDList(n))
+            GoodsTypeList_Ini()
+            myMsgBoxOK(nTop, nLeft, "修改类别成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+        End Try
+        Panel7.Visible = False
+    End Sub
+
+    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
+        Panel7.Visible = False
+    End Sub
+
+    '新建类别
+    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
+        If Not CheckStr(TextBox6.Text.Trim, 20) Then
+            myMsgBoxInfo(nTop, nLeft, "类别名称输入错误，输入不能为空或包含单双引号。")
+            TextBox6.Focus()
+            Exit Sub
+        End If
+        Try
+            FIni_DB_Exece("insert into GoodsTypeManage (TypeName, uplevel, SizeGroupID) values (?, ?, ?)", TextBox6.Text.Trim, _
+                IIf(CheckBox2.Checked, 0, GetNameID("select ID from GoodsTypeManage where TypeName=?", ComboBox5.Text)), _
+                GetNameID("select ID from SizeGroup where Name=?", ComboBox4.Text))
+            GoodsTypeList_Ini()
+            myMsgBoxOK(nTop, nLeft, "新建类别成功！请返回继续其他操作。")
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统或退出重试，如任然有问题请联系我们的客服帮您解决此问题！")
+        End Try
+        Panel8.Visible = False
+    End Sub
+
+    Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button33.Click
+        Panel8.Visible = False
+    End Sub
+
+    '顶级类别没有所属类别
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
+        ComboBox2.Enabled = Not CheckBox1.Checked
+    End Sub
+
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+        ComboBox5.Enabled = Not CheckBox2.Checked
+    End Sub
+
+    '显示所选尺码组的尺码
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
+        Try
+            Label5.Text = GetSizeContent(ComboBox3.Text)
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
+        End Try
+    End Sub
+
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+        Try
+            Label39.Text = GetSizeContent(ComboBox4.Text)
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
+        End Try
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        Call OnClick_Case(nClick)
     End Sub
 
 End Class
