@@ -476,6 +476,7 @@ Public Class IniForm
         End If
         Thread.Sleep(700)
 
+        Ini_NetConnet_Flg = Module_Str.TestNet()
         If Ini_NetConnet_Flg Then
             WriteInfo("检查新版本... ...")
             Thread.Sleep(700)

@@ -39,9 +39,9 @@ Module Module_Ini
 
 
     ' 网络查询参数
-    Public Ini_SMSService_IP As String = "203.0.113.10"
+    Public Ini_SMSService_IP As String = My.Settings.Ini_SMSService_IP
     Public Ini_SMSService_Post As String = "9002"
-    Public Ini_Service_IP As String = "203.0.113.10"
+    Public Ini_Service_IP As String = My.Settings.Ini_Service_IP
     Public Ini_Service_Port As String = "9001"
     Public Ini_Service_Path As String
     Public Ini_NetConnet_Flg As Boolean = False
@@ -159,10 +159,10 @@ Module Module_Ini
 
     '设置提示短信：用户名，登陆密码
     '用户名
-    Public Ini_SMS_Name As String
+    Public Ini_SMS_Name As String = My.Settings.Ini_SMS_Name
 
     '登陆密码
-    Public Ini_SMS_PW As String
+    Public Ini_SMS_PW As String = My.Settings.Ini_SMS_PW
 
     '登录时同时登录本公司帐号
     Public Ini_SMS_LoginMD As Boolean
@@ -1129,7 +1129,7 @@ Module Module_Ini
             Case "PDDZBLR"
                 PubForm = New PDDZBLR
                 FIni_FindForm = True
-            Case "'KCLWZFX"
+            Case "KCLWZFX"
                 PubForm = New KCLWZFX
                 FIni_FindForm = True
                 '员工管理

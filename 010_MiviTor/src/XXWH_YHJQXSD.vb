@@ -1,4 +1,3 @@
-Imports MiviTor.My
 Imports System.IO
 Imports System.ComponentModel
 Imports System.Runtime.InteropServices

@@ -1,0 +1,5 @@
+Public Class BackImage
+    Private Sub BackImage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.MdiParent = Main
+    End Sub
+End Class

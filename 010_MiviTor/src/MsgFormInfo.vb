@@ -1,0 +1,9 @@
+Public Class MsgFormInfo
+    Public nTop As Single
+    Public nLeft As Single
+
+    Private Sub MsgFormInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Top = CInt(nTop)
+        Me.Left = CInt(nLeft)
+    End Sub
+End Class
