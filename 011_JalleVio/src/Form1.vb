@@ -35,6 +35,10 @@ Public Class Form1
         AddHandler MouseDown, AddressOf Form1_MouseDown
     End Sub
 
+    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mouse_offset = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         ' The form has no border, so dragging with the left or right button moves it. With the
         ' cursor at (500,300) and mouse_offset (40,10), the form moves to (460,290).
@@ -85,6 +89,7 @@ Public Class Form1
         Timer3.Enabled = True
 
         Timer4.Interval = 60 * 60 * 1000 '检查入库单
+        Timer4.Enabled = True
 
         ' 1.2 * 60 * 1000 = 72000 ms, so the returns flag is raised every 72 s.
         Timer5.Interval = 1.2 * 60 * 1000 '退货明细
