@@ -2,7 +2,7 @@ Partial Public Class JHGL
     Inherits System.Windows.Forms.Form
 
     Private nTop As Single, nLeft As Single
-    Private myHashTable As Hashtable
+    Private myHashTable As New Hashtable
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox

@@ -1073,6 +1073,7 @@ Module Module_Ini
                     PubMiniForm = p
             End Select
         End If
+        PubMiniForm.MdiParent = Main
         PubMiniForm.Visible = True
         PubMiniForm.Focus()
     End Sub
@@ -1183,6 +1184,7 @@ Module Module_Ini
             PubForm = Nothing
         End If
         Dim b As Boolean = FIni_FindForm(value)
+        PubForm.MdiParent = Main
         PubForm.Visible = True
         If b Then
             PubForm.Top = Main.Panel1.Top
@@ -1245,6 +1247,7 @@ Module Module_Ini
         End If
         If PubForm Is Nothing Then
             Dim b As Boolean = FIni_FindForm(value)
+            PubForm.MdiParent = Main
             PubForm.Visible = True
             If b Then
                 PubForm.Top = Main.Panel1.Top
