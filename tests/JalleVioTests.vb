@@ -26,23 +26,6 @@ Public Class JalleVioTests
         f.Dispose()
     End Sub
 
-    ' Runs a handler and closes each message box it shows (MsgBox is modal); returns their texts.
-    Private Shared Function Msgs(ByVal act As Action) As String()
-        Dim seen As New List(Of String)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each m As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If m.GetType.Name <> "MessageBoxForm" Then Continue For
-                                       seen.Add(CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
-                                       m.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        Return seen.ToArray
-    End Function
-
     Private Function Login(ByVal name As String, ByVal pw As String) As String()
         f.TextBox1.Text = name
         f.TextBox2.Text = pw

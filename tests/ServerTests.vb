@@ -12,22 +12,6 @@ Public Class ServerTests
         Module_Ini.Ini_SMSService_Post = "9002"
     End Sub
 
-    ' Runs act, closing each message box it shows (MsgBox is modal); returns their texts.
-    Private Shared Function Msgs(ByVal act As Action) As String()
-        Dim seen As New List(Of String)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                       seen.Add(CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
-                                       m.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        Return seen.ToArray
-    End Function
-
     <Fact>
     Public Sub TestNet_OnlineOnlyWhenTheServiceAnswers()
         Assert.True(Module_Str.TestNet())

@@ -1,0 +1,44 @@
+' Test helper: runs the programs' handlers the way a user's click runs them, closing the modal forms they show.
+Friend Module Ui
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+
+    ''' <summary>Runs act; each modal form it shows is handed to handle (which must close it) or, when handle
+    ''' is Nothing or returns False, closed. Returns the texts of the message boxes and the titles of the other forms.</summary>
+    Function Msgs(ByVal act As Action, Optional ByVal handle As Func(Of Form, Boolean) = Nothing) As String()
+        Dim seen As New List(Of String), done As New HashSet(Of Form)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each m As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If Not m.Modal OrElse Not m.Visible OrElse Not done.Add(m) Then Continue For
+                                       Dim msg As Object = m.GetType.GetField("msgbox_text", Flags)?.GetValue(m)
+                                       If msg Is Nothing AndAlso m.GetType.Name Like "MsgForm*" Then msg = CType(m.Controls("Msg"), Label).Text
+                                       seen.Add(If(msg, m.Text))
+                                       If msg IsNot Nothing OrElse handle Is Nothing OrElse Not handle(m) Then m.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+            Application.DoEvents()
+        End Using
+        Return seen.ToArray
+    End Function
+
+    ''' <summary>Calls the form's (private) event handler name with sender s, as a click does; returns the messages shown.</summary>
+    Function Fire(ByVal f As Object, ByVal name As String, Optional ByVal s As Object = Nothing, Optional ByVal e As EventArgs = Nothing, Optional ByVal handle As Func(Of Form, Boolean) = Nothing) As String()
+        Dim m As Reflection.MethodInfo = f.GetType.GetMethod(name, Flags)
+        Return Msgs(Sub() m.Invoke(f, If(m.GetParameters.Length = 0, Nothing, {If(s, f), If(e, EventArgs.Empty)})), handle)
+    End Function
+
+    Function Until(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+        Dim t As Date = Now.AddSeconds(seconds)
+        Do Until done() OrElse Now > t
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return done()
+    End Function
+
+    Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+    End Function
+End Module
