@@ -29,6 +29,21 @@ Friend Module Ui
         Return Msgs(Sub() m.Invoke(f, If(m.GetParameters.Length = 0, Nothing, {If(s, f), If(e, EventArgs.Empty)})), handle)
     End Function
 
+    ''' <summary>Logs in as the seed employee when Main is not open, then clicks Main's menu entry text
+    ''' (handling the modal forms it shows as Msgs does); returns the messages shown.</summary>
+    Function Menu(ByVal text As String, Optional ByVal handle As Func(Of Form, Boolean) = Nothing) As String()
+        If Opened(Of MiviTor.Main)() Is Nothing Then
+            Dim l As New MiviTor.login
+            l.Show()
+            l.TextBox1.Text = "admin"
+            l.TextBox2.Text = "123456"
+            Msgs(Sub() l.Button1.PerformClick())
+            Until(Function() Opened(Of MiviTor.Main)() IsNot Nothing, 5)
+        End If
+        Dim item As ToolStripMenuItem = Opened(Of MiviTor.Main)().MenuStrip1.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)).First(Function(i) i.Text = text)
+        Return Msgs(Sub() item.PerformClick(), handle)
+    End Function
+
     Function Until(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim t As Date = Now.AddSeconds(seconds)
         Do Until done() OrElse Now > t
