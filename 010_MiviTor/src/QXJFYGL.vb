@@ -868,7 +868,7 @@ Public Class QXJFYGL
             ' TextBox5 is then overwritten with this entry's own amount.
             ComboBox4.Text = .GetSelectRowsData(2).Trim
             TextBox5.Text = .GetSelectRowsData(4).Trim
-            TextBox6.Text = .GetSelectRowsData(5).Trim
+            TextBox6.Text = .GetSelectRowsData(6).Trim
         End With
     End Sub
 
