@@ -16,9 +16,9 @@ Public Class ReportTests
         ' Batch B01 as JHGL SaveAllStock keeps it: goodStock_B01, its BlockOrder row, goodStock, the box.
         FIni_CreatTable_PICI("B01")
         FIni_DB_Exece("insert into BlockOrder (BlockName, InDate) values (?,?)", "B01", Now.ToString("yyyy-MM-dd HH:mm:ss"))
-        Stock("G1", "衬衫", "上衣", 100, 10, 40, "甲厂")
-        Stock("G2", "长裤", "裤子", 200, 5, 90, "乙厂")
-        Stock("G3", "T恤", "上衣", 50, 20, 15, "甲厂")
+        Stock("B01", "G1", "衬衫", "上衣", 100, 10, 40, "甲厂")
+        Stock("B01", "G2", "长裤", "裤子", 200, 5, 90, "乙厂")
+        Stock("B01", "G3", "T恤", "上衣", 50, 20, 15, "甲厂")
         ' The month's sales as the till (XSGL) writes them, and one return as XSGL_TGGL writes it.
         FIni_CreatTable_SellMonth(month)
         Sell("000001", "G1", "衬衫", "上衣", 100, 2, "甲厂")
@@ -29,10 +29,10 @@ Public Class ReportTests
         MoneyBox_Decrease(100)
     End Sub
 
-    Private Sub Stock(ByVal id As String, ByVal name As String, ByVal type As String, ByVal oldPrice As Decimal, ByVal n As Integer, ByVal price As Decimal, ByVal supplier As String)
-        FIni_DB_Exece("insert into goodStock_B01 ([GoodId],[GoodName],[BlockName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[InNumber],[Unit],[StockPrice],[Supplier],[Season],[Discount],[SellPrice],[InDateTime],[EmployeeName],[IsPrint]) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
-                      id, name, "B01", type, "红", "Red", "M", oldPrice, n, "件", price, supplier, "春", 1, oldPrice, Now, "admin", "0")
-        FIni_DB_Exece("insert into goodStock ([GoodID], [BlockName], [InNumber], [Discount], [SellPrice], [GoodName], [TypeName], [Supplier]) values (?,?,?,?,?,?,?,?)", id, "B01", n, 1, oldPrice, name, type, supplier)
+    Private Sub Stock(ByVal batch As String, ByVal id As String, ByVal name As String, ByVal type As String, ByVal oldPrice As Decimal, ByVal n As Integer, ByVal price As Decimal, ByVal supplier As String)
+        FIni_DB_Exece("insert into goodStock_" & batch & " ([GoodId],[GoodName],[BlockName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[InNumber],[Unit],[StockPrice],[Supplier],[Season],[Discount],[SellPrice],[InDateTime],[EmployeeName],[IsPrint]) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
+                      id, name, batch, type, "红", "Red", "M", oldPrice, n, "件", price, supplier, "春", 1, oldPrice, Now, "admin", "0")
+        FIni_DB_Exece("insert into goodStock ([GoodID], [BlockName], [InNumber], [Discount], [SellPrice], [GoodName], [TypeName], [Supplier]) values (?,?,?,?,?,?,?,?)", id, batch, n, 1, oldPrice, name, type, supplier)
         MoneyBox_Decrease(price * n)
     End Sub
 
@@ -72,7 +72,7 @@ Public Class ReportTests
     End Function
 
     <Fact>
-    Public Sub JHTJFX_Purchases_RankedByEachOption_EmptyMonthMessage()
+    Public Sub JHTJFX_Purchases_RankedByEachOption_TopTenOfTwoBatches_EmptyMonthMessage()
         Dim f As JHTJFX = Report(Of JHTJFX)("进货统计分析", Function(x) x.MySuperDataView1)
         Assert.Equal({"1|39.13%|长裤|5|450.00|1000.00|乙厂", "2|34.78%|衬衫|10|400.00|1000.00|甲厂", "3|26.09%|T恤|20|300.00|1000.00|甲厂"}, Rows(f.MySuperDataView1, 0, 2, 3, 4, 5, 6, 7))
         Dim expect As New Dictionary(Of Integer, String()) From {
@@ -87,6 +87,18 @@ Public Class ReportTests
         f.RadioButton2.Checked = True
         Fire(f, "Button1_Click")
         Assert.Equal({"T恤|300.00", "衬衫|400.00", "长裤|450.00"}, Rows(f.MySuperDataView1, 3, 5))
+        ' A second batch of nine goods this month (costs 11 … 19): ten ranks shown, the other 23 of 1285 in the pie.
+        FIni_CreatTable_PICI("B02")
+        FIni_DB_Exece("insert into BlockOrder (BlockName, InDate) values (?,?)", "B02", Now.ToString("yyyy-MM-dd HH:mm:ss"))
+        For i As Integer = 1 To 9
+            Stock("B02", "H0" & i, "袜子" & i, "配件", 20, 1, 10 + i, "丙厂")
+        Next
+        Fire(f, "Button1_Click")
+        Assert.Equal({"袜子1|11.00", "袜子2|12.00", "袜子3|13.00"}, Rows(f.MySuperDataView1, 3, 5).Take(3))
+        f.RadioButton1.Checked = True
+        Fire(f, "Button1_Click")
+        Assert.Equal({"长裤", "衬衫", "T恤", "袜子9", "袜子8", "袜子7", "袜子6", "袜子5", "袜子4", "袜子3"}, Rows(f.MySuperDataView1, 3))
+        Assert.Equal({"35.02%", "1.79%"}, {f.MySuperDataView1.setUnitValue_TextBox(2, 0), f.Label6.Text})
         f.DateTimePicker1.Value = Now.AddMonths(-1)
         Assert.Equal({"在" & Now.AddMonths(-1).ToString("yyyy年MM月") & "期间没有进货记录！"}, Fire(f, "Button1_Click"))
         Assert.Equal(1, CInt(f.MySuperDataView1.GetRowsNumber))
@@ -151,10 +163,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub LRMX_LIST_ProfitPerItem_Back()
+    Public Sub LRMX_LIST_ProfitPerItem_NoSalesMessage_Back()
         Dim l As LRMX_LIST = Report(Of LRMX_LIST)("销售利润明细", Function(x) x.MySuperDataView1)
         Assert.Equal({"G1|衬衫|上衣|100.00|甲厂|2|120.00|80.00|8", "G2|长裤|裤子|200.00|乙厂|1|110.00|90.00|4", "G3|T恤|上衣|50.00|甲厂|3|105.00|45.00|17"},
                      Rows(l.MySuperDataView1, 1, 2, 3, 4, 5, 6, 7, 8, 9).OrderBy(Function(r) r).ToArray)
+        l.DateTimePicker1.Value = Now.AddMonths(-1)
+        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有销售记录。"}, Fire(l, "Button1_Click"))
+        Assert.Equal(1, CInt(l.MySuperDataView1.GetRowsNumber))
         Fire(l, "Button3_Click")
         Assert.NotNull(Opened(Of JYLRFX)())
     End Sub
@@ -179,7 +194,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub XSTH_LIST_ReturnsWithReasons_Export_Back()
+    Public Sub XSTH_LIST_ReturnsWithReasons_Export_NoReturnsMessage_Back()
         Dim l As XSTH_LIST = Report(Of XSTH_LIST)("销售退货明细", Function(x) x.MySuperDataView1)
         Assert.Equal({"1|000001|G1|衬衫|1|100.00|100.00"}, Rows(l.MySuperDataView1, 0, 1, 2, 3, 4, 5, 6))
         Assert.Equal("尺码不合", l.MySuperDataView1.setUnitValue_TextBox(9, 0))
@@ -187,6 +202,8 @@ Public Class ReportTests
         Dim s() As String = Sheet(title & " 销售退货明细")
         Assert.Equal({"1", "000001", "G1", "衬衫"}, s(2).Split(vbTab(0)).Take(4).ToArray)
         Assert.Contains("尺码不合", s(2).Split(vbTab(0)))
+        l.DateTimePicker1.Value = Now.AddMonths(-1)
+        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有退货记录。"}, Fire(l, "Button1_Click"))
         Fire(l, "Button3_Click")
         Assert.NotNull(Opened(Of THTJFX)())
     End Sub
