@@ -7,10 +7,12 @@ Public Class ReportTests
     Implements IDisposable
     Private ReadOnly month As String = Now.ToString("yyyyMM")
     Private ReadOnly title As String = Now.ToString("yyyy年MM月")
+    Private ReadOnly last As String = Now.AddMonths(-1).ToString("yyyy年MM月")
+    Private ReadOnly places As Integer = Ini_decimal
 
     Public Sub New()
         TestDb.Fresh()
-        FIni_iniDiscount()
+        FIni_iniDiscount() ' the rounding the start-up (IniForm) loads: two places
         Dim excel As String = IO.Path.Combine(Application.StartupPath, "excel")
         If IO.Directory.Exists(excel) Then IO.Directory.Delete(excel, True)
         ' Batch B01 as JHGL SaveAllStock keeps it: goodStock_B01, its BlockOrder row, goodStock, the box.
@@ -44,6 +46,7 @@ Public Class ReportTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Ini_decimal = places
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Dispose()
         Next
@@ -59,8 +62,15 @@ Public Class ReportTests
         v.CurrentCell = v.Rows(row).Cells(0)
     End Sub
 
-    Private Shared Function Sheet(ByVal name As String) As String()
-        Return IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "excel", name & ".txt"))
+    ' The lines of the sheet the Excel stand-in wrote, each split into its cells.
+    Private Shared Function Sheet(ByVal name As String) As String()()
+        Return IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "excel", name & ".txt")).Select(Function(l) l.Split(vbTab(0))).ToArray
+    End Function
+
+    ' Sets the form's month picker to last month (no data) and queries again (Button1).
+    Private Shared Function LastMonth(ByVal f As Form, ByVal picker As DateTimePicker) As String()
+        picker.Value = Now.AddMonths(-1)
+        Return Fire(f, "Button1_Click")
     End Function
 
     ' Opens a report from Main's menu and waits for its first query (Timer1) to fill the grid.
@@ -99,8 +109,7 @@ Public Class ReportTests
         Fire(f, "Button1_Click")
         Assert.Equal({"长裤", "衬衫", "T恤", "袜子9", "袜子8", "袜子7", "袜子6", "袜子5", "袜子4", "袜子3"}, Rows(f.MySuperDataView1, 3))
         Assert.Equal({"35.02%", "1.79%"}, {f.MySuperDataView1.setUnitValue_TextBox(2, 0), f.Label6.Text})
-        f.DateTimePicker1.Value = Now.AddMonths(-1)
-        Assert.Equal({"在" & Now.AddMonths(-1).ToString("yyyy年MM月") & "期间没有进货记录！"}, Fire(f, "Button1_Click"))
+        Assert.Equal({"在" & last & "期间没有进货记录！"}, LastMonth(f, f.DateTimePicker1))
         Assert.Equal(1, CInt(f.MySuperDataView1.GetRowsNumber))
     End Sub
 
@@ -108,12 +117,12 @@ Public Class ReportTests
     Public Sub JHTJFX_Export_WritesTitleHeadAndEveryRow()
         Dim f As JHTJFX = Report(Of JHTJFX)("进货统计分析", Function(x) x.MySuperDataView1)
         Fire(f, "Button13_Click")
-        Dim s() As String = Sheet("按商品成本金额统计 进货前十名")
-        Assert.StartsWith("按商品成本金额统计 进货前十名", s(0))
-        Assert.Equal("序号" & vbTab & "色" & vbTab & "百分比" & vbTab & "名称" & vbTab & "进货数量" & vbTab & "进货价格" & vbTab & "铭牌价格" & vbTab & "供货商", s(1))
-        Assert.StartsWith("1" & vbTab, s(2))
-        Assert.EndsWith(vbTab & "39.13%" & vbTab & "长裤" & vbTab & "5" & vbTab & "450.00" & vbTab & "1000.00" & vbTab & "乙厂", s(2))
-        Assert.Contains("T恤" & vbTab & "20" & vbTab & "300.00", s(4))
+        Dim s()() As String = Sheet("按商品成本金额统计 进货前十名")
+        Assert.Equal("按商品成本金额统计 进货前十名", s(0)(0))
+        Assert.Equal({"序号", "色", "百分比", "名称", "进货数量", "进货价格", "铭牌价格", "供货商"}, s(1))
+        Assert.Equal({"1", "", "39.13%", "长裤", "5", "450.00", "1000.00", "乙厂"}, s(2))
+        Assert.Equal({"T恤", "20", "300.00"}, s(4).Skip(3).Take(3))
+        Assert.Equal(6, s.Length) ' title, head, the three rows and the grid's empty last row
     End Sub
 
     <Fact>
@@ -127,10 +136,10 @@ Public Class ReportTests
         Assert.Empty(Fire(l, "Button1_Click"))
         Assert.Equal({"1|G1|衬衫|上衣|100.00|10|40.00", "2|G2|长裤|裤子|200.00|5|90.00", "3|G3|T恤|上衣|50.00|20|15.00"}, Rows(l.MySuperDataView1, 0, 1, 2, 3, 6, 7, 9))
         Fire(l, "Button13_Click")
-        Dim s() As String = Sheet(title & " 批次号B01进货明细")
-        Assert.Equal("序号", s(1).Split(vbTab(0))(0))
-        Assert.Equal({"1", "G1", "衬衫", "上衣"}, s(2).Split(vbTab(0)).Take(4).ToArray)
-        Assert.Equal("T恤", s(4).Split(vbTab(0))(2))
+        Dim s()() As String = Sheet(title & " 批次号B01进货明细")
+        Assert.Equal("序号", s(1)(0))
+        Assert.Equal({"1", "G1", "衬衫", "上衣"}, s(2).Take(4).ToArray)
+        Assert.Equal("T恤", s(4)(2))
         l.DateTimePicker1.Value = Now.AddMonths(-1)
         Fire(l, "Button4_Click")
         Assert.Empty(l.ComboBox1.Items)
@@ -153,11 +162,10 @@ Public Class ReportTests
         Fire(f, "Button1_Click")
         Assert.Equal({"T恤", "长裤", "衬衫"}, Rows(f.MySuperDataView1, 3))
         Fire(f, "Button13_Click")
-        Dim s() As String = Sheet("按商品统计 进货后十名")
-        Assert.Equal("销售数量", s(1).Split(vbTab(0))(4))
-        Assert.Equal({"T恤", "3", "105.00"}, s(2).Split(vbTab(0)).Skip(3).Take(3).ToArray)
-        f.DateTimePicker1.Value = Now.AddMonths(-1)
-        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有销售记录。"}, Fire(f, "Button1_Click"))
+        Dim s()() As String = Sheet("按商品统计 进货后十名")
+        Assert.Equal("销售数量", s(1)(4))
+        Assert.Equal({"T恤", "3", "105.00"}, s(2).Skip(3).Take(3).ToArray)
+        Assert.Equal({last & "没有销售记录。"}, LastMonth(f, f.DateTimePicker1))
         Fire(f, "Button7_Click")
         Assert.NotNull(Opened(Of LRMX_LIST)())
     End Sub
@@ -167,8 +175,7 @@ Public Class ReportTests
         Dim l As LRMX_LIST = Report(Of LRMX_LIST)("销售利润明细", Function(x) x.MySuperDataView1)
         Assert.Equal({"G1|衬衫|上衣|100.00|甲厂|2|120.00|80.00|8", "G2|长裤|裤子|200.00|乙厂|1|110.00|90.00|4", "G3|T恤|上衣|50.00|甲厂|3|105.00|45.00|17"},
                      Rows(l.MySuperDataView1, 1, 2, 3, 4, 5, 6, 7, 8, 9).OrderBy(Function(r) r).ToArray)
-        l.DateTimePicker1.Value = Now.AddMonths(-1)
-        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有销售记录。"}, Fire(l, "Button1_Click"))
+        Assert.Equal({last & "没有销售记录。"}, LastMonth(l, l.DateTimePicker1))
         Assert.Equal(1, CInt(l.MySuperDataView1.GetRowsNumber))
         Fire(l, "Button3_Click")
         Assert.NotNull(Opened(Of JYLRFX)())
@@ -184,11 +191,10 @@ Public Class ReportTests
             Assert.Equal({If(k < 2, "衬衫", If(k < 4, "上衣", "甲厂")) & "|1|100.00"}, Rows(f.MySuperDataView1, 3, 4, 5))
         Next
         Fire(f, "Button13_Click")
-        Dim s() As String = Sheet("按供货商数量统计 销售退货前十名")
-        Assert.Equal("退货金额", s(1).Split(vbTab(0))(5))
-        Assert.Equal({"甲厂", "1", "100.00"}, s(2).Split(vbTab(0)).Skip(3).Take(3).ToArray)
-        f.DateTimePicker1.Value = Now.AddMonths(-1)
-        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有退货记录。"}, Fire(f, "Button1_Click"))
+        Dim s()() As String = Sheet("按供货商数量统计 销售退货前十名")
+        Assert.Equal("退货金额", s(1)(5))
+        Assert.Equal({"甲厂", "1", "100.00"}, s(2).Skip(3).Take(3).ToArray)
+        Assert.Equal({last & "没有退货记录。"}, LastMonth(f, f.DateTimePicker1))
         Fire(f, "Button7_Click")
         Assert.NotNull(Opened(Of XSTH_LIST)())
     End Sub
@@ -199,11 +205,10 @@ Public Class ReportTests
         Assert.Equal({"1|000001|G1|衬衫|1|100.00|100.00"}, Rows(l.MySuperDataView1, 0, 1, 2, 3, 4, 5, 6))
         Assert.Equal("尺码不合", l.MySuperDataView1.setUnitValue_TextBox(9, 0))
         Fire(l, "Button13_Click")
-        Dim s() As String = Sheet(title & " 销售退货明细")
-        Assert.Equal({"1", "000001", "G1", "衬衫"}, s(2).Split(vbTab(0)).Take(4).ToArray)
-        Assert.Contains("尺码不合", s(2).Split(vbTab(0)))
-        l.DateTimePicker1.Value = Now.AddMonths(-1)
-        Assert.Equal({Now.AddMonths(-1).ToString("yyyy年MM月") & "没有退货记录。"}, Fire(l, "Button1_Click"))
+        Dim s()() As String = Sheet(title & " 销售退货明细")
+        Assert.Equal({"1", "000001", "G1", "衬衫"}, s(2).Take(4).ToArray)
+        Assert.Contains("尺码不合", s(2))
+        Assert.Equal({last & "没有退货记录。"}, LastMonth(l, l.DateTimePicker1))
         Fire(l, "Button3_Click")
         Assert.NotNull(Opened(Of THTJFX)())
     End Sub
@@ -263,9 +268,9 @@ Public Class ReportTests
         Fire(f, "Button7_Click")
         Assert.Equal({"日常费用|45.00"}, Rows(f.MySuperDataView1, 2, 4))
         Fire(f, "Button14_Click")
-        Dim s() As String = Sheet(title & "日常费用明细")
-        Assert.Equal("序号" & vbTab & "时间" & vbTab & "名称" & vbTab & "费用方向" & vbTab & "金额" & vbTab & "员工名称" & vbTab & "备注", s(1))
-        Assert.Equal({"日常费用", "【支出】", "45.00", "admin", "电费"}, s(2).Split(vbTab(0)).Skip(2).ToArray)
+        Dim s()() As String = Sheet(title & "日常费用明细")
+        Assert.Equal({"序号", "时间", "名称", "费用方向", "金额", "员工名称", "备注"}, s(1))
+        Assert.Equal({"日常费用", "【支出】", "45.00", "admin", "电费"}, s(2).Skip(2).ToArray)
         f.DateTimePicker1.Value = Now.AddMonths(-1)
         Fire(f, "Button7_Click")
         Assert.Empty(Rows(f.MySuperDataView1, 2))
