@@ -86,12 +86,12 @@ Public Class ReportTests
         Dim f As JHTJFX = Report(Of JHTJFX)("进货统计分析", Function(x) x.MySuperDataView1)
         Assert.Equal({"1|39.13%|长裤|5|450.00|1000.00|乙厂", "2|34.78%|衬衫|10|400.00|1000.00|甲厂", "3|26.09%|T恤|20|300.00|1000.00|甲厂"}, Rows(f.MySuperDataView1, 0, 2, 3, 4, 5, 6, 7))
         Dim expect As New Dictionary(Of Integer, String()) From {
-            {1, {"T恤|20", "衬衫|10", "长裤|5"}}, {2, {"上衣|30|700.00", "裤子|5|450.00"}},
-            {3, {"上衣|30|700.00", "裤子|5|450.00"}}, {4, {"甲厂|30|700.00", "乙厂|5|450.00"}}, {5, {"甲厂|30|700.00", "乙厂|5|450.00"}}}
+            {1, {"57.14%|T恤|20", "28.57%|衬衫|10", "14.29%|长裤|5"}}, {2, {"60.87%|上衣|30|700.00", "39.13%|裤子|5|450.00"}},
+            {3, {"85.71%|上衣|30|700.00", "14.29%|裤子|5|450.00"}}, {4, {"60.87%|甲厂|30|700.00", "39.13%|乙厂|5|450.00"}}, {5, {"85.71%|甲厂|30|700.00", "14.29%|乙厂|5|450.00"}}}
         For Each k As Integer In expect.Keys
             f.ComboBox2.SelectedIndex = k
             Assert.Empty(Fire(f, "Button1_Click"))
-            Assert.Equal(expect(k), Rows(f.MySuperDataView1, If(k = 1, {3, 4}, {3, 4, 5})))
+            Assert.Equal(expect(k), Rows(f.MySuperDataView1, If(k = 1, {2, 3, 4}, {2, 3, 4, 5})))
         Next
         f.ComboBox2.SelectedIndex = 0
         f.RadioButton2.Checked = True
@@ -150,12 +150,12 @@ Public Class ReportTests
     <Fact>
     Public Sub JYLRFX_Profit_RankedByEachGrouping_Export_Detail_NoSalesMessage()
         Dim f As JYLRFX = Report(Of JYLRFX)("经营利润分析", Function(x) x.MySuperDataView1)
-        Assert.Equal({"衬衫|2|120.00|80.00|8", "长裤|1|110.00|90.00|4", "T恤|3|105.00|45.00|17"}, Rows(f.MySuperDataView1, 3, 4, 5, 6, 7))
-        Dim expect As String()() = {Nothing, New String() {"上衣|225.00", "裤子|110.00"}, New String() {"甲厂|225.00", "乙厂|110.00"}, New String() {"admin|335.00"}}
+        Assert.Equal({"35.82%|衬衫|2|120.00|80.00|8", "32.84%|长裤|1|110.00|90.00|4", "31.34%|T恤|3|105.00|45.00|17"}, Rows(f.MySuperDataView1, 2, 3, 4, 5, 6, 7))
+        Dim expect As String()() = {Nothing, New String() {"67.16%|上衣|225.00", "32.84%|裤子|110.00"}, New String() {"67.16%|甲厂|225.00", "32.84%|乙厂|110.00"}, New String() {"100.00%|admin|335.00"}}
         For k As Integer = 1 To 3
             f.ComboBox2.SelectedIndex = k
             Assert.Empty(Fire(f, "Button1_Click"))
-            Assert.Equal(expect(k), Rows(f.MySuperDataView1, 3, 5))
+            Assert.Equal(expect(k), Rows(f.MySuperDataView1, 2, 3, 5))
         Next
         f.ComboBox2.SelectedIndex = 0
         f.RadioButton2.Checked = True
@@ -188,7 +188,7 @@ Public Class ReportTests
         For k As Integer = 1 To 5
             f.ComboBox2.SelectedIndex = k
             Assert.Empty(Fire(f, "Button1_Click"))
-            Assert.Equal({If(k < 2, "衬衫", If(k < 4, "上衣", "甲厂")) & "|1|100.00"}, Rows(f.MySuperDataView1, 3, 4, 5))
+            Assert.Equal({"100.00%|" & If(k < 2, "衬衫", If(k < 4, "上衣", "甲厂")) & "|1|100.00"}, Rows(f.MySuperDataView1, 2, 3, 4, 5))
         Next
         Fire(f, "Button13_Click")
         Dim s()() As String = Sheet("按供货商数量统计 销售退货前十名")
