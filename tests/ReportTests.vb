@@ -244,6 +244,7 @@ Public Class ReportTests
         Fire(f, "Button10_Click")
         Assert.Equal({"日常费用|【支出】|30.00|admin|电费", "其他收入|【收入】|50.00|admin|"}, Rows(f.MySuperDataView1, 2, 3, 4, 5, 6))
         Assert.Equal("-680.00", f.Label9.Text)
+        Assert.Equal({"1|-730", "0|-680"}, FIni_DB_Select("select Direction, MoneyBox from Payment order by ID", "P").Tables("P").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDec(r(1)).ToString("0")))
         ' Edit the expense: its remark stays, the box takes back 30 and pays 45.
         Pick(f.MySuperDataView1, 0)
         Fire(f, "MySuperDataView1_Click")
