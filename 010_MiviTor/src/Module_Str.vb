@@ -586,13 +586,13 @@ Module Module_Str
         Return Math.Round(p, 2, MidpointRounding.AwayFromZero)
     End Function
     ''' <summary>
-    ''' 是否为正整数
+    ''' 是否为整数（不小于零；JHGL 的空数量按 0 检查）
     ''' </summary>
     Public Function MIni_CheckInteger(ByVal p As Object) As Boolean
         Try
             If Not IsNumeric(p) Then Return False
             Dim d As Decimal = CDec(p)
-            Return d > 0 And d = Decimal.Truncate(d)
+            Return d >= 0 And d = Decimal.Truncate(d)
         Catch ex As Exception
             Return False
         End Try
