@@ -301,6 +301,7 @@ Partial Public Class JHGL
         Try
             strSQL = "insert into BlockOrder (BlockName, InDate) values ('" & SqlText(p) & "','" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "')"
             FIni_DB_Exece(strSQL)
+            FIni_DB_Exece("update BlockOrder set Remark=? where BlockName=?", Label6.Text.Trim, p)
         Catch ex As Exception
             myMsgBoxError(nTop, nLeft, "系统错误，请重试操作或联系我们的客服帮您解决此问题！")
             Exit Sub

@@ -954,7 +954,7 @@ Partial Public Class PLDBDJ
         Dim stMeGoodAll As String
         Dim stTempTable As String
         Dim stTableName As String = "goodStock_" & stPubPici
-        Dim stQueryString() = New String(4) {"select [ColorEName], [Unit], [Season], [Discount], [SellPrice], [TypeName], [ColorName], [Size], [OldPrice], [Supplier], [StockPrice] from ", stTableName, " where GoodID='", SqlText(MySuperDataView2.GetSelectRowsData(1).Trim), "'"}
+        Dim stQueryString() = New String(4) {"select [ColorEName], [Unit], [Season], [Discount], [SellPrice], [TypeName], [ColorName], [Size], [OldPrice], [Supplier], [StockPrice] from ", stTableName, " where GoodID='", SqlText(MySuperDataView2.setUnitValue_TextBox(1, i).Trim), "'"}
         Dim stQuery As String = String.Concat(stQueryString)
         stTempTable = "INFO"
         Dim dCPrice As Decimal = 0
@@ -963,10 +963,10 @@ Partial Public Class PLDBDJ
         Try
             DS_TempID = FIni_DB_Select(stQuery, stTempTable)
             If DS_TempID.Tables(stTempTable).Rows.Count > 0 Then
-                stMeNewGoodAll = MySuperDataView2.GetSelectRowsData(8).Trim
+                stMeNewGoodAll = MySuperDataView2.setUnitValue_TextBox(8, i).Trim
                 dCPrice = CDec(stMeNewGoodAll)
 
-                stMeNewGoodAll = DS_TempID.Tables(stTempTable).Rows(i).Item(10).ToString.Trim
+                stMeNewGoodAll = DS_TempID.Tables(stTempTable).Rows(0).Item(10).ToString.Trim
                 dPCPrice = CDec(stMeNewGoodAll) '批次价格
 
                 ' This value is stored in the Discount column: return price over batch cost price.
@@ -976,28 +976,28 @@ Partial Public Class PLDBDJ
                 ' Values must follow the column list order exactly. Numeric values go in without
                 ' quotes, and the date goes between # marks.
                 stMeGoodAll = "insert into ReturnGoodsStock ([GoodID], [GoodName], [BlockName], [TypeName], [ColorName], [ColorEName], [Size], [OldPrice], [ReNumber], [Unit], [RePrice], [ReSumPrice], [Supplier], [Season], [Discount], [InPrice], [ReDateTime], [EmployeeName], [Remark], [IsPrint]) values ('" & _
-                  SqlText(MySuperDataView2.GetSelectRowsData(1).Trim) & "', '" & SqlText(MySuperDataView2.GetSelectRowsData(2).Trim) & "', '" & _
+                  SqlText(MySuperDataView2.setUnitValue_TextBox(1, i).Trim) & "', '" & SqlText(MySuperDataView2.setUnitValue_TextBox(2, i).Trim) & "', '" & _
                   SqlText(stPubPici) & _
-                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(5).ToString.Trim) & _
-                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(6).ToString.Trim) & _
-                    "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(0).ToString.Trim) & _
-                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(7).ToString.Trim) & "',"
+                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(5).ToString.Trim) & _
+                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(6).ToString.Trim) & _
+                    "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(0).ToString.Trim) & _
+                  "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(7).ToString.Trim) & "',"
 
-                stMeGoodAll = stMeGoodAll & DS_TempID.Tables(stTempTable).Rows(i).Item(8).ToString.Trim
+                stMeGoodAll = stMeGoodAll & DS_TempID.Tables(stTempTable).Rows(0).Item(8).ToString.Trim
 
-                stMeGoodAll = stMeGoodAll & "," & MySuperDataView2.GetSelectRowsData(7).Trim '退货数量
+                stMeGoodAll = stMeGoodAll & "," & MySuperDataView2.setUnitValue_TextBox(7, i).Trim '退货数量
 
-                stMeGoodAll = stMeGoodAll & ", '" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(1).ToString.Trim)
+                stMeGoodAll = stMeGoodAll & ", '" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(1).ToString.Trim)
 
-                stMeGoodAll = stMeGoodAll & "'," & MySuperDataView2.GetSelectRowsData(8).Trim '退货单价
+                stMeGoodAll = stMeGoodAll & "'," & MySuperDataView2.setUnitValue_TextBox(8, i).Trim '退货单价
 
-                stMeGoodAll = stMeGoodAll & ", " & MySuperDataView2.GetSelectRowsData(9).Trim '退货合计
+                stMeGoodAll = stMeGoodAll & ", " & MySuperDataView2.setUnitValue_TextBox(9, i).Trim '退货合计
 
-                stMeGoodAll = stMeGoodAll & ", '" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(9).ToString.Trim) '供货商
+                stMeGoodAll = stMeGoodAll & ", '" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(9).ToString.Trim) '供货商
 
                 ' Each record starts with an empty Remark and IsPrint '0', stamped with the
                 ' current time and Ini_UserName.
-                stMeGoodAll = stMeGoodAll & "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(i).Item(2).ToString.Trim) & "'," & dJiaGeMe & "," & dPCPrice & ",#" & _
+                stMeGoodAll = stMeGoodAll & "','" & SqlText(DS_TempID.Tables(stTempTable).Rows(0).Item(2).ToString.Trim) & "'," & dJiaGeMe & "," & dPCPrice & ",#" & _
                     Now.ToString("yyyy-MM-dd HH:mm:ss") & "#,'" & SqlText(Ini_UserName) & "','','0')"
                 GetGoodsAllInfo = stMeGoodAll
             Else
@@ -1022,13 +1022,13 @@ Partial Public Class PLDBDJ
         ReturnGoodsDo = False
         Try
             '修改商品库存总表和更新该商品进货批次表
-            Dim stMe As String = MySuperDataView2.GetSelectRowsData(7).Trim
+            Dim stMe As String = MySuperDataView2.setUnitValue_TextBox(7, i).Trim
             Dim nInNumber As Integer = CInt(stMe)
             Dim stMeGoodAll, stQueryGoodStock As String
             Dim stTableName As String = "goodStock_" & stPubPici
-            stQueryGoodStock = "update " & stTableName & " set InNumber=InNumber-" & nInNumber & " where GoodID='" & SqlText(MySuperDataView2.GetSelectRowsData(1).Trim) & "'"
+            stQueryGoodStock = "update " & stTableName & " set InNumber=InNumber-" & nInNumber & " where GoodID='" & SqlText(MySuperDataView2.setUnitValue_TextBox(1, i).Trim) & "'"
             FIni_DB_Exece(stQueryGoodStock) '更新该批次商品库存
-            stQueryGoodStock = "update goodStock set InNumber=InNumber-" & nInNumber & " where GoodID='" & SqlText(MySuperDataView2.GetSelectRowsData(1).Trim) & "'"
+            stQueryGoodStock = "update goodStock set InNumber=InNumber-" & nInNumber & " where GoodID='" & SqlText(MySuperDataView2.setUnitValue_TextBox(1, i).Trim) & "'"
             FIni_DB_Exece(stQueryGoodStock) '更新商品库存总表
             stMeGoodAll = GetGoodsAllInfo(i)
             If stMeGoodAll = "" Then
@@ -1037,7 +1037,7 @@ Partial Public Class PLDBDJ
             End If
             FIni_DB_Exece(stMeGoodAll)
             ' A cash box failure is only reported; the row still counts as returned.
-            Dim stw As Decimal = CDec(MySuperDataView2.GetSelectRowsData(9).Trim)
+            Dim stw As Decimal = CDec(MySuperDataView2.setUnitValue_TextBox(9, i).Trim)
             If MoneyBox_Add(stw) = False Then
                 myMsgBoxInfo(0, 0, "钱箱修改失败！")
             End If
@@ -1056,7 +1056,7 @@ Partial Public Class PLDBDJ
         For i = 0 To MySuperDataView2.GetRowsNumber - 2
             If ReturnGoodsDo(i) <> True Then
                 ' i in this message is zero-based.
-                myMsgBoxInfo(nTop, nLeft, "系统错误，第" & i & "条商品编码" & MySuperDataView2.GetSelectRowsData(1).Trim & " 采购退货失败，请查找原因重试，或联系我们客服帮您解决此问题。")
+                myMsgBoxInfo(nTop, nLeft, "系统错误，第" & i & "条商品编码" & MySuperDataView2.setUnitValue_TextBox(1, i).Trim & " 采购退货失败，请查找原因重试，或联系我们客服帮您解决此问题。")
                 jj = False
                 MySuperDataView2.SetColumnColor(0) = Color.Red
                 MySuperDataView2.SetColumnColor(1) = Color.Red
