@@ -485,7 +485,8 @@ Public Class JHGL_SPXZ
                 c.ComboBox2.Text = MySuperDataView1.GetSelectRowsData(1)
         End Select
 
-        FIni_MiniFormClear()
+        ' Closed once the double-click is over: Mono's grid still reads its handle after raising it.
+        BeginInvoke(New MethodInvoker(AddressOf FIni_MiniFormClear))
     End Sub
 
 
