@@ -96,15 +96,20 @@ Public Class PurchaseTests
         Assert.Equal("A001", f.MySuperDataView1.setUnitValue_TextBox(1, 0))
     End Sub
 
-    ''' <summary>Receives batch yyyyMMdd01 through JHGL: A001 × 3 at 50 and A002 × 2 at 40.</summary>
-    Private Function Receive() As String
+    ''' <summary>A new batch in JHGL with two lines, not yet saved: A001 × 3 at 50 and A002 × 2 at 40.</summary>
+    Private Function TwoLines() As JHGL
         Dim f As JHGL = OpenJHGL()
         Ui.Fire(f, "Button3_Click")
         Fill(f, "A001", "3", "50")
         Ui.Fire(f, "Button4_Click")
         Fill(f, "A002", "2", "40")
         Ui.Fire(f, "Button4_Click")
-        Ui.Fire(f, "Button6_Click")
+        Return f
+    End Function
+
+    ''' <summary>Receives those two lines as batch yyyyMMdd01.</summary>
+    Private Function Receive() As String
+        Ui.Fire(TwoLines(), "Button6_Click")
         Return Now.ToString("yyyyMMdd") & "01"
     End Function
 
@@ -123,12 +128,7 @@ Public Class PurchaseTests
 
     <Fact>
     Public Sub JHGL_EditDeleteCancelLine()
-        Dim f As JHGL = OpenJHGL()
-        Ui.Fire(f, "Button3_Click")
-        Fill(f, "A001", "3", "50")
-        Ui.Fire(f, "Button4_Click")
-        Fill(f, "A002", "2", "40")
-        Ui.Fire(f, "Button4_Click")
+        Dim f As JHGL = TwoLines()
         Pick(f.MySuperDataView1, 0)
         Ui.Fire(f, "Button5_Click")
         Assert.Equal("A001", f.ComboBox2.Text)
