@@ -30,8 +30,8 @@ Partial Public Class XSDH
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
 
     Dim nTop, nLeft As Single
-    Dim OrderGoodsIDList As ArrayList
-    Dim MemberIDList As ArrayList
+    Dim OrderGoodsIDList As New ArrayList
+    Dim MemberIDList As New ArrayList
 
     ''' <summary>
     ''' Draws a border around Panel10 with four Fixed3D labels two pixels thick. They are sized from

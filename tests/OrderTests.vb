@@ -1,0 +1,55 @@
+Imports Xunit
+Imports MiviTor
+
+' Customer orders (销售定货, XSDH) from Main's menu: list, take, search, cancel, turn into a sale, export.
+Public Class OrderTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestDb.Fresh()
+        ' One good in stock (block T1, tag price 100, no goods discount) and one member at level discount 0.8.
+        FIni_CreatTable_PICI("T1")
+        FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?)", "G001", "衬衫", "T1", "上衣", 5, 1, 100)
+        FIni_DB_Exece("insert into goodStock_T1 (GoodID, GoodName, BlockName, TypeName, ColorName, Size, OldPrice, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", "G001", "衬衫", "T1", "上衣", "红", "L", 100, 5, 1, 100)
+        FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values (?, ?, ?, ?, ?)", "金卡", 0.8, 1, 0, "0")
+        FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, grade, balance) values (?, ?, ?, ?, ?)", "M001", "张三", 2, 0, 0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
+        PubForm = Nothing
+    End Sub
+
+    Private Sub Order(ByVal id As String, ByVal good As String, ByVal state As String, Optional ByVal days As Integer = 0)
+        FIni_DB_Exece("insert into OrderGoods (OrderGoodsID, memberID, memberName, Tel, Address, GoodID, GoodName, Describe, OrderPrice, OrderNumber, EmployeeName, OrderDate, EndDate, Remark, State) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)",
+                      id, "M001", "张三", "13800000000", "路1号", good, "衬衫", "||", 30, 2, "admin", Now.AddDays(days), Now.AddDays(days + 7), "", state)
+    End Sub
+
+    Private Function Open() As XSDH
+        Assert.Empty(Menu("销售定货"))
+        Return Opened(Of XSDH)()
+    End Function
+
+    Private Function State(ByVal id As String) As String
+        Return FIni_DB_Select("select State from OrderGoods where OrderGoodsID = ?", "T", id).Tables("T").Rows(0)(0).ToString
+    End Function
+
+    Private Shared Sub SelectRow(ByVal f As XSDH, ByVal i As Integer)
+        Dim g As DataGridView = CType(f.MySuperDataView1.Controls.Find("DataGridView1", True)(0), DataGridView)
+        g.CurrentCell = g.Rows(i).Cells(0)
+    End Sub
+
+    <Fact>
+    Public Sub O1_Opening_ListsPendingOrders()
+        Order("A01", "G001", "0")
+        Order("A02", "", "0")
+        Order("A03", "G001", "1")
+        Dim f As XSDH = Open()
+        Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+        Assert.Equal("G001", f.MySuperDataView1.setUnitValue_TextBox(1, 0))
+        Assert.Equal("等待", f.MySuperDataView1.setUnitValue_TextBox(11, 1))
+    End Sub
+
+End Class
