@@ -52,4 +52,40 @@ Public Class OrderTests
         Assert.Equal("等待", f.MySuperDataView1.setUnitValue_TextBox(11, 1))
     End Sub
 
+    Private Function NewOrder(ByVal f As XSDH) As String
+        Fire(f, "Button1_Click")
+        Assert.True(f.Panel4.Visible)
+        f.TextBox1.Text = "G001"
+        f.TextBox5.Text = "2"
+        f.TextBox9.Text = "M001"
+        f.TextBox6.Text = "50"
+        f.TextBox11.Text = "13800000000"
+        Return f.Label33.Text
+    End Function
+
+    <Fact>
+    Public Sub O2_TakeOrder_GoodsAndMember_SavedPending()
+        Dim f As XSDH = Open()
+        Dim id As String = NewOrder(f)
+        Assert.Equal(New String() {"100.00", "0.80", "160.00", "110.00", "张三", "红", "L"}, {f.Label13.Text, f.Label15.Text, f.Label17.Text, f.TextBox7.Text, f.TextBox10.Text, f.TextBox3.Text, f.TextBox4.Text})
+        Assert.Equal({"订单号" & id & "定货成功。"}, Fire(f, "Button15_Click"))
+        Assert.False(f.Panel4.Visible)
+        Dim r As DataRow = FIni_DB_Select("select GoodID, memberID, memberName, OrderNumber, OrderPrice, State from OrderGoods where OrderGoodsID = ?", "T", id).Tables("T").Rows(0)
+        Assert.Equal(New Object() {"G001", "M001", "张三", 2, 50D, "0"}, r.ItemArray)
+        Assert.Equal("G001", f.MySuperDataView1.setUnitValue_TextBox(1, 0))
+    End Sub
+
+    <Fact>
+    Public Sub O2_TakeOrder_NoCustomerName_EndNotAfterStart_Refused()
+        Dim f As XSDH = Open()
+        NewOrder(f)
+        f.CheckBox1.Checked = True
+        f.TextBox10.Text = ""
+        Assert.Equal({"定货时顾客姓名不能为空。"}, Fire(f, "Button15_Click"))
+        f.TextBox10.Text = "李四"
+        f.DateTimePicker2.Value = f.DateTimePicker1.Value
+        Assert.Equal({"有效时间不能早于或同于定货时间。"}, Fire(f, "Button15_Click"))
+        Assert.Equal(0, FIni_DB_Select("select * from OrderGoods", "T").Tables("T").Rows.Count)
+    End Sub
+
 End Class
