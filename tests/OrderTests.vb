@@ -88,4 +88,29 @@ Public Class OrderTests
         Assert.Equal(0, FIni_DB_Select("select * from OrderGoods", "T").Tables("T").Rows.Count)
     End Sub
 
+    Private Function Search(ByVal f As XSDH, ByVal index As Integer) As String()
+        f.ComboBox2.SelectedIndex = index
+        Assert.Empty(Fire(f, "Button5_Click"))
+        Return Enumerable.Range(0, f.MySuperDataView1.GetRowsNumber - 1).Select(Function(i) f.MySuperDataView1.setUnitValue_TextBox(4, i) & f.MySuperDataView1.setUnitValue_TextBox(11, i)).ToArray
+    End Function
+
+    <Fact>
+    Public Sub O3_Search_ByStateAndDates()
+        Order("A01", "G001", "0")
+        Order("A02", "G001", "0", -10)
+        Order("A03", "G001", "1")
+        Order("A04", "G001", "2")
+        FIni_DB_Exece("update OrderGoods set OrderNumber = ID")
+        Dim f As XSDH = Open()
+        f.DateTimePicker3.Value = Today.AddDays(-1)
+        f.DateTimePicker4.Value = Today
+        Assert.Equal({"1等待", "2等待"}, Search(f, 0))
+        Assert.Equal({"1等待"}, Search(f, 1))
+        Assert.Equal({"3销售"}, Search(f, 2))
+        Assert.False(f.Button2.Enabled OrElse f.Button3.Enabled)
+        Assert.Equal({"4退定"}, Search(f, 3))
+        f.DateTimePicker3.Value = Today.AddDays(1)
+        Assert.Equal({"查询结束日期必须大于开始日期,请重新选择查询日期。"}, Fire(f, "Button5_Click"))
+    End Sub
+
 End Class
