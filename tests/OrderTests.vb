@@ -113,4 +113,36 @@ Public Class OrderTests
         Assert.Equal({"查询结束日期必须大于开始日期,请重新选择查询日期。"}, Fire(f, "Button5_Click"))
     End Sub
 
+    <Fact>
+    Public Sub O4_CancelOrder()
+        Order("A01", "G001", "0")
+        Dim f As XSDH = Open()
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Assert.True(f.Panel5.Visible)
+        Assert.Equal({"A01", "M001", "路1号"}, {f.Label37.Text, f.Label78.Text, f.Label81.Text})
+        Assert.Equal({"订单号A01取消成功。"}, Fire(f, "Button8_Click"))
+        Assert.Equal("2", State("A01"))
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+    ' The grid rows and the order ID list stay paired when a row is cancelled or the grid is cleared for a new order.
+    <Fact>
+    Public Sub Cancel_AfterCancelOrNewOrder_TakesTheSelectedOrder()
+        Order("A01", "G001", "0")
+        Order("A02", "G001", "0")
+        Dim f As XSDH = Open()
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Fire(f, "Button8_Click")
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Assert.Equal("A02", f.Label37.Text)
+        Dim id As String = NewOrder(f)
+        Fire(f, "Button15_Click")
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Assert.Equal(id, f.Label37.Text)
+    End Sub
+
 End Class

@@ -447,6 +447,8 @@ Partial Public Class XSDH
 
         ' The grid and the entry fields are reset for each new order.
         MySuperDataView1.ClearMydataview()
+        OrderGoodsIDList.Clear()
+        MemberIDList.Clear()
         Call ClearOrderMiniForm()
         With Panel4
             .Top = (Me.Height - Panel4.Height) / 2

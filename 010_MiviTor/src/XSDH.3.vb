@@ -227,6 +227,8 @@ Partial Public Class XSDH
             ' The row removed is the current selection, not the row found by Label37. Both refer
             ' to the same order only while the selection has not moved since Button3 opened the
             ' panel.
+            Me.OrderGoodsIDList.RemoveAt(Me.MySuperDataView1.GetSelectRowNum)
+            Me.MemberIDList.RemoveAt(Me.MySuperDataView1.GetSelectRowNum)
             Me.MySuperDataView1.DeleteRows_X(Me.MySuperDataView1.GetSelectRowNum)
             Me.Panel5.Visible = False
             Call Module_Ini.myMsgBoxOK(nTop, nLeft, "订单号" & Me.Label37.Text.Trim & "取消成功。")
