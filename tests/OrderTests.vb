@@ -12,7 +12,7 @@ Public Class OrderTests
         FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?)", "G001", "衬衫", "T1", "上衣", 5, 1, 100)
         FIni_DB_Exece("insert into goodStock_T1 (GoodID, GoodName, BlockName, TypeName, ColorName, Size, OldPrice, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", "G001", "衬衫", "T1", "上衣", "红", "L", 100, 5, 1, 100)
         FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values (?, ?, ?, ?, ?)", "金卡", 0.8, 1, 0, "0")
-        FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, grade, balance) values (?, ?, ?, ?, ?)", "M001", "张三", 2, 0, 0)
+        FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Mobile, Address, grade, balance) values (?, ?, ?, ?, ?, ?, ?, ?)", "M001", "张三", 2, "男", "13800000000", "路1号", 0, 0)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -124,6 +124,44 @@ Public Class OrderTests
         Assert.Equal({"订单号A01取消成功。"}, Fire(f, "Button8_Click"))
         Assert.Equal("2", State("A01"))
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+    <Fact>
+    Public Sub O5_SellOrder_TillOpensWithOrderAndDeposit()
+        Order("A01", "G001", "0")
+        Dim f As XSDH = Open()
+        SelectRow(f, 0)
+        Fire(f, "Button2_Click")
+        Assert.True(f.Panel10.Visible)
+        Assert.Equal("80.00", f.TextBox15.Text)
+        Assert.Equal({"订单号A01转销售成功。"}, Fire(f, "Button12_Click"))
+        Assert.Equal("1", State("A01"))
+        Dim t As XSGL = Opened(Of XSGL)()
+        Assert.Same(Opened(Of Main)(), t.MdiParent)
+        Assert.Equal(30D, t.sPubOrderPrice)
+        Assert.Equal("M001", t.pubMemberID)
+        Assert.Equal({"G001", "2"}, {t.MySuperDataView1.setUnitValue_TextBox(1, 0), t.MySuperDataView1.setUnitValue_TextBox(9, 0)})
+        Assert.Empty(Fire(t, "Button9_Click"))
+        Assert.Equal({"30.00", "130.00"}, {t.Label76.Text, t.Label58.Text})
+    End Sub
+
+    <Fact>
+    Public Sub O5_SellOrder_UnknownGoods_BadPrice_NoCode()
+        Order("A01", "G999", "0")
+        Order("A02", "", "0")
+        Dim f As XSDH = Open()
+        SelectRow(f, 0)
+        Assert.Equal({"库存中还没有此商品记录，无法销售。您可先进货或作无码销售。"}, Fire(f, "Button2_Click"))
+        SelectRow(f, 1)
+        Fire(f, "Button2_Click")
+        Assert.True(f.Panel8.Visible)
+        f.TextBox8.Text = "5x"
+        Assert.Equal({"必须要正确输入商品单价，请重试。"}, Fire(f, "Button10_Click"))
+        Assert.Equal("0", State("A02"))
+        f.TextBox8.Text = "55"
+        Assert.Equal({"订单号A02转销售成功。"}, Fire(f, "Button10_Click"))
+        Dim t As XSGL = Opened(Of XSGL)()
+        Assert.Equal({"2", "55.00", "30"}, {t.MySuperDataView1.setUnitValue_TextBox(9, 0), t.MySuperDataView1.setUnitValue_TextBox(8, 0), t.sPubOrderPrice.ToString})
     End Sub
 
     ' The grid rows and the order ID list stay paired when a row is cancelled or the grid is cleared for a new order.
