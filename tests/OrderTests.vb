@@ -164,6 +164,20 @@ Public Class OrderTests
         Assert.Equal({"2", "55.00", "30"}, {t.MySuperDataView1.setUnitValue_TextBox(9, 0), t.MySuperDataView1.setUnitValue_TextBox(8, 0), t.sPubOrderPrice.ToString})
     End Sub
 
+    <Fact>
+    Public Sub O6_Export_WritesSheet()
+        Order("A01", "G001", "0")
+        Dim file As String = IO.Path.Combine(Application.StartupPath, "excel", "顾客定货明细.txt")
+        IO.File.Delete(file)
+        Dim f As XSDH = Open()
+        Assert.Empty(Fire(f, "Button13_Click"))
+        Dim lines() As String = IO.File.ReadAllLines(file)
+        Assert.StartsWith("顾客定货明细", lines(0))
+        Assert.Equal("序号", lines(1).Split(vbTab)(0))
+        Assert.Equal({"1", "G001", "衬衫", "||", "2", "30", "张三"}, lines(2).Split(vbTab).Take(7).ToArray)
+        Assert.Equal("等待", lines(2).Split(vbTab)(11))
+    End Sub
+
     ' The grid rows and the order ID list stay paired when a row is cancelled or the grid is cleared for a new order.
     <Fact>
     Public Sub Cancel_AfterCancelOrNewOrder_TakesTheSelectedOrder()
