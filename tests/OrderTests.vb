@@ -138,6 +138,7 @@ Public Class OrderTests
         Assert.Equal("1", State("A01"))
         Dim t As XSGL = Opened(Of XSGL)()
         Assert.Same(Opened(Of Main)(), t.MdiParent)
+        Assert.Equal(14, CType(t.MySuperDataView1.Controls.Find("DataGridView1", True)(0), DataGridView).ColumnCount)
         Assert.Equal(30D, t.sPubOrderPrice)
         Assert.Equal("M001", t.pubMemberID)
         Assert.Equal({"G001", "2"}, {t.MySuperDataView1.setUnitValue_TextBox(1, 0), t.MySuperDataView1.setUnitValue_TextBox(9, 0)})

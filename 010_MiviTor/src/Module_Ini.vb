@@ -1209,6 +1209,7 @@ Module Module_Ini
             PubForm = Nothing
         End If
         Dim value As New XSGL
+        value.MdiParent = Main
         value.Visible = True
         If p = "" Then
             value.TextBox6.Text = n
