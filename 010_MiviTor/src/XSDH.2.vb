@@ -30,8 +30,8 @@ Partial Public Class XSDH
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
 
     Dim nTop, nLeft As Single
-    Dim OrderGoodsIDList As ArrayList
-    Dim MemberIDList As ArrayList
+    Dim OrderGoodsIDList As New ArrayList
+    Dim MemberIDList As New ArrayList
 
     ''' <summary>
     ''' Draws a border around Panel10 with four Fixed3D labels two pixels thick. They are sized from
@@ -447,6 +447,8 @@ Partial Public Class XSDH
 
         ' The grid and the entry fields are reset for each new order.
         MySuperDataView1.ClearMydataview()
+        OrderGoodsIDList.Clear()
+        MemberIDList.Clear()
         Call ClearOrderMiniForm()
         With Panel4
             .Top = (Me.Height - Panel4.Height) / 2
