@@ -1,0 +1,64 @@
+Imports Xunit
+Imports MiviTor
+
+' The till (销售管理, XSGL) opened from Main's menu: goods seeded in the program's own stock tables.
+Public Class TillTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestDb.Fresh()
+        Environment.CurrentDirectory = Application.StartupPath   ' the program is started from inside its folder
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>Puts a good into goodStock and its batch table goodStock_B1 (as JHGL does).</summary>
+    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100, Optional ByVal discount As Single = 1)
+        If Not FIni_IsExists("goodStock_B1") Then FIni_CreatTable_PICI("B1")
+        Assert.True(FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice, Supplier, Remark) values (?,?,?,?,?,?,?,?,?)",
+                                  id, "衬衫", "B1", "上衣", stock, discount, price * CDec(discount), "供应商", ""))
+        Assert.True(FIni_DB_Exece("insert into goodStock_B1 (GoodID, GoodName, BlockName, TypeName, ColorName, ColorEName, [Size], OldPrice, InNumber, Unit, StockPrice, Supplier, Season, Discount, SellPrice, InDateTime, EmployeeName, Remark, IsPrint) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
+                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", discount, price * CDec(discount), Now, "admin", "", "0"))
+    End Sub
+
+    Private Function Till() As XSGL
+        Ui.Menu("销售管理")
+        Return Application.OpenForms.OfType(Of XSGL).Last
+    End Function
+
+    Private Function Scan(ByVal f As XSGL, ByVal code As String) As String()
+        f.TextBox2.Text = code
+        Return Fire(f, "TextBox2_KeyPress", e:=New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Function
+
+    Private Function Cell(ByVal f As XSGL, ByVal x As Integer, ByVal y As Integer) As String
+        Return f.MySuperDataView1.setUnitValue_TextBox(x, y)
+    End Function
+
+    <Fact>
+    Public Sub S1_ScanCode_AddsLine_RepeatAddsOne_ZeroStockAndBadCodes()
+        Good("G1", 5)
+        Good("G0", 0)
+        Dim f As XSGL = Till()
+        Assert.Empty(Scan(f, "G1"))
+        Assert.Equal("G1", Cell(f, 1, 0))
+        Assert.Equal("100.00", Cell(f, 8, 0))
+        Scan(f, "G1")
+        Assert.Equal("2", Cell(f, 9, 0))
+        Assert.Equal("200.00", f.Label9.Text)
+        Ini_StockIsZero_Flg = False
+        Assert.Contains("商品[G0]库存为空，请尽快补货。", Scan(f, "G0"))
+        Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
+        Ini_StockIsZero_Flg = True
+        Scan(f, "G0")
+        Assert.Equal("G0", Cell(f, 1, 1))
+        Scan(f, New String("G"c, 26))
+        Scan(f, "G'1")
+        Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+End Class
