@@ -61,4 +61,35 @@ Public Class TillTests
         Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
     End Sub
 
+    Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer)
+        Dim g As DataGridView = f.MySuperDataView1.Controls.OfType(Of DataGridView).First
+        g.CurrentCell = g.Rows(y).Cells(1)
+    End Sub
+
+    <Fact>
+    Public Sub S2_Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
+        Good("G1", 5, 200)
+        Good("G2", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Scan(f, "G2")
+        SelectRow(f, 0)
+        Scan(f, "S150")
+        Assert.Equal({"0.75", "150", "150.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Scan(f, "N3")
+        Assert.Equal({"3", "450.00"}, {Cell(f, 9, 0), Cell(f, 11, 0)})
+        Scan(f, "Z0.5")
+        Assert.Equal({"0.50", "100.00", "300.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Scan(f, "H280")
+        Assert.Equal("280.00", Cell(f, 11, 0))
+        Scan(f, "Z2")
+        Assert.Equal("0.50", Cell(f, 7, 0))
+        Scan(f, "T0.8")
+        Assert.Equal({"0.80", "160.00", "480.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal({"0.80", "80.00", "80.00"}, {Cell(f, 7, 1), Cell(f, 8, 1), Cell(f, 11, 1)})
+        Scan(f, "T1.5")
+        Assert.Equal("0.80", Cell(f, 7, 1))
+        Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
 End Class

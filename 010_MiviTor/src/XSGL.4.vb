@@ -668,8 +668,8 @@ Partial Public Class XSGL
                 str3 = YuanJia.ToString("F2")
                 SetViewSelectData(11, myRows, str3)
                 ret = True
-            ' T writes the discount to column 7 of every filled row. Values above 1 are rejected,
-            ' and columns 8 and 11 are not recalculated here.
+            ' T writes the discount to column 7 of every filled row and reprices columns 8 and 11
+            ' from it, as Z does for one row. Values above 1 are rejected.
             Case "T" '整单打折
                 zeZhe = CDec(str2)
 
@@ -685,6 +685,9 @@ Partial Public Class XSGL
                     myRows = GetViewRowsNum() - 2
                     For i = 0 To myRows
                         SetViewSelectData(7, i, str3)
+                        YouHuijia = CDec(GetViewSelectData(6, i)) * zeZhe
+                        SetViewSelectData(8, i, YouHuijia.ToString("F2"))
+                        SetViewSelectData(11, i, (YouHuijia * CInt(GetViewSelectData(9, i))).ToString("F2"))
                     Next
 
                     ret = True
