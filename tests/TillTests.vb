@@ -92,4 +92,32 @@ Public Class TillTests
         Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
     End Sub
 
+    <Fact>
+    Public Sub S3_EditLine_ByButtonF2DoubleClick_SavesQuantityAndDiscount_BadQuantityRefused()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        SelectRow(f, 0)
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F2))
+        Assert.True(f.Panel7.Visible)
+        f.Panel7.Visible = False
+        Fire(f, "MySuperDataView1_DoubleClick")
+        Assert.True(f.Panel7.Visible)
+        f.Panel7.Visible = False
+        Fire(f, "Button1_Click_1")
+        Assert.True(f.Panel7.Visible)
+        Assert.Equal("1", f.TextBox3.Text)
+        For Each bad As String In {"0", "1.5", "x"}
+            f.TextBox3.Text = bad
+            Assert.Equal({"数量输入错误，输入必须是大于0的整数。"}, Fire(f, "Button11_Click"))
+        Next
+        Assert.Equal("1", Cell(f, 9, 0))
+        f.TextBox3.Text = "3"
+        f.TextBox4.Text = "0.5"
+        Assert.Single(Fire(f, "Button11_Click"), Function(m) m.EndsWith("商品销售信息修改成功。"))
+        Assert.Equal({"3", "0.5", "50.00", "150.00"}, {Cell(f, 9, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("150.00", f.Label9.Text)
+        Assert.False(f.Panel7.Visible)
+    End Sub
+
 End Class

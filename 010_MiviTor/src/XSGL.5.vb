@@ -331,7 +331,7 @@ Partial Public Class XSGL
         s = TextBox3.Text.Trim()
         s0 = CSng(s)
         m = InStr(s, ".")
-        If s0 < 1 Then
+        If s0 < 1 Or m <> 0 Then
             myMsgBoxInfo(nTop, nLeft, "数量输入错误，输入必须是大于0的整数。")
             TextBox3.Text = ""
             Return
