@@ -120,4 +120,46 @@ Public Class TillTests
         Assert.False(f.Panel7.Visible)
     End Sub
 
+    <Fact>
+    Public Sub S4_DeleteLine_ClearSale_ByButtonsAndKeys()
+        Good("G1", 5)
+        Good("G2", 5)
+        Dim f As XSGL = Till()
+        For Each code As String In {"G1", "G2", "G1"}
+            Scan(f, code)
+        Next
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Assert.Equal({"1", "G2"}, {Cell(f, 0, 0), Cell(f, 1, 0)})
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F3))
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G1")
+        Scan(f, "G2")
+        Fire(f, "Button4_Click")
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G1")
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F4))
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G2")
+        Assert.Equal("G2", Cell(f, 1, 0))
+    End Sub
+
+    <Fact>
+    Public Sub S5_NoBarcodeItem_ByButtonAndF6_AddsLine_BadQuantityRefused()
+        Dim f As XSGL = Till()
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F6))
+        Assert.True(f.Panel9.Visible)
+        f.Panel9.Visible = False
+        Fire(f, "Button2_Click")
+        Assert.True(f.Panel9.Visible)
+        f.TextBox6.Text = "2.5"
+        Assert.Single(Fire(f, "Button13_Click"), Function(m) m.EndsWith("销售数量必须是正整数，请重试。"))
+        f.TextBox6.Text = "2"
+        f.TextBox7.Text = "30"
+        Assert.Empty(Fire(f, "Button13_Click"))
+        Assert.Equal({"无码商品", "30.00", "2", "60.00"}, {Cell(f, 1, 0), Cell(f, 8, 0), Cell(f, 9, 0), Cell(f, 11, 0)})
+        Assert.Equal("60.00", f.Label9.Text)
+        Assert.False(f.Panel9.Visible)
+    End Sub
+
 End Class
