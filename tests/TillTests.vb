@@ -162,4 +162,28 @@ Public Class TillTests
         Assert.False(f.Panel9.Visible)
     End Sub
 
+    <Fact>
+    Public Sub S6_GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
+        Good("G1", 5, 100)
+        Good("G2", 5, 80)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Scan(f, "G2")
+        SelectRow(f, 0)
+        Fire(f, "Button7_Click")
+        Assert.Equal({"赠品", "0.00", "0.00"}, {Cell(f, 12, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("80.00", f.Label9.Text)
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F9))
+        Assert.Equal("赠品", Cell(f, 12, 0))
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F8))
+        Assert.Equal({"", "1.00", "100.00", "100.00"}, {Cell(f, 12, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("180.00", f.Label9.Text)
+        Fire(f, "Button8_Click")
+        Assert.Equal("特价", Cell(f, 12, 0))
+        Fire(f, "Button7_Click")
+        Assert.Equal({"特价", "100.00"}, {Cell(f, 12, 0), Cell(f, 11, 0)})
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F9))
+        Assert.Equal("", Cell(f, 12, 0))
+    End Sub
+
 End Class
