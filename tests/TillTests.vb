@@ -61,6 +61,16 @@ Public Class TillTests
         Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
     End Sub
 
+    ''' <summary>Member M001 张三 of level 金卡 (discount 0.8, 10 yuan a point, 100 points a yuan).</summary>
+    Private Sub Member(Optional ByVal grade As Integer = 500, Optional ByVal balance As Decimal = 50)
+        Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values (?,?,?,?,?)", "金卡", 0.8, 10, 100, "1"))
+        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Address, grade, balance) values (?,?,?,?,?,?,?)", "M001", "张三", 2, "男", "北京", grade, balance))
+    End Sub
+
+    Private Function Scalar(ByVal sql As String, ByVal ParamArray v() As Object) As Object
+        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows(0)(0)
+    End Function
+
     Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer)
         Dim g As DataGridView = f.MySuperDataView1.Controls.OfType(Of DataGridView).First
         g.CurrentCell = g.Rows(y).Cells(1)
@@ -184,6 +194,22 @@ Public Class TillTests
         Assert.Equal({"特价", "100.00"}, {Cell(f, 12, 0), Cell(f, 11, 0)})
         Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F9))
         Assert.Equal("", Cell(f, 12, 0))
+    End Sub
+
+    <Fact>
+    Public Sub S7_MemberCard_ShowsMember_AppliesLevelDiscount()
+        Good("G1", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        f.TextBox1.Text = "M001"
+        Assert.Equal({"张三", "金卡"}, {f.Label15.Text, f.Label19.Text})
+        Assert.True(f.Label14.Visible)
+        Scan(f, "G1")
+        Assert.Equal({"0.80", "80.00"}, {Cell(f, 7, 0), Cell(f, 8, 0)})
+        f.TextBox1.Text = "M009"
+        Assert.False(f.Label14.Visible)
+        Scan(f, "G1")
+        Assert.Equal("2", Cell(f, 9, 0))
     End Sub
 
 End Class
