@@ -212,4 +212,37 @@ Public Class TillTests
         Assert.Equal("2", Cell(f, 9, 0))
     End Sub
 
+    Private Function Pay(ByVal f As XSGL, ByVal amount As String) As String()
+        f.TextBox8.Text = amount
+        Return Fire(f, "TextBox8_KeyPress", e:=New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Function
+
+    Private ReadOnly Sell As String = "sell_" & Now.ToString("yyyyMM")
+
+    <Fact>
+    Public Sub S9_CashSale_WritesSaleStockMoneyBox_ShortCashAndEmptySaleRefused()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Assert.Equal({"您还没有添加销售商品。有销售记录才能进入结算功能。"}, Fire(f, "Button9_Click"))
+        Scan(f, "G1")
+        Scan(f, "G1")
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F5))
+        Assert.True(f.Panel13.Visible)
+        Assert.Equal({"200.00", "200.00"}, {f.Label58.Text, f.TextBox8.Text})
+        Assert.Equal({"收款输入金额为￥150元 小于应收金额￥200.00元，请重试。"}, Pay(f, "150"))
+        f.TextBox8.Text = "250"
+        Assert.Equal("50.00", f.Label62.Text)
+        Fire(f, "PictureBox16_Click")
+        Assert.Equal({"200.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
+        Dim seen As String() = Pay(f, "200.00")
+        Console.WriteLine("S9 cash: " & String.Join(" | ", seen))
+        Assert.Contains("销售流水号000001销售完成。", seen)
+        Assert.False(f.Panel13.Visible)
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Dim row As DataRow = FIni_DB_Select("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell, "T").Tables("T").Rows(0)
+        Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal(3, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(200D, CDec(Scalar("select Money from MoneyBox")))
+    End Sub
+
 End Class

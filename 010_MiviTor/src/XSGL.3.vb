@@ -27,8 +27,8 @@ Partial Public Class XSGL
     Private myLeft As Integer
     Private myWidth As Integer
     Private myHeight As Integer
-    Public pubMemberID As String
-    Public pubMemName As String
+    Public pubMemberID As String = ""
+    Public pubMemName As String = ""
     Public pubMemType As String
     Public pubMemDiscount As Single
 
