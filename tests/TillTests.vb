@@ -245,4 +245,91 @@ Public Class TillTests
         Assert.Equal(200D, CDec(Scalar("select Money from MoneyBox")))
     End Sub
 
+    ''' <summary>Opens the till, puts member M001 and one G1 (80.00 after the member discount) on the sale and opens checkout.</summary>
+    Private Function MemberCheckout() As XSGL
+        Good("G1", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        f.TextBox1.Text = "M001"
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        Assert.Equal({"80.00", "8", "500"}, {f.Label58.Text, f.Label70.Text, f.Label72.Text})
+        Return f
+    End Function
+
+    Private Function PayType(ByVal f As XSGL, ByVal i As Integer) As String()
+        Return Msgs(Sub() f.ComboBox1.SelectedIndex = i)
+    End Function
+
+    <Fact>
+    Public Sub S9_MemberCardPayment_TakesBalance_AddsPoints()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 2)
+        Assert.True(f.Panel15.Visible)
+        Assert.Equal({"50.00", "50.00"}, {f.Label82.Text, f.TextBox10.Text})
+        Fire(f, "Button16_Click")
+        Assert.Equal({"30.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "30.00"))
+        Assert.Equal(0D, CDec(Scalar("select balance from member_Info")))
+        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Dim row As DataRow = FIni_DB_Select("select CashType, MemberID, memberName, MemberPoint, ALLSellPrice from " & Sell, "T").Tables("T").Rows(0)
+        Assert.Equal({"会员卡支付", "M001", "张三", "8", "80"}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal("", f.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub S9_PointsPayment_SpendsPoints_CashRest_NoNewPoints()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 3)
+        Assert.True(f.Panel17.Visible)
+        f.TextBox9.Text = "300"
+        Assert.Equal({"3", "200"}, {f.Label81.Text, f.Label94.Text})
+        Fire(f, "Button18_Click")
+        Assert.Equal("77.00", f.TextBox8.Text)
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "77.00"))
+        Assert.Equal(200, CInt(Scalar("select grade from member_Info")))
+        Assert.Equal(0, CInt(Scalar("select MemberPoint from " & Sell)))
+        Assert.Equal(77D, CDec(Scalar("select Money from MoneyBox")))
+    End Sub
+
+    <Fact>
+    Public Sub S9_VoucherPayment_InactiveRefused_ActiveUsedUp()
+        Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C1", 30, Now.AddYears(1), 1))
+        Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C2", 30, Now.AddYears(1), 0))
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 4)
+        Assert.True(f.Panel19.Visible)
+        f.TextBox11.Text = "C2"
+        Assert.Equal({"代金券ID[C2]已经[注销]不能使用，请更换代金券。"}, Fire(f, "Button20_Click"))
+        f.TextBox11.Text = "C1"
+        Assert.Empty(Fire(f, "Button20_Click"))
+        Assert.Equal("50.00", f.TextBox8.Text)
+        Assert.Contains("销售流水号000001销售完成。", Fire(f, "PictureBox15_Click"))
+        Assert.Equal(0, CInt(Scalar("select OFlg from Coupon where CouponID = ?", "C1")))
+        Assert.False(IsDBNull(Scalar("select UseTime from Coupon where CouponID = ?", "C1")))
+        Assert.Equal({"代金券支付", "50"}, {CStr(Scalar("select CashType from " & Sell)).Trim, CStr(Scalar("select Money from MoneyBox"))})
+    End Sub
+
+    <Fact>
+    Public Sub S9_BankCard_Sells_PaymentRights26To29AndReturnRight25Refused()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 1)
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "0.00"))
+        Assert.Equal("银行卡支付", CStr(Scalar("select CashType from " & Sell)).Trim)
+        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        Me.Dispose()
+        Assert.True(FIni_DB_Exece("update employee set popedom = ?", New String("1"c, 25) & "00000" & "11"))
+        f = Till()
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        f.TextBox1.Text = "M001"
+        Assert.Equal({"您暂未开通 银行卡支付 功能权限。"}, PayType(f, 1))
+        Assert.Equal({"您暂未开通 会员卡支付 功能权限。"}, PayType(f, 2))
+        Assert.Equal({"您暂未开通 积分支付 功能权限。"}, PayType(f, 3))
+        Assert.Equal({"您暂未开通 代金券支付 功能权限。"}, PayType(f, 4))
+        Assert.Equal(0, f.ComboBox1.SelectedIndex)
+        Assert.Equal({"您没有销售退货权限，如需要此权限请联系超级管理员开通。"}, Fire(f, "Button6_Click"))
+    End Sub
+
 End Class
