@@ -332,4 +332,17 @@ Public Class TillTests
         Assert.Equal({"您没有销售退货权限，如需要此权限请联系超级管理员开通。"}, Fire(f, "Button6_Click"))
     End Sub
 
+    <Fact>
+    Public Sub S10_Overpayment_IntoMemberAccount_NothingOverRefused()
+        Dim f As XSGL = MemberCheckout()
+        f.TextBox8.Text = "80"
+        Assert.Equal({"没有多余金额可充入会员账户。"}, Fire(f, "PictureBox19_Click"))
+        f.TextBox8.Text = "100"
+        Assert.Empty(Fire(f, "PictureBox19_Click"))
+        Dim c As CHONGZHI = Opened(Of CHONGZHI)()
+        Assert.Equal("20.00", c.TextBox1.Text)
+        Assert.Equal({"会员【张三】账户充值20.00元成功。"}, Fire(c, "Button1_Click"))
+        Assert.Equal(70D, CDec(Scalar("select balance from member_Info")))
+    End Sub
+
 End Class
