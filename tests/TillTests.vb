@@ -345,4 +345,38 @@ Public Class TillTests
         Assert.Equal(70D, CDec(Scalar("select balance from member_Info")))
     End Sub
 
+    <Fact>
+    Public Sub S11_SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "100.00"))
+        Fire(f, "Button6_Click")
+        Dim r As XSGL_TGGL = Opened(Of XSGL_TGGL)()
+        Assert.NotNull(r)
+        r.Close()
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F7))
+        r = Opened(Of XSGL_TGGL)()
+        r.TextBox1.Text = "000001"
+        r.TextBox2.Text = "G1"
+        r.TextBox3.Text = "1"
+        r.TextBox4.Text = "尺码不合适"
+        Assert.Equal({"流水号000001商品G1退货1件完成，退款100.00元。"}, Fire(r, "Button1_Click"))
+        Assert.Equal(5, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(0D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal("尺码不合适", CStr(Scalar("select Reason from returnGoods_" & Now.ToString("yyyyMM"))).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub S12_Button5AndF10_ShowPanel11()
+        Dim f As XSGL = Till()
+        Fire(f, "Button5_Click")
+        Assert.True(f.Panel11.Visible)
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F10))
+        Assert.False(f.Panel11.Visible)
+        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F10))
+        Assert.True(f.Panel11.Visible)
+    End Sub
+
 End Class
