@@ -379,4 +379,33 @@ Public Class TillTests
         Assert.True(f.Panel11.Visible)
     End Sub
 
+    <Fact>
+    Public Sub S8_ThreeSalesSideBySide_KeepLinesAndMembers_SecondSells()
+        Good("G1", 5, 100)
+        Good("G2", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Fire(f, "PictureBox9_Click")
+        Assert.False(f.MySuperDataView1.Visible)
+        Assert.Equal("0.00", f.Label9.Text)
+        f.TextBox1.Text = "M001"
+        Scan(f, "G2")
+        Assert.Equal("80.00", f.Label9.Text)
+        Fire(f, "PictureBox10_Click")
+        Assert.Equal({"0.00", ""}, {f.Label9.Text, f.TextBox1.Text})
+        Fire(f, "PictureBox4_Click")
+        Assert.True(f.MySuperDataView1.Visible)
+        Assert.Equal({"100.00", "G1", ""}, {f.Label9.Text, Cell(f, 1, 0), f.TextBox1.Text})
+        Fire(f, "PictureBox9_Click")
+        Assert.Equal({"80.00", "M001"}, {f.Label9.Text, f.TextBox1.Text})
+        Fire(f, "Button9_Click")
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "80.00"))
+        Dim row As DataRow = FIni_DB_Select("select GoodID, ALLSellPrice, MemberID, MemberPoint from " & Sell, "T").Tables("T").Rows(0)
+        Assert.Equal({"G2", "80", "M001", "8"}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Fire(f, "PictureBox4_Click")
+        Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
 End Class

@@ -162,6 +162,7 @@ Partial Public Class XSGL
                 Continue For
             End Try
         Next
+        Call AddMemberGrade(nThisJF)   '修改个人积分
 
         ' The cash box is booked and the grid cleared only when every row went through. Otherwise
         ' the grid keeps all rows, including those already written and taken from stock.
@@ -321,6 +322,7 @@ Partial Public Class XSGL
                 Continue For
             End Try
         Next
+        Call AddMemberGrade(nThisJF)   '修改个人积分
 
         ' Booking and clearing happen only when no row failed its insert or stock lookup.
         If nTemFlg = True And (String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0) Then   ''改进为可循环体，一条记录出错，不影响其他记录的销售。
