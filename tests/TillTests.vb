@@ -76,14 +76,24 @@ Public Class TillTests
         g.CurrentCell = g.Rows(y).Cells(1)
     End Sub
 
-    <Fact>
-    Public Sub S2_Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
-        Good("G1", 5, 200)
-        Good("G2", 5, 100)
+    Private Function Key(ByVal f As XSGL, ByVal k As Keys) As String()
+        Return Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(k))
+    End Function
+
+    ''' <summary>Opens the till with G1 and G2 on the sale and the first line selected.</summary>
+    Private Function TwoLines(ByVal price1 As Decimal, ByVal price2 As Decimal) As XSGL
+        Good("G1", 5, price1)
+        Good("G2", 5, price2)
         Dim f As XSGL = Till()
         Scan(f, "G1")
         Scan(f, "G2")
         SelectRow(f, 0)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub S2_Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
+        Dim f As XSGL = TwoLines(200, 100)
         Scan(f, "S150")
         Assert.Equal({"0.75", "150", "150.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
         Scan(f, "N3")
@@ -108,7 +118,7 @@ Public Class TillTests
         Dim f As XSGL = Till()
         Scan(f, "G1")
         SelectRow(f, 0)
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F2))
+        Key(f, Keys.F2)
         Assert.True(f.Panel7.Visible)
         f.Panel7.Visible = False
         Fire(f, "MySuperDataView1_DoubleClick")
@@ -141,14 +151,14 @@ Public Class TillTests
         SelectRow(f, 0)
         Fire(f, "Button3_Click")
         Assert.Equal({"1", "G2"}, {Cell(f, 0, 0), Cell(f, 1, 0)})
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F3))
+        Key(f, Keys.F3)
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
         Scan(f, "G1")
         Scan(f, "G2")
         Fire(f, "Button4_Click")
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
         Scan(f, "G1")
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F4))
+        Key(f, Keys.F4)
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
         Scan(f, "G2")
         Assert.Equal("G2", Cell(f, 1, 0))
@@ -157,7 +167,7 @@ Public Class TillTests
     <Fact>
     Public Sub S5_NoBarcodeItem_ByButtonAndF6_AddsLine_BadQuantityRefused()
         Dim f As XSGL = Till()
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F6))
+        Key(f, Keys.F6)
         Assert.True(f.Panel9.Visible)
         f.Panel9.Visible = False
         Fire(f, "Button2_Click")
@@ -174,25 +184,20 @@ Public Class TillTests
 
     <Fact>
     Public Sub S6_GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
-        Good("G1", 5, 100)
-        Good("G2", 5, 80)
-        Dim f As XSGL = Till()
-        Scan(f, "G1")
-        Scan(f, "G2")
-        SelectRow(f, 0)
+        Dim f As XSGL = TwoLines(100, 80)
         Fire(f, "Button7_Click")
         Assert.Equal({"赠品", "0.00", "0.00"}, {Cell(f, 12, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
         Assert.Equal("80.00", f.Label9.Text)
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F9))
+        Key(f, Keys.F9)
         Assert.Equal("赠品", Cell(f, 12, 0))
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F8))
+        Key(f, Keys.F8)
         Assert.Equal({"", "1.00", "100.00", "100.00"}, {Cell(f, 12, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
         Assert.Equal("180.00", f.Label9.Text)
         Fire(f, "Button8_Click")
         Assert.Equal("特价", Cell(f, 12, 0))
         Fire(f, "Button7_Click")
         Assert.Equal({"特价", "100.00"}, {Cell(f, 12, 0), Cell(f, 11, 0)})
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F9))
+        Key(f, Keys.F9)
         Assert.Equal("", Cell(f, 12, 0))
     End Sub
 
@@ -226,7 +231,7 @@ Public Class TillTests
         Assert.Equal({"您还没有添加销售商品。有销售记录才能进入结算功能。"}, Fire(f, "Button9_Click"))
         Scan(f, "G1")
         Scan(f, "G1")
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F5))
+        Key(f, Keys.F5)
         Assert.True(f.Panel13.Visible)
         Assert.Equal({"200.00", "200.00"}, {f.Label58.Text, f.TextBox8.Text})
         Assert.Equal({"收款输入金额为￥150元 小于应收金额￥200.00元，请重试。"}, Pay(f, "150"))
@@ -356,7 +361,7 @@ Public Class TillTests
         Dim r As XSGL_TGGL = Opened(Of XSGL_TGGL)()
         Assert.NotNull(r)
         r.Close()
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F7))
+        Key(f, Keys.F7)
         r = Opened(Of XSGL_TGGL)()
         r.TextBox1.Text = "000001"
         r.TextBox2.Text = "G1"
@@ -373,9 +378,9 @@ Public Class TillTests
         Dim f As XSGL = Till()
         Fire(f, "Button5_Click")
         Assert.True(f.Panel11.Visible)
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F10))
+        Key(f, Keys.F10)
         Assert.False(f.Panel11.Visible)
-        Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(Keys.F10))
+        Key(f, Keys.F10)
         Assert.True(f.Panel11.Visible)
     End Sub
 
