@@ -353,10 +353,10 @@ Partial Public Class XSGL
                     Continue For
                 End Try
                 ' The totals only grow after a successful insert. allListMoney adds the original
-                ' unit price once per row, without multiplying by quantity.
+                ' unit price times the quantity of each row.
                 nSellNumAll += OutNumber  '全部商品合计
                 allSell += ALLSellPrice   '全部商品打过折的总价
-                allListMoney += OlddPrice  '全部商品定价价格.
+                allListMoney += OlddPrice * OutNumber  '全部商品定价价格.
 #End Region
 
 #Region "5. 更新库存表库存数，减去已经卖掉的"  '这个语句必须用 -= 或 += OR=

@@ -149,7 +149,7 @@ Partial Public Class XSGL
                 ' sets nTemFlg to False and skips both.
                 nAllSellNum = nAllSellNum + nSellNum
                 TemP2 = TemP2 + sSellPrice
-                sPayMoney = sPayMoney + SellPrice
+                sPayMoney = sPayMoney + SellPrice * nSellNum
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
                 FIni_DB_Exece(sss)
 
@@ -312,7 +312,7 @@ Partial Public Class XSGL
                 End Try
                 nAllSellNum = nAllSellNum + nSellNum
                 TemP2 = TemP2 + sSellPrice
-                sPayMoney = sPayMoney + SellPrice
+                sPayMoney = sPayMoney + SellPrice * nSellNum
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
                 FIni_DB_Exece(sss)
 
