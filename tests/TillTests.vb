@@ -5,12 +5,20 @@ Imports MiviTor
 Public Class TillTests
     Implements IDisposable
 
+    Private ReadOnly cwd As String = Environment.CurrentDirectory, zeroSell As Boolean = Ini_StockIsZero_Flg
+
     Public Sub New()
         TestDb.Fresh()
         Environment.CurrentDirectory = Application.StartupPath   ' the program is started from inside its folder
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+        Environment.CurrentDirectory = cwd
+        Ini_StockIsZero_Flg = zeroSell
+    End Sub
+
+    Private Sub CloseAll()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Dispose()
         Next
@@ -323,7 +331,7 @@ Public Class TillTests
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "0.00"))
         Assert.Equal("银行卡支付", CStr(Scalar("select CashType from " & Sell)).Trim)
         Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
-        Me.Dispose()
+        CloseAll()
         Assert.True(FIni_DB_Exece("update employee set popedom = ?", New String("1"c, 25) & "00000" & "11"))
         f = Till()
         Scan(f, "G1")
