@@ -191,6 +191,18 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub S5_NoBarcodeCancelled_NextScannedGoodKeepsItsPrice()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Fire(f, "Button2_Click")
+        Fire(f, "Button12_Click")
+        Fire(f, "Button2_Click")
+        Fire(f, "PictureBox12_Click")
+        Scan(f, "G1")
+        Assert.Equal({"1", "100.00"}, {Cell(f, 9, 0), Cell(f, 8, 0)})
+    End Sub
+
+    <Fact>
     Public Sub S6_GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
         Dim f As XSGL = TwoLines(100, 80)
         Fire(f, "Button7_Click")

@@ -399,10 +399,14 @@ Partial Public Class XSGL
 
     Private Sub PictureBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.Click
         Panel9.Visible = False
+        TextBox6.Text = ""
+        TextBox7.Text = ""
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Panel9.Visible = False
+        TextBox6.Text = ""
+        TextBox7.Text = ""
     End Sub
     Private Sub NoCodeInsertToViewOne()
         ' The index is read before addNewRow. The row filled in is therefore the one that was last
