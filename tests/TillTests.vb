@@ -25,12 +25,12 @@ Public Class TillTests
     End Sub
 
     ''' <summary>Puts a good into goodStock and its batch table goodStock_B1 (as JHGL does).</summary>
-    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100, Optional ByVal discount As Single = 1)
+    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100)
         If Not FIni_IsExists("goodStock_B1") Then FIni_CreatTable_PICI("B1")
         Assert.True(FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice, Supplier, Remark) values (?,?,?,?,?,?,?,?,?)",
-                                  id, "衬衫", "B1", "上衣", stock, discount, price * CDec(discount), "供应商", ""))
+                                  id, "衬衫", "B1", "上衣", stock, 1, price, "供应商", ""))
         Assert.True(FIni_DB_Exece("insert into goodStock_B1 (GoodID, GoodName, BlockName, TypeName, ColorName, ColorEName, [Size], OldPrice, InNumber, Unit, StockPrice, Supplier, Season, Discount, SellPrice, InDateTime, EmployeeName, Remark, IsPrint) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
-                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", discount, price * CDec(discount), Now, "admin", "", "0"))
+                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", 1, price, Now, "admin", "", "0"))
     End Sub
 
     Private Function Till() As XSGL
@@ -51,6 +51,8 @@ Public Class TillTests
     Public Sub S1_ScanCode_AddsLine_RepeatAddsOne_ZeroStockAndBadCodes()
         Good("G1", 5)
         Good("G0", 0)
+        Good(New String("G"c, 26), 5)
+        Good("G'1", 5)
         Dim f As XSGL = Till()
         Assert.Empty(Scan(f, "G1"))
         Assert.Equal("G1", Cell(f, 1, 0))
@@ -70,9 +72,9 @@ Public Class TillTests
     End Sub
 
     ''' <summary>Member M001 张三 of level 金卡 (discount 0.8, 10 yuan a point, 100 points a yuan).</summary>
-    Private Sub Member(Optional ByVal grade As Integer = 500, Optional ByVal balance As Decimal = 50)
+    Private Sub Member()
         Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values (?,?,?,?,?)", "金卡", 0.8, 10, 100, "1"))
-        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Address, grade, balance) values (?,?,?,?,?,?,?)", "M001", "张三", 2, "男", "北京", grade, balance))
+        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Address, grade, balance) values (?,?,?,?,?,?,?)", "M001", "张三", 2, "男", "北京", 500, 50))
     End Sub
 
     Private Function Scalar(ByVal sql As String, ByVal ParamArray v() As Object) As Object
@@ -259,9 +261,7 @@ Public Class TillTests
         Assert.Equal("50.00", f.Label62.Text)
         Fire(f, "PictureBox16_Click")
         Assert.Equal({"200.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
-        Dim seen As String() = Pay(f, "200.00")
-        Console.WriteLine("S9 cash: " & String.Join(" | ", seen))
-        Assert.Contains("销售流水号000001销售完成。", seen)
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "200.00"))
         Assert.False(f.Panel13.Visible)
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
         Dim row As DataRow = FIni_DB_Select("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell, "T").Tables("T").Rows(0)
