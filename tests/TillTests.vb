@@ -81,6 +81,11 @@ Public Class TillTests
         Return FIni_DB_Select(sql, "T", v).Tables("T").Rows(0)(0)
     End Function
 
+    ''' <summary>The first row of sql as trimmed texts.</summary>
+    Private Function Row(ByVal sql As String) As String()
+        Return FIni_DB_Select(sql, "T").Tables("T").Rows(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
+    End Function
+
     Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer)
         Dim g As DataGridView = f.MySuperDataView1.Controls.OfType(Of DataGridView).First
         g.CurrentCell = g.Rows(y).Cells(1)
@@ -264,8 +269,7 @@ Public Class TillTests
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "200.00"))
         Assert.False(f.Panel13.Visible)
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
-        Dim row As DataRow = FIni_DB_Select("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell, "T").Tables("T").Rows(0)
-        Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, Row("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell))
         Assert.Equal(3, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
         Assert.Equal(200D, CDec(Scalar("select Money from MoneyBox")))
     End Sub
@@ -297,8 +301,7 @@ Public Class TillTests
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "30.00"))
         Assert.Equal(0D, CDec(Scalar("select balance from member_Info")))
         Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
-        Dim row As DataRow = FIni_DB_Select("select CashType, MemberID, memberName, MemberPoint, ALLSellPrice from " & Sell, "T").Tables("T").Rows(0)
-        Assert.Equal({"会员卡支付", "M001", "张三", "8", "80"}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal({"会员卡支付", "M001", "张三", "8", "80"}, Row("select CashType, MemberID, memberName, MemberPoint, ALLSellPrice from " & Sell))
         Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
         Assert.Equal("", f.TextBox1.Text)
     End Sub
@@ -426,8 +429,7 @@ Public Class TillTests
         Assert.Equal({"80.00", "M001"}, {f.Label9.Text, f.TextBox1.Text})
         Fire(f, "Button9_Click")
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "80.00"))
-        Dim row As DataRow = FIni_DB_Select("select GoodID, ALLSellPrice, MemberID, MemberPoint from " & Sell, "T").Tables("T").Rows(0)
-        Assert.Equal({"G2", "80", "M001", "8"}, row.ItemArray.Select(Function(o) CStr(o).Trim).ToArray)
+        Assert.Equal({"G2", "80", "M001", "8"}, Row("select GoodID, ALLSellPrice, MemberID, MemberPoint from " & Sell))
         Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
         Fire(f, "PictureBox4_Click")
         Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
