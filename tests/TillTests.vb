@@ -86,8 +86,9 @@ Public Class TillTests
         Return FIni_DB_Select(sql, "T").Tables("T").Rows(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
     End Function
 
-    Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer)
-        Dim g As DataGridView = f.MySuperDataView1.Controls.OfType(Of DataGridView).First
+    ''' <summary>Selects line y of the grid of a sheet: MySuperDataView1 (the first), myDV2 or myDV3.</summary>
+    Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer, Optional ByVal sheet As String = "MySuperDataView1")
+        Dim g As DataGridView = CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control).Controls.OfType(Of DataGridView).First
         g.CurrentCell = g.Rows(y).Cells(1)
     End Sub
 
@@ -153,6 +154,18 @@ Public Class TillTests
         Assert.Equal({"3", "0.5", "50.00", "150.00"}, {Cell(f, 9, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
         Assert.Equal("150.00", f.Label9.Text)
         Assert.False(f.Panel7.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S3_DoubleClickOnSecondSheet_EditsItsLine()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Fire(f, "PictureBox9_Click")
+        Scan(f, "G1")
+        SelectRow(f, 0, "myDV2")
+        Fire(f, "MySuperDataView1_DoubleClick")
+        Assert.True(f.Panel7.Visible)
+        Assert.Equal("1", f.TextBox3.Text)
     End Sub
 
     <Fact>

@@ -467,9 +467,9 @@ Partial Public Class XSGL
 
     Private Sub MySuperDataView1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MySuperDataView1.DoubleClick, myDV2.DoubleClick, myDV3.DoubleClick
         ' Double-clicks do nothing with fewer than two rows or on the last row.
-        If MySuperDataView1.GetRowsNumber <= 1 Then Exit Sub
+        If GetViewRowsNum() <= 1 Then Exit Sub
 
-        If (MySuperDataView1.GetRowsNumber - 1) = MySuperDataView1.GetSelectRowNum Then
+        If (GetViewRowsNum() - 1) = GetSelectViewRow() Then
             Exit Sub
         End If
         Call UpdateViewSelectRows()
