@@ -331,7 +331,7 @@ Partial Public Class XSGL
         s = TextBox3.Text.Trim()
         s0 = CSng(s)
         m = InStr(s, ".")
-        If s0 < 1 Then
+        If s0 < 1 Or m <> 0 Then
             myMsgBoxInfo(nTop, nLeft, "数量输入错误，输入必须是大于0的整数。")
             TextBox3.Text = ""
             Return
@@ -399,10 +399,14 @@ Partial Public Class XSGL
 
     Private Sub PictureBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.Click
         Panel9.Visible = False
+        TextBox6.Text = ""
+        TextBox7.Text = ""
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Panel9.Visible = False
+        TextBox6.Text = ""
+        TextBox7.Text = ""
     End Sub
     Private Sub NoCodeInsertToViewOne()
         ' The index is read before addNewRow. The row filled in is therefore the one that was last

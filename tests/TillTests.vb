@@ -1,0 +1,451 @@
+Imports Xunit
+Imports MiviTor
+
+' The till (销售管理, XSGL) opened from Main's menu: goods seeded in the program's own stock tables.
+Public Class TillTests
+    Implements IDisposable
+
+    Private ReadOnly cwd As String = Environment.CurrentDirectory, zeroSell As Boolean = Ini_StockIsZero_Flg
+
+    Public Sub New()
+        TestDb.Fresh()
+        Environment.CurrentDirectory = Application.StartupPath   ' the program is started from inside its folder
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+        Environment.CurrentDirectory = cwd
+        Ini_StockIsZero_Flg = zeroSell
+    End Sub
+
+    Private Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>Puts a good into goodStock and its batch table goodStock_B1 (as JHGL does).</summary>
+    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100)
+        If Not FIni_IsExists("goodStock_B1") Then FIni_CreatTable_PICI("B1")
+        Assert.True(FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice, Supplier, Remark) values (?,?,?,?,?,?,?,?,?)",
+                                  id, "衬衫", "B1", "上衣", stock, 1, price, "供应商", ""))
+        Assert.True(FIni_DB_Exece("insert into goodStock_B1 (GoodID, GoodName, BlockName, TypeName, ColorName, ColorEName, [Size], OldPrice, InNumber, Unit, StockPrice, Supplier, Season, Discount, SellPrice, InDateTime, EmployeeName, Remark, IsPrint) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
+                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", 1, price, Now, "admin", "", "0"))
+    End Sub
+
+    Private Function Till() As XSGL
+        Ui.Menu("销售管理")
+        Return Application.OpenForms.OfType(Of XSGL).Last
+    End Function
+
+    Private Function Scan(ByVal f As XSGL, ByVal code As String) As String()
+        f.TextBox2.Text = code
+        Return Fire(f, "TextBox2_KeyPress", e:=New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Function
+
+    Private Function Cell(ByVal f As XSGL, ByVal x As Integer, ByVal y As Integer) As String
+        Return f.MySuperDataView1.setUnitValue_TextBox(x, y)
+    End Function
+
+    <Fact>
+    Public Sub S1_ScanCode_AddsLine_RepeatAddsOne_ZeroStockAndBadCodes()
+        Good("G1", 5)
+        Good("G0", 0)
+        Good(New String("G"c, 26), 5)
+        Good("G'1", 5)
+        Dim f As XSGL = Till()
+        Assert.Empty(Scan(f, "G1"))
+        Assert.Equal("G1", Cell(f, 1, 0))
+        Assert.Equal("100.00", Cell(f, 8, 0))
+        Scan(f, "G1")
+        Assert.Equal("2", Cell(f, 9, 0))
+        Assert.Equal("200.00", f.Label9.Text)
+        Ini_StockIsZero_Flg = False
+        Assert.Contains("商品[G0]库存为空，请尽快补货。", Scan(f, "G0"))
+        Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
+        Ini_StockIsZero_Flg = True
+        Scan(f, "G0")
+        Assert.Equal("G0", Cell(f, 1, 1))
+        Scan(f, New String("G"c, 26))
+        Scan(f, "G'1")
+        Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+    ''' <summary>Member M001 张三 of level 金卡 (discount 0.8, 10 yuan a point, 100 points a yuan).</summary>
+    Private Sub Member()
+        Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values (?,?,?,?,?)", "金卡", 0.8, 10, 100, "1"))
+        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Address, grade, balance) values (?,?,?,?,?,?,?)", "M001", "张三", 2, "男", "北京", 500, 50))
+    End Sub
+
+    Private Function Scalar(ByVal sql As String, ByVal ParamArray v() As Object) As Object
+        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows(0)(0)
+    End Function
+
+    ''' <summary>The first row of sql as trimmed texts.</summary>
+    Private Function Row(ByVal sql As String) As String()
+        Return FIni_DB_Select(sql, "T").Tables("T").Rows(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
+    End Function
+
+    ''' <summary>Selects line y of the grid of a sheet: MySuperDataView1 (the first), myDV2 or myDV3.</summary>
+    Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer, Optional ByVal sheet As String = "MySuperDataView1")
+        Dim g As DataGridView = CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control).Controls.OfType(Of DataGridView).First
+        g.CurrentCell = g.Rows(y).Cells(1)
+    End Sub
+
+    Private Function Key(ByVal f As XSGL, ByVal k As Keys) As String()
+        Return Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(k))
+    End Function
+
+    ''' <summary>Opens the till with G1 and G2 on the sale and the first line selected.</summary>
+    Private Function TwoLines(ByVal price1 As Decimal, ByVal price2 As Decimal) As XSGL
+        Good("G1", 5, price1)
+        Good("G2", 5, price2)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Scan(f, "G2")
+        SelectRow(f, 0)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub S2_Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
+        Dim f As XSGL = TwoLines(200, 100)
+        Scan(f, "S150")
+        Assert.Equal({"0.75", "150", "150.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Scan(f, "N3")
+        Assert.Equal({"3", "450.00"}, {Cell(f, 9, 0), Cell(f, 11, 0)})
+        Scan(f, "Z0.5")
+        Assert.Equal({"0.50", "100.00", "300.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Scan(f, "H280")
+        Assert.Equal("280.00", Cell(f, 11, 0))
+        Scan(f, "Z2")
+        Assert.Equal("0.50", Cell(f, 7, 0))
+        Scan(f, "T0.8")
+        Assert.Equal({"0.80", "160.00", "480.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal({"0.80", "80.00", "80.00"}, {Cell(f, 7, 1), Cell(f, 8, 1), Cell(f, 11, 1)})
+        Scan(f, "T1.5")
+        Assert.Equal("0.80", Cell(f, 7, 1))
+        Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+    <Fact>
+    Public Sub S3_EditLine_ByButtonF2DoubleClick_SavesQuantityAndDiscount_BadQuantityRefused()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        SelectRow(f, 0)
+        Key(f, Keys.F2)
+        Assert.True(f.Panel7.Visible)
+        f.Panel7.Visible = False
+        Fire(f, "MySuperDataView1_DoubleClick")
+        Assert.True(f.Panel7.Visible)
+        f.Panel7.Visible = False
+        Fire(f, "Button1_Click_1")
+        Assert.True(f.Panel7.Visible)
+        Assert.Equal("1", f.TextBox3.Text)
+        For Each bad As String In {"0", "1.5", "x"}
+            f.TextBox3.Text = bad
+            Assert.Equal({"数量输入错误，输入必须是大于0的整数。"}, Fire(f, "Button11_Click"))
+        Next
+        Assert.Equal("1", Cell(f, 9, 0))
+        f.TextBox3.Text = "3"
+        f.TextBox4.Text = "0.5"
+        Assert.Single(Fire(f, "Button11_Click"), Function(m) m.EndsWith("商品销售信息修改成功。"))
+        Assert.Equal({"3", "0.5", "50.00", "150.00"}, {Cell(f, 9, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("150.00", f.Label9.Text)
+        Assert.False(f.Panel7.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S3_DoubleClickOnSecondSheet_EditsItsLine()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Fire(f, "PictureBox9_Click")
+        Scan(f, "G1")
+        SelectRow(f, 0, "myDV2")
+        Fire(f, "MySuperDataView1_DoubleClick")
+        Assert.True(f.Panel7.Visible)
+        Assert.Equal("1", f.TextBox3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub S4_DeleteLine_ClearSale_ByButtonsAndKeys()
+        Good("G1", 5)
+        Good("G2", 5)
+        Dim f As XSGL = Till()
+        For Each code As String In {"G1", "G2", "G1"}
+            Scan(f, code)
+        Next
+        SelectRow(f, 0)
+        Fire(f, "Button3_Click")
+        Assert.Equal({"1", "G2"}, {Cell(f, 0, 0), Cell(f, 1, 0)})
+        Key(f, Keys.F3)
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G1")
+        Scan(f, "G2")
+        Fire(f, "Button4_Click")
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G1")
+        Key(f, Keys.F4)
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Scan(f, "G2")
+        Assert.Equal("G2", Cell(f, 1, 0))
+    End Sub
+
+    <Fact>
+    Public Sub S5_NoBarcodeItem_ByButtonAndF6_AddsLine_BadQuantityRefused()
+        Dim f As XSGL = Till()
+        Key(f, Keys.F6)
+        Assert.True(f.Panel9.Visible)
+        f.Panel9.Visible = False
+        Fire(f, "Button2_Click")
+        Assert.True(f.Panel9.Visible)
+        f.TextBox6.Text = "2.5"
+        Assert.Single(Fire(f, "Button13_Click"), Function(m) m.EndsWith("销售数量必须是正整数，请重试。"))
+        f.TextBox6.Text = "2"
+        f.TextBox7.Text = "30"
+        Assert.Empty(Fire(f, "Button13_Click"))
+        Assert.Equal({"无码商品", "30.00", "2", "60.00"}, {Cell(f, 1, 0), Cell(f, 8, 0), Cell(f, 9, 0), Cell(f, 11, 0)})
+        Assert.Equal("60.00", f.Label9.Text)
+        Assert.False(f.Panel9.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S5_NoBarcodeCancelled_NextScannedGoodKeepsItsPrice()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Fire(f, "Button2_Click")
+        Fire(f, "Button12_Click")
+        Fire(f, "Button2_Click")
+        Fire(f, "PictureBox12_Click")
+        Scan(f, "G1")
+        Assert.Equal({"1", "100.00"}, {Cell(f, 9, 0), Cell(f, 8, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub S6_GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
+        Dim f As XSGL = TwoLines(100, 80)
+        Fire(f, "Button7_Click")
+        Assert.Equal({"赠品", "0.00", "0.00"}, {Cell(f, 12, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("80.00", f.Label9.Text)
+        Key(f, Keys.F9)
+        Assert.Equal("赠品", Cell(f, 12, 0))
+        Key(f, Keys.F8)
+        Assert.Equal({"", "1.00", "100.00", "100.00"}, {Cell(f, 12, 0), Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
+        Assert.Equal("180.00", f.Label9.Text)
+        Fire(f, "Button8_Click")
+        Assert.Equal("特价", Cell(f, 12, 0))
+        Fire(f, "Button7_Click")
+        Assert.Equal({"特价", "100.00"}, {Cell(f, 12, 0), Cell(f, 11, 0)})
+        Key(f, Keys.F9)
+        Assert.Equal("", Cell(f, 12, 0))
+    End Sub
+
+    <Fact>
+    Public Sub S7_MemberCard_ShowsMember_AppliesLevelDiscount()
+        Good("G1", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        f.TextBox1.Text = "M001"
+        Assert.Equal({"张三", "金卡"}, {f.Label15.Text, f.Label19.Text})
+        Assert.True(f.Label14.Visible)
+        Scan(f, "G1")
+        Assert.Equal({"0.80", "80.00"}, {Cell(f, 7, 0), Cell(f, 8, 0)})
+        f.TextBox1.Text = "M009"
+        Assert.False(f.Label14.Visible)
+        Scan(f, "G1")
+        Assert.Equal("2", Cell(f, 9, 0))
+    End Sub
+
+    Private Function Pay(ByVal f As XSGL, ByVal amount As String) As String()
+        f.TextBox8.Text = amount
+        Return Fire(f, "TextBox8_KeyPress", e:=New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Function
+
+    Private ReadOnly Sell As String = "sell_" & Now.ToString("yyyyMM")
+
+    <Fact>
+    Public Sub S9_CashSale_WritesSaleStockMoneyBox_ShortCashAndEmptySaleRefused()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Assert.Equal({"您还没有添加销售商品。有销售记录才能进入结算功能。"}, Fire(f, "Button9_Click"))
+        Scan(f, "G1")
+        Scan(f, "G1")
+        Key(f, Keys.F5)
+        Assert.True(f.Panel13.Visible)
+        Assert.Equal({"200.00", "200.00"}, {f.Label58.Text, f.TextBox8.Text})
+        Assert.Equal({"收款输入金额为￥150元 小于应收金额￥200.00元，请重试。"}, Pay(f, "150"))
+        f.TextBox8.Text = "250"
+        Assert.Equal("50.00", f.Label62.Text)
+        Fire(f, "PictureBox16_Click")
+        Assert.Equal({"200.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "200.00"))
+        Assert.False(f.Panel13.Visible)
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, Row("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell))
+        Assert.Equal(3, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(200D, CDec(Scalar("select Money from MoneyBox")))
+    End Sub
+
+    ''' <summary>Opens the till, puts member M001 and one G1 (80.00 after the member discount) on the sale and opens checkout.</summary>
+    Private Function MemberCheckout() As XSGL
+        Good("G1", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        f.TextBox1.Text = "M001"
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        Assert.Equal({"80.00", "8", "500"}, {f.Label58.Text, f.Label70.Text, f.Label72.Text})
+        Return f
+    End Function
+
+    Private Function PayType(ByVal f As XSGL, ByVal i As Integer) As String()
+        Return Msgs(Sub() f.ComboBox1.SelectedIndex = i)
+    End Function
+
+    <Fact>
+    Public Sub S9_MemberCardPayment_TakesBalance_AddsPoints()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 2)
+        Assert.True(f.Panel15.Visible)
+        Assert.Equal({"50.00", "50.00"}, {f.Label82.Text, f.TextBox10.Text})
+        Fire(f, "Button16_Click")
+        Assert.Equal({"30.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "30.00"))
+        Assert.Equal(0D, CDec(Scalar("select balance from member_Info")))
+        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Assert.Equal({"会员卡支付", "M001", "张三", "8", "80"}, Row("select CashType, MemberID, memberName, MemberPoint, ALLSellPrice from " & Sell))
+        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal("", f.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub S9_PointsPayment_SpendsPoints_CashRest_NoNewPoints()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 3)
+        Assert.True(f.Panel17.Visible)
+        f.TextBox9.Text = "300"
+        Assert.Equal({"3", "200"}, {f.Label81.Text, f.Label94.Text})
+        Fire(f, "Button18_Click")
+        Assert.Equal("77.00", f.TextBox8.Text)
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "77.00"))
+        Assert.Equal(200, CInt(Scalar("select grade from member_Info")))
+        Assert.Equal(0, CInt(Scalar("select MemberPoint from " & Sell)))
+        Assert.Equal(77D, CDec(Scalar("select Money from MoneyBox")))
+    End Sub
+
+    <Fact>
+    Public Sub S9_VoucherPayment_InactiveRefused_ActiveUsedUp()
+        Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C1", 30, Now.AddYears(1), 1))
+        Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C2", 30, Now.AddYears(1), 0))
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 4)
+        Assert.True(f.Panel19.Visible)
+        f.TextBox11.Text = "C2"
+        Assert.Equal({"代金券ID[C2]已经[注销]不能使用，请更换代金券。"}, Fire(f, "Button20_Click"))
+        f.TextBox11.Text = "C1"
+        Assert.Empty(Fire(f, "Button20_Click"))
+        Assert.Equal("50.00", f.TextBox8.Text)
+        Assert.Contains("销售流水号000001销售完成。", Fire(f, "PictureBox15_Click"))
+        Assert.Equal(0, CInt(Scalar("select OFlg from Coupon where CouponID = ?", "C1")))
+        Assert.False(IsDBNull(Scalar("select UseTime from Coupon where CouponID = ?", "C1")))
+        Assert.Equal({"代金券支付", "50"}, {CStr(Scalar("select CashType from " & Sell)).Trim, CStr(Scalar("select Money from MoneyBox"))})
+    End Sub
+
+    <Fact>
+    Public Sub S9_BankCard_Sells_PaymentRights26To29AndReturnRight25Refused()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 1)
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "0.00"))
+        Assert.Equal("银行卡支付", CStr(Scalar("select CashType from " & Sell)).Trim)
+        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        CloseAll()
+        Assert.True(FIni_DB_Exece("update employee set popedom = ?", New String("1"c, 25) & "00000" & "11"))
+        f = Till()
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        f.TextBox1.Text = "M001"
+        Assert.Equal({"您暂未开通 银行卡支付 功能权限。"}, PayType(f, 1))
+        Assert.Equal({"您暂未开通 会员卡支付 功能权限。"}, PayType(f, 2))
+        Assert.Equal({"您暂未开通 积分支付 功能权限。"}, PayType(f, 3))
+        Assert.Equal({"您暂未开通 代金券支付 功能权限。"}, PayType(f, 4))
+        Assert.Equal(0, f.ComboBox1.SelectedIndex)
+        Assert.Equal({"您没有销售退货权限，如需要此权限请联系超级管理员开通。"}, Fire(f, "Button6_Click"))
+    End Sub
+
+    <Fact>
+    Public Sub S10_Overpayment_IntoMemberAccount_NothingOverRefused()
+        Dim f As XSGL = MemberCheckout()
+        f.TextBox8.Text = "80"
+        Assert.Equal({"没有多余金额可充入会员账户。"}, Fire(f, "PictureBox19_Click"))
+        f.TextBox8.Text = "100"
+        Assert.Empty(Fire(f, "PictureBox19_Click"))
+        Dim c As CHONGZHI = Opened(Of CHONGZHI)()
+        Assert.Equal("20.00", c.TextBox1.Text)
+        Assert.Equal({"会员【张三】账户充值20.00元成功。"}, Fire(c, "Button1_Click"))
+        Assert.Equal(70D, CDec(Scalar("select balance from member_Info")))
+    End Sub
+
+    <Fact>
+    Public Sub S11_SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "100.00"))
+        Fire(f, "Button6_Click")
+        Dim r As XSGL_TGGL = Opened(Of XSGL_TGGL)()
+        Assert.NotNull(r)
+        r.Close()
+        Key(f, Keys.F7)
+        r = Opened(Of XSGL_TGGL)()
+        r.TextBox1.Text = "000001"
+        r.TextBox2.Text = "G1"
+        r.TextBox3.Text = "1"
+        r.TextBox4.Text = "尺码不合适"
+        Assert.Equal({"流水号000001商品G1退货1件完成，退款100.00元。"}, Fire(r, "Button1_Click"))
+        Assert.Equal(5, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(0D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal("尺码不合适", CStr(Scalar("select Reason from returnGoods_" & Now.ToString("yyyyMM"))).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub S12_Button5AndF10_ShowPanel11()
+        Dim f As XSGL = Till()
+        Fire(f, "Button5_Click")
+        Assert.True(f.Panel11.Visible)
+        Key(f, Keys.F10)
+        Assert.False(f.Panel11.Visible)
+        Key(f, Keys.F10)
+        Assert.True(f.Panel11.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S8_ThreeSalesSideBySide_KeepLinesAndMembers_SecondSells()
+        Good("G1", 5, 100)
+        Good("G2", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Fire(f, "PictureBox9_Click")
+        Assert.False(f.MySuperDataView1.Visible)
+        Assert.Equal("0.00", f.Label9.Text)
+        f.TextBox1.Text = "M001"
+        Scan(f, "G2")
+        Assert.Equal("80.00", f.Label9.Text)
+        Fire(f, "PictureBox10_Click")
+        Assert.Equal({"0.00", ""}, {f.Label9.Text, f.TextBox1.Text})
+        Fire(f, "PictureBox4_Click")
+        Assert.True(f.MySuperDataView1.Visible)
+        Assert.Equal({"100.00", "G1", ""}, {f.Label9.Text, Cell(f, 1, 0), f.TextBox1.Text})
+        Fire(f, "PictureBox9_Click")
+        Assert.Equal({"80.00", "M001"}, {f.Label9.Text, f.TextBox1.Text})
+        Fire(f, "Button9_Click")
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "80.00"))
+        Assert.Equal({"G2", "80", "M001", "8"}, Row("select GoodID, ALLSellPrice, MemberID, MemberPoint from " & Sell))
+        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Fire(f, "PictureBox4_Click")
+        Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+End Class
