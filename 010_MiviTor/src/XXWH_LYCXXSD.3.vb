@@ -114,7 +114,8 @@ Partial Public Class XXWH_LYCXXSD
         Dim nLeft, nTop As Integer
         nLeft = (Main.Panel1.Width - XXWH_LBSZ_CMZGL.Width) / 2
         nTop = (Main.Panel1.Height - XXWH_LBSZ_CMZGL.Height) / 2
-        XXWH_LBSZ_CMZGL.XXWH_LBSZ_CMZGL_Ini(nTop, nLeft)
+        XXWH_LBSZ_CMZGL.XXWH_LBSZ_CMZGL_Ini(nLeft, nTop)
+        XXWH_LBSZ_CMZGL.MdiParent = Main
         XXWH_LBSZ_CMZGL.Show()
     End Sub
 
@@ -123,6 +124,7 @@ Partial Public Class XXWH_LYCXXSD
             ' Centres the window over this form in screen coordinates rather than over the main
             ' panel.
             .XXWH_LBSZ_CMZGL_Ini((Me.Width - XXWH_LBSZ_CMZGL.Width) / 2 + Me.Left, (Me.Height - XXWH_LBSZ_CMZGL.Height) / 2 + Me.Top)
+            .MdiParent = Main
             .Visible = True
         End With
     End Sub

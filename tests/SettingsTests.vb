@@ -1,0 +1,140 @@
+Imports Xunit
+Imports MiviTor
+
+' The settings screens from Main's 系统 menu: basic data, size groups, users and rights, the operation log,
+' exit and the database compaction.
+Public Class SettingsTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestDb.Fresh()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
+    End Sub
+
+    ' Makes row the current row of a MySuperDataView grid, as a click on it does.
+    Private Shared Sub Pick(ByVal v As Control, ByVal row As Integer)
+        Dim g As DataGridView = v.Controls.OfType(Of Control).SelectMany(Function(c) c.Controls.OfType(Of Control)().Concat({c})).OfType(Of DataGridView).First
+        g.CurrentCell = g.Rows(row).Cells(0)
+    End Sub
+
+    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray v() As Object) As DataRowCollection
+        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows
+    End Function
+
+    <Fact>
+    Public Sub Categories_ListedWithSizeGroups_RowShowsItsSizes()
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M\L")
+        FIni_DB_Exece("insert into GoodsTypeManage (TypeName, upLevel, SizeGroupID) values (?, 0, 1)", "上衣")
+        FIni_DB_Exece("insert into GoodsTypeManage (TypeName, upLevel, SizeGroupID) values (?, 1, 9)", "T恤")
+        Ui.Menu("商品类别")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        With f.MySuperDataView1
+            Assert.Equal({"上衣", "所有服装", "女装"}, {.setUnitValue_TextBox(1, 0), .setUnitValue_TextBox(2, 0), .setUnitValue_TextBox(3, 0)})
+            Assert.Equal({"T恤", "上衣"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1)})
+        End With
+        Pick(f.MySuperDataView1, 0)
+        Fire(f, "MySuperDataView1_Click")
+        Assert.Equal("S\M\L", f.Label5.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Colours_NewEditDelete_SavedInColor_BadNameRefused()
+        Ui.Menu("颜色")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        Assert.Contains("Red", f.ComboBox1.Items.Cast(Of String))
+        Fire(f, "Button6_Click")
+        f.TextBox2.Text = "红"
+        f.ComboBox1.Text = "Red"
+        Assert.Contains("新建颜色成功！请返回继续其他操作。", Fire(f, "Button19_Click"))
+        Assert.Equal(Color.Red.ToArgb, f.MySuperDataView2.SetCellColor(2, 0).ToArgb)
+        Pick(f.MySuperDataView2, 0)
+        Fire(f, "Button10_Click")
+        f.TextBox2.Text = "深红"
+        f.ComboBox1.Text = "DarkRed"
+        Assert.Contains("修改颜色成功！请返回继续其他操作。", Fire(f, "Button19_Click"))
+        Dim r As DataRow = Rows("select ColorName, ColorEName from color").Cast(Of DataRow).Single
+        Assert.Equal({"深红", "DarkRed"}, {r(0), r(1)})
+        Fire(f, "Button6_Click")
+        f.TextBox2.Text = "a'b"
+        Assert.Contains("颜色中文名称输入错误，输入不能为空或包含单双引号。", Fire(f, "Button19_Click"))
+        Pick(f.MySuperDataView2, 0)
+        Assert.Contains("删除颜色成功！请返回继续其他操作。", Fire(f, "Button20_Click"))
+        Assert.Equal(0, Rows("select ColorID from color").Count)
+    End Sub
+
+    <Fact>
+    Public Sub Sizes_Delete_OpensSizeGroupManager()
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M")
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "童装", "110\120")
+        Ui.Menu("尺码")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        Assert.Equal("童装", f.MySuperDataView3.setUnitValue_TextBox(1, 1))
+        Pick(f.MySuperDataView3, 0)
+        Assert.Contains("删除成功！请返回继续其他操作。", Fire(f, "Button14_Click"))
+        Assert.Equal("童装", Rows("select Name from SizeGroup").Cast(Of DataRow).Single()(0))
+        For Each b As String In {"Button13_Click", "Button29_Click"}
+            Fire(f, b)
+            Dim g As XXWH_LBSZ_CMZGL = Opened(Of XXWH_LBSZ_CMZGL)()
+            Assert.Equal("童装", g.MySuperDataView1.setUnitValue_TextBox(0, 0))
+            Assert.Same(Opened(Of Main)(), g.MdiParent)
+            g.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Units_NewDelete_SavedInUnit()
+        FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
+        Ui.Menu("单位/季节")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        Assert.True(f.Panel4.Visible)
+        Fire(f, "Button23_Click")
+        f.TextBox1.Text = "条"
+        Assert.Contains("单位添加成功！请返回继续其他操作。", Fire(f, "Button26_Click"))
+        Assert.Equal("条", f.MySuperDataView4.setUnitValue_TextBox(1, 1))
+        Pick(f.MySuperDataView4, 0)
+        Fire(f, "Button11_Click")
+        Assert.Equal("条", Rows("select UnitName from unit").Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub Suppliers_Listed_OpensSupplierScreen()
+        FIni_DB_Exece("insert into Supplier (Name, Tel, Linkman, Address) values (?, ?, ?, ?)", "鸿达", "123", "王", "")
+        Ui.Menu("供应商/品牌")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        Assert.True(f.Panel6.Visible)
+        Assert.Equal({"鸿达", "123", "王"}, {f.MySuperDataView5.setUnitValue_TextBox(1, 0), f.MySuperDataView5.setUnitValue_TextBox(2, 0), f.MySuperDataView5.setUnitValue_TextBox(3, 0)})
+        Fire(f, "Button16_Click")
+        Assert.Contains("鸿达", Opened(Of XXWH_GPSD)().ListBox1.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub SizeGroups_NewEditDelete_SavedInSizeGroup_BadNameRefused()
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M")
+        Ui.Menu("尺码组管理")
+        Dim f As XXWH_LBSZ_CMZGL = Opened(Of XXWH_LBSZ_CMZGL)()
+        Fire(f, "Button6_Click")
+        f.TextBox1.Text = "男装"
+        f.TextBox2.Text = "L"
+        f.TextBox4.Text = "XL"
+        Assert.Contains("新建尺码组成功！请返回继续其他操作。", Fire(f, "Button33_Click"))
+        Assert.Equal("L\XL", Rows("select Content from SizeGroup where Name=?", "男装")(0)(0))
+        Pick(f.MySuperDataView1, 1)
+        Fire(f, "Button10_Click")
+        Assert.Equal({"男装", "L", "XL"}, {f.TextBox1.Text, f.TextBox2.Text, f.TextBox3.Text})
+        f.TextBox1.Text = "男"
+        Assert.Contains("修改尺码组成功！请返回继续其他操作。", Fire(f, "Button33_Click"))
+        Assert.Equal("L\XL", Rows("select Content from SizeGroup where Name=?", "男")(0)(0))
+        Fire(f, "Button6_Click")
+        Assert.Contains("尺码组名输入错误，尺码组不能为空和包含单双引号，请重新输入。", Fire(f, "Button33_Click"))
+        Fire(f, "Button1_Click")
+        Pick(f.MySuperDataView1, 0)
+        Assert.Contains("删除尺码组成功！请返回继续其他操作。", Fire(f, "Button20_Click"))
+        Assert.Equal("男", Rows("select Name from SizeGroup").Cast(Of DataRow).Single()(0))
+    End Sub
+
+End Class
