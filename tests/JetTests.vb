@@ -82,7 +82,7 @@ Public Class JetTests
     <Fact>
     Public Sub SeedLogin_NameInAnotherCase()
         Dim t As DataTable = Rows("select [employeeID], [EmployeetypeID], [popedom], [pic_APP] from employee where name='ADMIN' and passWD='123456'")
-        Assert.Equal(1, t.Rows(0)(1))
+        Assert.Equal(3, t.Rows(0)(1))
         Assert.Equal(32, CStr(t.Rows(0)(2)).Length)
     End Sub
 

@@ -137,4 +137,68 @@ Public Class SettingsTests
         Assert.Equal("男", Rows("select Name from SizeGroup").Cast(Of DataRow).Single()(0))
     End Sub
 
+    Private Function Users() As XXWH_YHJQXSD
+        FIni_DB_Exece("insert into employee (employeeID, name, passWD, EmployeetypeID, popedom, mobile, address, pic_APP) values ('0002', '小王', '111111', 1, ?, '139', '', 'logo.gif')", "01000000000000000000001000000000")
+        Ui.Menu("用户及权限设定")
+        Return Opened(Of XXWH_YHJQXSD)()
+    End Function
+
+    <Fact>
+    Public Sub Users_RowShowsRights_EditSavesRoleRights()
+        Dim f As XXWH_YHJQXSD = Users()
+        Pick(f.MySuperDataView1, 1)
+        Fire(f, "MySuperDataView1_Click")
+        Assert.Equal("小王", f.TextBox2.Text)
+        Assert.Equal({False, True, True, False}, {f.CheckBox1.Checked, f.CheckBox2.Checked, f.CheckBox25.Checked, f.CheckBox24.Checked})
+        Fire(f, "Button1_Click")
+        Assert.Equal("111111", f.TextBox6.Text)
+        f.ComboBox1.SelectedIndex = 1
+        f.TextBox4.Text = "138"
+        Assert.Contains("修改成功！请返回继续其他操作。", Fire(f, "Button4_Click"))
+        Dim r As DataRow = Rows("select mobile, popedom, EmployeetypeID from employee where employeeID='0002'")(0)
+        Assert.Equal({"138", "11111111111111110111100111111111", "2"}, {r(0), r(1), r(2).ToString})
+    End Sub
+
+    <Fact>
+    Public Sub Users_Add_RoleDefaultsAndAvatar_BadPasswordsRefused()
+        Dim png As String = IO.Path.Combine(Application.StartupPath, "img", "HeadPic", "u5.png")
+        IO.File.Copy(IO.Path.Combine(Application.StartupPath, "img", "HeadPic", "logo.gif"), png, True)
+        Try
+            Dim f As XXWH_YHJQXSD = Users()
+            Fire(f, "Button2_Click")
+            Dim id As String = f.TextBox1.Text
+            Assert.Equal(Now.ToString("yMM") & "01", id)
+            For i As Integer = 1 To 2
+                Fire(f, "PictureBox5_MouseDown", e:=New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Next
+            f.TextBox2.Text = "小李"
+            f.TextBox4.Text = "137"
+            f.TextBox3.Text = "123"
+            f.TextBox6.Text = "123"
+            Assert.Contains("密码不能为空必须为6位，不能包含单双引号。请重试。", Fire(f, "Button4_Click"))
+            f.TextBox3.Text = "654321"
+            f.TextBox6.Text = "654320"
+            Assert.Contains("密码和重复密码必须相同。请重试。", Fire(f, "Button4_Click"))
+            f.TextBox3.Text = "654321"
+            f.TextBox6.Text = "654321"
+            Assert.Contains("添加成功！请返回继续其他操作。", Fire(f, "Button4_Click"))
+            Dim r As DataRow = Rows("select name, popedom, pic_APP, EmployeetypeID from employee where employeeID=?", id)(0)
+            Assert.Equal({"小李", "10101100100111110000000011111110", "u5.png", "1"}, {r(0), r(1), r(2), r(3).ToString})
+            Pick(f.MySuperDataView1, 2)
+            Fire(f, "MySuperDataView1_Click")
+            Assert.NotNull(f.PictureBox1.BackgroundImage)
+        Finally
+            IO.File.Delete(png)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Users_Delete_RemovesEmployee()
+        Dim f As XXWH_YHJQXSD = Users()
+        Pick(f.MySuperDataView1, 1)
+        Assert.Contains("删除成功！请返回继续其他操作。", Fire(f, "Button3_Click"))
+        Assert.Equal(0, Rows("select ID from employee where employeeID='0002'").Count)
+        Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
 End Class

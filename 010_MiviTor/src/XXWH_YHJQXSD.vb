@@ -201,7 +201,7 @@ Public Class XXWH_YHJQXSD
     ''' <param name="n"></param>
     ''' <remarks></remarks>
     Private Sub HeadPic_Show(ByVal n As String)
-        PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(Application.StartupPath & "\img\HeadPic\" & HeadPic_List.Item(n))
+        PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(Application.StartupPath & "/img/HeadPic/" & HeadPic_List.Item(n))
         HeadPic_Paht = HeadPic_List.Item(n)
     End Sub
 
@@ -480,7 +480,7 @@ Public Class XXWH_YHJQXSD
     End Sub
 
     Private Sub PictureBox4_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox4.MouseDown
-        PictureBox4.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0782.gif")
+        PictureBox4.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0782.gif")
         HeadPic_Show(HeadPic_Index)
         '   调整头像索引位置后再显示
         If HeadPic_Index = 0 Then
@@ -491,11 +491,11 @@ Public Class XXWH_YHJQXSD
     End Sub
 
     Private Sub PictureBox4_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox4.MouseUp
-        PictureBox4.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\078.gif")
+        PictureBox4.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/078.gif")
     End Sub
 
     Private Sub PictureBox5_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox5.MouseDown
-        PictureBox5.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\0772.gif")
+        PictureBox5.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/0772.gif")
         HeadPic_Show(HeadPic_Index)
         '   调整头像索引位置后再显示
         If HeadPic_Index = HeadPic_List.Count - 1 Then
@@ -506,7 +506,7 @@ Public Class XXWH_YHJQXSD
     End Sub
 
     Private Sub PictureBox5_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox5.MouseUp
-        PictureBox5.BackgroundImage = Image.FromFile(Application.StartupPath & "\img\077.gif")
+        PictureBox5.BackgroundImage = Image.FromFile(Application.StartupPath & "/img/077.gif")
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -1136,9 +1136,9 @@ Public Class XXWH_YHJQXSD
 
         '   处理头像
         Dim myPicPath As String
-        myPicPath = Application.StartupPath & "\img\HeadPic\" & myrow(6)
+        myPicPath = Application.StartupPath & "/img/HeadPic/" & myrow(6)
         If File.Exists(myPicPath) = False Then
-            myPicPath = Application.StartupPath & "\img\logo.ico"
+            myPicPath = Application.StartupPath & "/img/logo.ico"
         End If
         PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(myPicPath)
     End Sub
