@@ -201,4 +201,78 @@ Public Class SettingsTests
         Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
     End Sub
 
+    <Fact>
+    Public Sub Log_ShowsDay_DeletesOldByPeriod_NoneLeftMessage()
+        Dim dir As String = IO.Path.Combine(Application.StartupPath, "log")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        FIni_WriteLog("登录测试" & vbCrLf)
+        Dim old As String = IO.Path.Combine(dir, "20200101.log")
+        IO.File.WriteAllText(old, "旧")
+        Ui.Menu("历史操作记录")
+        Dim f As LSCZJL = Opened(Of LSCZJL)()
+        f.ListBox1.SelectedItem = Now.ToString("yyyyMMdd") & ".log"
+        Fire(f, "ListBox1_Click")
+        Assert.Contains("登录测试", f.RichTextBox1.Text)
+        f.ComboBox2.SelectedItem = "保留当月"
+        Assert.Contains("删除1个日志文件", Fire(f, "Button1_Click_1"))
+        Assert.False(IO.File.Exists(old))
+        Assert.Equal(1, f.ListBox1.Items.Count)
+        Assert.Contains("没有可删除日志。", Fire(f, "Button1_Click_1"))
+    End Sub
+
+    ' Main's 退出系统 with the SMS thread running and the backup folder set; act works inside SystemClose.
+    Private Function Quit(ByVal dir As String, ByVal act As Action(Of Form)) As String()
+        FIni_DB_Exece("update System_Ini set Ini_DataBase_Path = ?", dir)
+        Ini_SMS_ThreadFlg = False
+        Ui.Menu("销售管理")
+        Assert.True(ModuleThread.loginSMS_MyThread.IsAlive)
+        Return Ui.Menu("退出系统", handle:=Function(f)
+                                           act(f)
+                                           Return True
+                                       End Function)
+    End Function
+
+    <Fact>
+    Public Sub Exit_WithBackup_CopiesDb_DropsThreeDaysOld_StopsSmsThread()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath, "mivi13-bak") & "/"
+        IO.Directory.CreateDirectory(dir)
+        Dim old As String = dir & "opdb_" & Now.AddDays(-3).ToString("yyyyMMdd") & ".top3"
+        IO.File.WriteAllText(old, "")
+        Quit(dir, Sub(f) Fire(f, "Button9_Click"))
+        Assert.True(IO.File.Exists(dir & "opdb_" & Now.ToString("yyyyMMdd") & ".top3"))
+        Assert.False(IO.File.Exists(old))
+        Assert.True(Until(Function() Not ModuleThread.loginSMS_MyThread.IsAlive, 3))
+        Assert.Null(Opened(Of Main)())
+        IO.Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_CancelKeepsMain_WithoutBackupExits()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath, "mivi13-nobak") & "/"
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        Quit(dir, Sub(f) Fire(f, "PictureBox2_Click"))
+        Assert.NotNull(Opened(Of Main)())
+        Assert.True(ModuleThread.loginSMS_MyThread.IsAlive)
+        Quit(dir, Sub(f) Fire(f, "Button1_Click"))
+        Assert.False(IO.Directory.Exists(dir))
+        Assert.True(Until(Function() Not ModuleThread.loginSMS_MyThread.IsAlive, 3))
+        Assert.Null(Opened(Of Main)())
+    End Sub
+
+    <Fact>
+    Public Sub DbRepair_CompactsDatabase_FailsOnLeftoverTarget()
+        Dim tem As String = IO.Path.Combine(Application.StartupPath, "db", "opdb.dll.tem")
+        FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
+        Assert.Contains("数据库修复完成。", Ui.Menu("数据库修复"))
+        Assert.Equal("件", Rows("select UnitName from unit")(0)(0))
+        Assert.False(IO.File.Exists(tem))
+        IO.File.WriteAllText(tem, "")
+        Try
+            Assert.Contains("数据库修复失败，请重试操作或联系我们的客服帮您解决此问题！", Ui.Menu("数据库修复"))
+            Assert.Equal("件", Rows("select UnitName from unit")(0)(0))
+        Finally
+            IO.File.Delete(tem)
+        End Try
+    End Sub
+
 End Class
