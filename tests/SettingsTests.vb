@@ -87,7 +87,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub Units_NewDelete_SavedInUnit()
+    Public Sub Units_NewEditDelete_SavedInUnit()
         FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
         Ui.Menu("单位/季节")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
@@ -96,6 +96,10 @@ Public Class SettingsTests
         f.TextBox1.Text = "条"
         Assert.Contains("单位添加成功！请返回继续其他操作。", Fire(f, "Button26_Click"))
         Assert.Equal("条", f.MySuperDataView4.setUnitValue_TextBox(1, 1))
+        Pick(f.MySuperDataView4, 0)
+        Fire(f, "Button12_Click")
+        f.TextBox1.Text = "套"
+        Assert.Contains("单位修改成功！请返回继续其他操作。", Fire(f, "Button26_Click"))
         Pick(f.MySuperDataView4, 0)
         Fire(f, "Button11_Click")
         Assert.Equal("条", Rows("select UnitName from unit").Cast(Of DataRow).Single()(0))

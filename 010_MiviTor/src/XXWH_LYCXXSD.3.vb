@@ -207,12 +207,13 @@ Partial Public Class XXWH_LYCXXSD
 
     Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
         Dim myStr As String
+        Dim bAdd As Boolean = Not Button12.Enabled   ' 新增时 Button23_Click 禁用了 Button12，修改时没有
         Button23.Enabled = True
         Button12.Enabled = True
         Button26.Enabled = False
         Button27.Enabled = False
         TextBox1.Enabled = False
-        If Button23.Enabled Then
+        If bAdd Then
             '新增
             Try
                 myStr = "insert into unit(UnitName) values('" & TextBox1.Text.Trim.Replace("'", "''") & "')"
