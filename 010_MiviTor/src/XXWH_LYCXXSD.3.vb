@@ -114,7 +114,8 @@ Partial Public Class XXWH_LYCXXSD
         Dim nLeft, nTop As Integer
         nLeft = (Main.Panel1.Width - XXWH_LBSZ_CMZGL.Width) / 2
         nTop = (Main.Panel1.Height - XXWH_LBSZ_CMZGL.Height) / 2
-        XXWH_LBSZ_CMZGL.XXWH_LBSZ_CMZGL_Ini(nTop, nLeft)
+        XXWH_LBSZ_CMZGL.XXWH_LBSZ_CMZGL_Ini(nLeft, nTop)
+        XXWH_LBSZ_CMZGL.MdiParent = Main
         XXWH_LBSZ_CMZGL.Show()
     End Sub
 
@@ -123,6 +124,7 @@ Partial Public Class XXWH_LYCXXSD
             ' Centres the window over this form in screen coordinates rather than over the main
             ' panel.
             .XXWH_LBSZ_CMZGL_Ini((Me.Width - XXWH_LBSZ_CMZGL.Width) / 2 + Me.Left, (Me.Height - XXWH_LBSZ_CMZGL.Height) / 2 + Me.Top)
+            .MdiParent = Main
             .Visible = True
         End With
     End Sub
@@ -205,12 +207,13 @@ Partial Public Class XXWH_LYCXXSD
 
     Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
         Dim myStr As String
+        Dim bAdd As Boolean = Not Button12.Enabled   ' 新增时 Button23_Click 禁用了 Button12，修改时没有
         Button23.Enabled = True
         Button12.Enabled = True
         Button26.Enabled = False
         Button27.Enabled = False
         TextBox1.Enabled = False
-        If Button23.Enabled Then
+        If bAdd Then
             '新增
             Try
                 myStr = "insert into unit(UnitName) values('" & TextBox1.Text.Trim.Replace("'", "''") & "')"
