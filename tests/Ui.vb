@@ -8,13 +8,14 @@ Friend Module Ui
         Dim seen As New List(Of String), done As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
-                                   For Each m As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If Not m.Modal OrElse Not m.Visible OrElse Not done.Add(m) Then Continue For
-                                       Dim msg As Object = m.GetType.GetField("msgbox_text", Flags)?.GetValue(m)
-                                       If msg Is Nothing AndAlso m.GetType.Name Like "MsgForm*" Then msg = CType(m.Controls("Msg"), Label).Text
-                                       seen.Add(If(msg, m.Text))
-                                       If msg IsNot Nothing OrElse handle Is Nothing OrElse Not handle(m) Then m.Close()
-                                   Next
+                                   ' Only the topmost modal form: the one below it waits in its Load or handler.
+                                   Dim m As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                   If m Is Nothing Then Return
+                                   Dim msg As Object = m.GetType.GetField("msgbox_text", Flags)?.GetValue(m)
+                                   If msg Is Nothing AndAlso m.GetType.Name Like "MsgForm*" Then msg = CType(m.Controls("Msg"), Label).Text
+                                   If Not seen.Contains(If(msg, m.Text)) OrElse msg IsNot Nothing Then seen.Add(If(msg, m.Text))
+                                   If msg Is Nothing AndAlso handle IsNot Nothing AndAlso done.Add(m) AndAlso handle(m) Then Return
+                                   m.Close()
                                End Sub
             t.Start()
             act()
