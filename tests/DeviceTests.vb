@@ -19,8 +19,8 @@ Public Class DeviceTests
             f.Dispose()
         Next
         PubForm = Nothing
-        For Each n As String In {"T0000", "copy1"}
-            IO.File.Delete(IO.Path.Combine(dir, n & ".template"))
+        For Each n As String In {"Template/T0000.template", "Template/copy1.template", "open.exe", "drawer-opened"}
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, n))
         Next
     End Sub
 
@@ -182,8 +182,8 @@ Public Class DeviceTests
         Assert.True(ok)
     End Sub
 
-    ' The lowest row the receipt page has ink on, printed from the shipped template with n items.
-    Private Function Bottom(ByVal n As Integer) As Integer
+    ' The box the ink of the receipt page lies in, printed from the shipped template with n items.
+    Private Function Ink(ByVal n As Integer) As Rectangle
         Dim p As New Class_MyPrinter
         p.addOtherData("1", CStr(n))
         For i As Integer = 1 To n
@@ -192,20 +192,24 @@ Public Class DeviceTests
             Next
         Next
         Assert.Equal({"连接打印机错误，请选择打印机。"}, Msgs(Sub() p.printStart("default", "")))
+        Dim r As New Rectangle(200, 800, -200, -800)
         Using b As New Bitmap(200, 800), g As Graphics = Graphics.FromImage(b)
             g.Clear(Color.White)
             Assert.Empty(Fire(p, "pd_PrintPage", e:=New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 200, 800), New Rectangle(0, 0, 200, 800), Nothing)))
-            For y As Integer = b.Height - 1 To 0 Step -1
+            For y As Integer = 0 To b.Height - 1
                 For x As Integer = 0 To b.Width - 1
-                    If b.GetPixel(x, y).R < 128 Then Return y
+                    If b.GetPixel(x, y).R < 128 Then r = Rectangle.FromLTRB(Math.Min(r.Left, x), Math.Min(r.Top, y), Math.Max(r.Right, x), Math.Max(r.Bottom, y))
                 Next
             Next
         End Using
-        Return -1
+        Return r
     End Function
 
+    ' A row per item; the rule of 15 wide dashes takes 12 units a character (it overlapped at 6 under Mono).
     <Fact>
-    Public Sub Receipt_Page_HasARowPerItem()
-        Assert.InRange(Bottom(3) - Bottom(1), 20, 60)
+    Public Sub Receipt_Page_HasARowPerItem_WideCharactersStepTwice()
+        Dim one As Rectangle = Ink(1)
+        Assert.InRange(Ink(3).Bottom - one.Bottom, 20, 60)
+        Assert.InRange(one.Right, 170, 190)
     End Sub
 End Class

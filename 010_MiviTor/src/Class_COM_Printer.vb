@@ -196,9 +196,9 @@ Public Class Class_COM_Printer
                     MyLen = MyLen - 1
                 Else
                     newS = newS & stS.Chars(I)
-                    ' Asc is negative for double-byte characters in the ANSI code page, so they
-                    ' use two columns. One at the edge can overrun by one column.
-                    If Asc(stS.Chars(I)) < 0 Then
+                    ' Characters of more than one byte in the system code page (GBK, UTF-8) use
+                    ' two columns. One at the edge can overrun by one column.
+                    If System.Text.Encoding.Default.GetByteCount(stS.Chars(I).ToString) > 1 Then
                         MyLen = MyLen - 2
                     Else
                         MyLen = MyLen - 1

@@ -273,12 +273,12 @@ Public Class Class_MyPrinter
                         For LinesPos = 0 To string_key.Length - 1
                             MyChar = string_key.Chars(LinesPos)
                             ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                            ' Asc returns a negative code for a double-byte character in the
-                            ' system ANSI code page. Such characters, like the Chinese text here,
+                            ' A character of more than one byte in the system code page (Asc was
+                            ' negative only for GBK's). Such characters, like the Chinese text here,
                             ' step 12 units and single-byte ones step 6. Characters are drawn one
                             ' at a time so columns follow these fixed steps rather than font
                             ' measurement.
-                            If Asc(MyChar) < 0 Then
+                            If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                                 X += 12
                             Else
                                 X += 6
@@ -340,7 +340,7 @@ Public Class Class_MyPrinter
                                     For LinesPos = 0 To string_key.Length - 1
                                         MyChar = string_key.Chars(LinesPos)
                                         ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                                        If Asc(MyChar) < 0 Then
+                                        If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                                             X += 12
                                         Else
                                             X += 6
@@ -363,7 +363,7 @@ Public Class Class_MyPrinter
                             For LinesPos = 0 To string_key.Length - 1
                                 MyChar = string_key.Chars(LinesPos)
                                 ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                                If Asc(MyChar) < 0 Then
+                                If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                                     X += 12
                                 Else
                                     X += 6
@@ -515,7 +515,7 @@ Public Class Class_Printer_Test
                 For LinesPos = 0 To PrintChar.Length - 1
                     MyChar = PrintChar.Chars(LinesPos)
                     ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                    If Asc(MyChar) < 0 Then
+                    If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                         X += 12
                     Else
                         X += 6
@@ -531,7 +531,7 @@ Public Class Class_Printer_Test
                     For LinesPos = 0 To PrintChar.Length - 1
                         MyChar = PrintChar.Chars(LinesPos)
                         ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                        If Asc(MyChar) < 0 Then
+                        If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                             X += 12
                         Else
                             X += 6
@@ -545,7 +545,7 @@ Public Class Class_Printer_Test
                 For LinesPos = 0 To PrintChar.Length - 1
                     MyChar = PrintChar.Chars(LinesPos)
                     ev.Graphics.DrawString(MyChar, PrintFont, Brushes.Black, X, Y)
-                    If Asc(MyChar) < 0 Then
+                    If System.Text.Encoding.Default.GetByteCount(MyChar.ToString) > 1 Then
                         X += 12
                     Else
                         X += 6
