@@ -78,7 +78,7 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub Template_SaveAs_Delete()
+    Public Sub Template_SaveAs_Open_Delete()
         Dim f As XXWH_PJDYKSJSZ = Open()
         Fire(f, "PictureBox4_Click")
         Assert.Equal("default", f.TextBox7.Text)
@@ -86,6 +86,10 @@ Public Class DeviceTests
         Assert.Equal({"当前模板(copy1)保存成功，"}, Fire(f, "Button8_Click"))
         Assert.Contains("copy1", f.ListBox1.Items.Cast(Of String))
         Assert.Equal(IO.File.ReadAllLines(IO.Path.Combine(dir, "default.template")), IO.File.ReadAllLines(IO.Path.Combine(dir, "copy1.template")))
+        Fire(f, "Button9_Click")
+        f.ListBox1.SelectedItem = "copy1"
+        Fire(f, "ListBox1_Click")
+        Assert.Contains(f.Panel4.Controls.OfType(Of Label), Function(l) l.Text = "销售小票")
         Fire(f, "PictureBox29_Click")
         Dim g As DataGridView = f.MySuperDataView1.Controls.OfType(Of DataGridView).First
         g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = "copy1").Cells(1)
@@ -164,6 +168,9 @@ Public Class DeviceTests
         Assert.Equal({"1", "0"}, Row("select MBType, Flg from MoneyBox").ItemArray.Select(Function(o) CStr(o)))
         Fire(f, "Button16_Click")
         Assert.True(Until(Function() IO.File.Exists(opened), 5))
+        f.RadioButton1.Checked = True
+        Ini_Printer_Flg = "1"
+        Assert.Equal({"请先设置小票打印机。"}, Fire(f, "Button16_Click"))
     End Sub
 
     <Fact>
