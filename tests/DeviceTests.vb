@@ -112,10 +112,13 @@ Public Class DeviceTests
         Assert.Equal({"连接打印机错误，请选择打印机。"}, Fire(f, "Button6_Click"))
         f.ComboBox3.Text = "5x"
         Assert.Equal({"小票宽度输入必须是数字，请重试。"}, Fire(f, "Button5_Click"))
-        f.ComboBox3.Text = "58"
+        f.ComboBox3.Text = "74"
+        f.TextBox6.Text = "68"
         f.NumericUpDown5.Value = 2
         Assert.Equal({"小票打印机设置成功。"}, Fire(f, "Button5_Click"))
         Assert.Equal({"", "2", "1"}, Row("select PrinterName, Times, Flg from XPPrinter").ItemArray.Select(Function(o) CStr(o)))
+        Fire(f, "PictureBox7_Click")
+        Assert.Equal({"74", "68"}, {f.ComboBox3.Text, f.TextBox6.Text})
         f.CheckBox5.Checked = True
         Fire(f, "CheckBox5_Click")
         f.ComboBox4.Text = NoPort
