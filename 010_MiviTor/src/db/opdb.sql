@@ -30,8 +30,8 @@ CREATE TABLE NetQuery (ID INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT COLLATE N
 CREATE TABLE returnGoods_yyyyMM (ID INTEGER PRIMARY KEY AUTOINCREMENT, OrderID TEXT COLLATE NOCASE, GoodID TEXT COLLATE NOCASE, GoodName TEXT COLLATE NOCASE, TypeName TEXT COLLATE NOCASE, ColorName TEXT COLLATE NOCASE, ColorEName TEXT COLLATE NOCASE, Size TEXT COLLATE NOCASE, OldPrice MONEY, OutNumber INTEGER, Unit TEXT COLLATE NOCASE, Supplier TEXT COLLATE NOCASE, Season TEXT COLLATE NOCASE, Discount REAL, SellPrice MONEY, AllSellPrice MONEY, OutDateTime DATETIME, EmployeeName TEXT COLLATE NOCASE, MemberID TEXT COLLATE NOCASE, MemberPoint INTEGER, CashType TEXT COLLATE NOCASE, Reason TEXT COLLATE NOCASE, ReasonEName TEXT COLLATE NOCASE, REGoodsFlg TEXT COLLATE NOCASE, Remark TEXT COLLATE NOCASE);
 
 INSERT INTO MoneyBox (Money, MBType, Flg) VALUES (0, 1, 0);
-INSERT INTO XPPrinter (PrinterName, Times, Flg, ComName, BaudRate, Template) VALUES ('', 1, '0', 'COM1', 9600, 'default');
-INSERT INTO CustomerMonitor (ComName, Parity, Flg) VALUES ('COM2', '2400', '0');
+INSERT INTO XPPrinter (PrinterName, Times, Flg, ComName, BaudRate, Template) VALUES ('', 1, '1', 'COM1', 9600, 'default');
+INSERT INTO CustomerMonitor (ComName, Parity, Flg) VALUES ('COM2', '2400', '1');
 INSERT INTO ZaldaRixInfo (Address, KFTel, QQ, MSN, Email, Url) VALUES ('', '', '', '', '', '');
 INSERT INTO NetQuery (Name, PW, ClentQuan) VALUES ('', '', '000000');
 INSERT INTO VersionInfo (RegisterID, SBID, DogOrderID, DogID, LoginPW) VALUES (NULL, NULL, NULL, NULL, NULL);
