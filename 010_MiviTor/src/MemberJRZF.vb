@@ -141,7 +141,12 @@ Public Class MemberJRZF
         Call GetMemberJRInfo()
         ' A lunar holiday takes precedence, and the solar calendar is consulted only when there is
         ' none. The name is filled into %holiday% when sending.
-        MemberJRZF_stJRM = Pub_DT_GetNLHoliday(get_nl(Now).Trim)
+        Try
+            MemberJRZF_stJRM = Pub_DT_GetNLHoliday(get_nl(Now).Trim)
+        Catch ex As Exception
+            ' get_nl's lunar table ends with 2020: later dates have no lunar holiday.
+            MemberJRZF_stJRM = ""
+        End Try
         If MemberJRZF_stJRM = "" Then
             MemberJRZF_stJRM = Pub_DT_GetYLHoliday(Now.ToString("MM-dd"))
         End If
