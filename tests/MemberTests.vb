@@ -21,14 +21,102 @@ Public Class MemberTests
         Next
     End Sub
 
+    Private Sub AddMember(ByVal id As String, ByVal name As String, ByVal mobile As String, ByVal birthday As Date, Optional ByVal level As Integer = 1)
+        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Age, Sex, Mobile, Tel, Email, ID_Card, Address, birthday, grade, balance, InDataTime, Discount) values (?, ?, ?, '30', '男', ?, '', '', '', '', ?, 0, 0, ?, 1)", id, name, level, mobile, birthday, Now.Date))
+    End Sub
+
+    Private Shared Sub SelectRow(ByVal v As Control, ByVal i As Integer)
+        Dim g As DataGridView = v.Controls.Find("DataGridView1", True).OfType(Of DataGridView).First
+        g.CurrentCell = g.Rows(i).Cells(0)
+    End Sub
+
+    Private Shared Function Count(ByVal sql As String, ByVal ParamArray v() As Object) As Integer
+        Return CInt(FIni_DB_Select(sql, "T", v).Tables("T").Rows(0).Item(0))
+    End Function
+
+    <Fact>
+    Public Sub VIPOverview_FillsOnOpening_SearchesAndPages_OpensMaintenance()
+        For i As Integer = 1 To 101
+            AddMember(i.ToString("00000"), "会员" & i, "138" & i.ToString("00000000"), #1/1/1990#)
+        Next
+        Ui.Menu("VIP管理")
+        Dim f As VIPXFTJ = Opened(Of VIPXFTJ)()
+        Assert.Equal({"第1页", "共2页"}, {f.Label14.Text, f.Label13.Text})
+        Assert.Equal(101, f.MySuperDataView1.GetRowsNumber)
+        Assert.Equal("13800000001", f.Label21.Text)
+        Ui.Fire(f, "Button13_Click")
+        Assert.Equal({"第2页", "00101"}, {f.Label14.Text, f.MySuperDataView1.setUnitValue_TextBox(1, 0)})
+        Ui.Fire(f, "Button12_Click")
+        Assert.Equal(101, f.MySuperDataView1.GetRowsNumber)
+        f.ComboBox1.SelectedItem = "会员姓名"
+        Assert.Contains("请先输入查询条件。", Ui.Fire(f, "Button5_Click"))
+        f.TextBox2.Text = "会员7"
+        Ui.Fire(f, "Button5_Click")
+        Assert.Equal({"共1页", "12"}, {f.Label13.Text, CStr(f.MySuperDataView1.GetRowsNumber)})
+        SelectRow(f.MySuperDataView1, 1)
+        Ui.Fire(f, "MySuperDataView1_Click")
+        Assert.Equal("13800000070", f.Label21.Text)
+        Ui.Fire(f, "Button1_Click")
+        Assert.NotNull(Opened(Of VIPXFTJ_GL)())
+    End Sub
+
     ' A modal form closed while its Load still shows a message stays open under Mono: DialogResult closes it.
     <Fact>
-    Public Sub HolidayGreetings_NoHoliday_SaysSo_ProgramGoesOn()
+    Public Sub HolidayGreetings_ListsAllMembers_NoHoliday_SaysSo_ProgramGoesOn()
+        AddMember("00001", "张三", "13800000001", #1/1/1990#)
+        Dim rows As Integer
         Dim seen As String() = Ui.Menu("会员节日祝福短信", handle:=Function(f)
+                                                               rows = CType(f, MemberJRZF).MySuperDataView1.GetRowsNumber
                                                                f.DialogResult = DialogResult.Cancel
                                                                Return True
                                                            End Function)
+        Assert.Equal(2, rows)
         If Pub_DT_GetYLHoliday(Now.ToString("MM-dd")) = "" Then Assert.Contains("今天不是节日，无需发送祝福短信。", seen)
         Assert.NotNull(Opened(Of Main)())
+    End Sub
+
+    <Fact>
+    Public Sub MemberMaintenance_SearchAddEditDeleteExport_OpensSMSAndPoints()
+        Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values ('金卡', 0.9, 0, 0, '0')"))
+        AddMember("00001", "张三", "13800000001", #1/1/1990#, 2)
+        Ui.Menu("VIP管理")
+        Ui.Menu("会员资料")
+        Dim g As VIPXFTJ_GL = Opened(Of VIPXFTJ_GL)()
+        g.ComboBox1.SelectedItem = "VIP姓名"
+        Assert.Contains("请先输入查询条件。", Ui.Fire(g, "Button1_Click"))
+        g.TextBox1.Text = "张三"
+        Ui.Fire(g, "Button1_Click")
+        Assert.Equal({"00001", "2"}, {g.MySuperDataView1.setUnitValue_TextBox(1, 0), CStr(g.MySuperDataView1.GetRowsNumber)})
+        ' add: the next ID, bad and used IDs refused, then saved and the overview refreshed
+        Ui.Fire(g, "Button3_Click")
+        Assert.Equal("00002", g.TextBox2.Text)
+        g.TextBox3.Text = "李四"
+        g.TextBox6.Text = "13800000002"
+        g.TextBox2.Text = "12a"
+        Assert.Contains("会员编号必须是数字，最大长度为8位，请重新输入。", Ui.Fire(g, "Button5_Click"))
+        g.TextBox2.Text = "00001"
+        Assert.Contains("会员ID已经存在，请重新设置。", Ui.Fire(g, "Button5_Click"))
+        g.TextBox2.Text = "00002"
+        Assert.Contains("添加新会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
+        Assert.Equal(1, Count("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002"))
+        Assert.Equal(3, Opened(Of VIPXFTJ)().MySuperDataView1.GetRowsNumber)
+        ' edit the selected member
+        SelectRow(g.MySuperDataView1, 1)
+        Ui.Fire(g, "Timer1_Tick")
+        Ui.Fire(g, "Button4_Click")
+        g.TextBox3.Text = "李四四"
+        Assert.Contains("修改会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
+        Assert.Equal(1, Count("select count(*) from member_Info where memberID = '00002' and memberName = '李四四'"))
+        ' export, then delete the selected member
+        Ui.Fire(g, "Button13_Click")
+        Assert.Contains(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "excel")), Function(x) IO.File.ReadAllText(x).Contains("李四四"))
+        SelectRow(g.MySuperDataView1, 1)
+        Ui.Fire(g, "Timer1_Tick")
+        Assert.Contains("删除会员成功！请返回继续其他操作。", Ui.Fire(g, "Button6_Click"))
+        Assert.Equal(0, Count("select count(*) from member_Info where memberID = '00002'"))
+        Ui.Fire(g, "Button8_Click")
+        Assert.Contains("13800000001", Opened(Of XXWH_SMSCENTER)().TextBox3.Text)
+        Ui.Fire(g, "Button10_Click")
+        Assert.NotNull(Opened(Of XXWH_VSWSD)())
     End Sub
 End Class

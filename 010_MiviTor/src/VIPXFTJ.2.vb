@@ -3,12 +3,16 @@ Partial Public Class VIPXFTJ
     '每页会员数
     Private Const nPageRows As Integer = 100
 
+    '查询条件（Button5 按 ComboBox1 的项目设定）及其参数值
+    Private memberWhere As String = ""
+    Private memberValues() As Object = {}
+
     '总页数
     Private Function GetAllPagesNumber() As Integer
         Dim ds As DataSet
         GetAllPagesNumber = 1
         Try
-            ds = FIni_DB_Select("select count(*) from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID", "SYXX")
+            ds = FIni_DB_Select("select count(*) from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID" & memberWhere, "SYXX", memberValues)
             GetAllPagesNumber = Math.Max(1, Math.Ceiling(CInt(ds.Tables("SYXX").Rows(0).Item(0)) / nPageRows))
             ds.Clear()
             ds.Dispose()
@@ -29,9 +33,9 @@ Partial Public Class VIPXFTJ
         Dim ds As DataSet
         Dim r As DataRow
         Dim i, n As Integer
-        Dim mySQL As String = "select memberID, memberName, member_level.memberLevelName, Mobile, grade, balance, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID order by memberID"
+        Dim mySQL As String = "select memberID, memberName, member_level.memberLevelName, Mobile, grade, balance, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID" & memberWhere & " order by memberID"
         Try
-            ds = FIni_DB_Select(mySQL, "SYXX")
+            ds = FIni_DB_Select(mySQL, "SYXX", memberValues)
             MySuperDataView1.ClearMydataview()
             n = 0
             For i = (NowPagesNumber - 1) * nPageRows To Math.Min(NowPagesNumber * nPageRows, ds.Tables("SYXX").Rows.Count) - 1
@@ -64,6 +68,8 @@ Partial Public Class VIPXFTJ
         If NowPagesNumber > AllPagesNumber Then NowPagesNumber = AllPagesNumber
         Label14.Text = "第" & NowPagesNumber & "页"
         Label13.Text = "共" & AllPagesNumber & "页"
+        Button12.Enabled = NowPagesNumber > 1
+        Button13.Enabled = NowPagesNumber < AllPagesNumber
         Call memberViewList_Ini()
         Call memberLeft_Show()
     End Sub
@@ -105,5 +111,69 @@ Partial Public Class VIPXFTJ
         tip.SetToolTip(Label28, "Email")
         tip.SetToolTip(Label30, "预存余额")
         tip.SetToolTip(Button1, "会员资料管理")
+    End Sub
+
+    '查询：按 ComboBox1 所选项目查询会员，从第一页显示
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        Dim t1 As String = TextBox1.Text.Trim
+        Dim t2 As String = TextBox2.Text.Trim
+        If (TextBox2.Visible And t2 = "") Or (TextBox1.Visible And t1 = "") Then
+            myMsgBoxInfo(nTop, nLeft, "请先输入查询条件。")
+            Exit Sub
+        End If
+        If (ComboBox1.Text = "会员折扣" And Not IsNumeric(t2)) Or (ComboBox1.Text = "会员积分" And Not (IsNumeric(t1) And IsNumeric(t2))) Then
+            myMsgBoxInfo(nTop, nLeft, "查询条件输入错误。")
+            Exit Sub
+        End If
+        Select Case ComboBox1.Text
+            Case "会员编码"
+                memberWhere = " and memberID like ?"
+                memberValues = New Object() {"%" & t2 & "%"}
+            Case "会员姓名"
+                memberWhere = " and memberName like ?"
+                memberValues = New Object() {"%" & t2 & "%"}
+            Case "会员折扣"
+                memberWhere = " and member_level.Discount = ?"
+                memberValues = New Object() {CDbl(t2)}
+            Case "会员电话"
+                memberWhere = " and (Mobile like ? or Tel like ?)"
+                memberValues = New Object() {"%" & t2 & "%", "%" & t2 & "%"}
+            Case "会员地址"
+                memberWhere = " and Address like ?"
+                memberValues = New Object() {"%" & t2 & "%"}
+            Case "会员生日"
+                memberWhere = " and birthday between ? and ?"
+                memberValues = New Object() {DateTimePicker1.Value.Date, DateTimePicker2.Value.Date.AddDays(1).AddSeconds(-1)}
+            Case "会员积分"
+                memberWhere = " and grade between ? and ?"
+                memberValues = New Object() {CInt(t1), CInt(t2)}
+            Case "会员性别"
+                memberWhere = " and Sex = ?"
+                memberValues = New Object() {IIf(RadioButton1.Checked, "男", "女")}
+            Case Else
+                memberWhere = ""
+                memberValues = New Object() {}
+        End Select
+        NowPagesNumber = 1
+        Call VIPXFTJ_memberViewList_Ini()
+    End Sub
+
+    '上一页
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+        If NowPagesNumber <= 1 Then Exit Sub
+        NowPagesNumber = NowPagesNumber - 1
+        Call VIPXFTJ_memberViewList_Ini()
+    End Sub
+
+    '下一页
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        If NowPagesNumber >= AllPagesNumber Then Exit Sub
+        NowPagesNumber = NowPagesNumber + 1
+        Call VIPXFTJ_memberViewList_Ini()
+    End Sub
+
+    '选择会员时左侧显示其资料
+    Private Sub MySuperDataView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MySuperDataView1.Click
+        Call memberLeft_Show()
     End Sub
 End Class

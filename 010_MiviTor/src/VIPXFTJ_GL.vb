@@ -610,8 +610,8 @@ Public Class VIPXFTJ_GL
             UpdataMember()
         End If
         ReForm_Ini()
-        Dim myfrom As VIPXFTJ = PubForm
-        myfrom.VIPXFTJ_memberViewList_Ini()
+        Dim myfrom As VIPXFTJ = TryCast(PubForm, VIPXFTJ)
+        If myfrom IsNot Nothing Then myfrom.VIPXFTJ_memberViewList_Ini()
     End Sub
     '------------------------------------------------------------
     Private Sub ReLeftForm3()
@@ -671,29 +671,29 @@ Public Class VIPXFTJ_GL
         GetSQL = ""
         Select Case p
             Case "所有会员"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID "
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID "
             Case "VIP编号"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  memberID='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  memberID='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "VIP姓名"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  memberName='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  memberName='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "地址"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Address='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Address='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "电话"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Tel='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Tel='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "手机"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Mobile='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Mobile='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "生日"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  birthday between #" & TextBox1.Text.Trim & " 00:00:00 # and #" & TextBox1.Text.Trim & " 23:59:59 #"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  birthday between #" & TextBox1.Text.Trim & " 00:00:00 # and #" & TextBox1.Text.Trim & " 23:59:59 #"
             Case "Email"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Email='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  Email='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "等级"
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  member_level.memberLevelName='" & SqlStr(TextBox1.Text.Trim) & "'"
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  member_level.memberLevelName='" & SqlStr(TextBox1.Text.Trim) & "'"
             Case "积分 ="
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade=" & TextBox1.Text.Trim
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade=" & TextBox1.Text.Trim
             Case "积分<="
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade<=" & TextBox1.Text.Trim
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade<=" & TextBox1.Text.Trim
             Case "积分>="
-                GetSQL = "select memberID, memberName, member_level.memberLevelName, Age, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade>=" & TextBox1.Text.Trim
+                GetSQL = "select memberID, memberName, member_level.memberLevelName, Mobile, Sex, InDataTime from member_Info, member_level where member_level.memberLevelID=member_Info.memberLevelID and  grade>=" & TextBox1.Text.Trim
         End Select
     End Function
     Private Sub SelectMemberInfo(ByVal p As String)
