@@ -119,4 +119,61 @@ Public Class MemberTests
         Ui.Fire(g, "Button10_Click")
         Assert.NotNull(Opened(Of XXWH_VSWSD)())
     End Sub
+
+    <Fact>
+    Public Sub BirthdayGreetings_ListTickTestAndSend_ThroughSMSSendOne()
+        AddMember("00001", "张三", "13800000001", Now.Date)
+        AddMember("00002", "李四", "1380000", Now.Date)
+        AddMember("00003", "王五", "12000000000", Now.Date)
+        AddMember("00004", "赵六", "13800000004", Now.Date.AddDays(-1))
+        Dim text As String = "%name%生日快乐 " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim seen As New List(Of String), sent As String() = {}
+        seen.AddRange(Ui.Menu("会员生日祝福短信", handle:=Function(f)
+                                                      Dim z As MemberSRZF = TryCast(f, MemberSRZF)
+                                                      If z Is Nothing Then Return True
+                                                      Assert.Equal(4, z.MySuperDataView1.GetRowsNumber)
+                                                      SelectRow(z.MySuperDataView1, 1)
+                                                      Ui.Fire(z, "MySuperDataView1_Click")
+                                                      Assert.False(z.MySuperDataView1.CheckBoxCellValue(1, 1))
+                                                      Ui.Fire(z, "MySuperDataView1_Click")
+                                                      Assert.True(z.MySuperDataView1.CheckBoxCellValue(1, 1))
+                                                      Ini_SMS_JKTEL = ""
+                                                      seen.AddRange(Ui.Fire(z, "Button1_Click"))
+                                                      Ini_SMS_Name = ""
+                                                      seen.AddRange(Ui.Fire(z, "Button1_Click"))
+                                                      Ini_SMS_Name = "shop"
+                                                      z.TextBox1.Text = New String("长"c, 70)
+                                                      seen.AddRange(Ui.Fire(z, "Button13_Click"))
+                                                      z.TextBox1.Text = text
+                                                      seen.AddRange(Ui.Fire(z, "Button13_Click", handle:=Function(o)
+                                                                                                              Dim q As SMSSend_One = TryCast(o, SMSSend_One)
+                                                                                                              If q Is Nothing Then Return True
+                                                                                                              Assert.True(Ui.Until(Function() q.Button13.Enabled, 20))
+                                                                                                              sent = q.ListBox1.Items.Cast(Of String).ToArray
+                                                                                                              q.Close()
+                                                                                                              Return True
+                                                                                                          End Function))
+                                                      z.Close()
+                                                      Return True
+                                                  End Function))
+        Assert.Contains("系统没有设置接收短信手机号，请先设置。", seen)
+        Assert.Contains("系统没有设置艾克美用户名和密码，请先设置。", seen)
+        Assert.Contains(New String("长"c, 70) & " 此条短信超长。", seen)
+        Assert.Contains("[1380000]手机号不正确", seen)
+        Assert.Equal(2, sent.Length)
+        Assert.Contains(sent, Function(x) x.EndsWith(" 【成功】 13800000001 " & text.Replace("%name%", "张三")))
+        Assert.Contains(sent, Function(x) x.EndsWith(" 【失败】 12000000000 " & text.Replace("%name%", "王五")))
+        Assert.Contains("13800000001", IO.File.ReadAllLines(IO.Path.Combine(Server.Server.DataDir, "outbox.txt")).First(Function(l) l.Contains(text.Substring(6))))
+        Dim log As String() = IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "smslog", Now.ToString("yyyyMMdd") & ".log"))
+        Assert.Contains(log, Function(l) l.EndsWith("【成功】 13800000001 " & text.Replace("%name%", "张三")))
+    End Sub
+
+    <Fact>
+    Public Sub SMSSend_EmptyQueue_SaysSo()
+        Dim seen As String() = Ui.Menu("短信发送", handle:=Function(f)
+                                                         f.DialogResult = DialogResult.Cancel
+                                                         Return True
+                                                     End Function)
+        Assert.Contains("没有短信要发送，请退出此窗口。", seen)
+    End Sub
 End Class

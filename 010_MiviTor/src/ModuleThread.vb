@@ -37,7 +37,7 @@ Module ModuleThread
         Dim Txt As String
         Txt = Now.ToString("yyyy-MM-dd HH:mm:ss") & "      " & p
         Dim sw As System.IO.StreamWriter = f.AppendText()
-        sw.Write(Txt)
+        sw.WriteLine(Txt)
         sw.Flush()
         sw.Close()
     End Sub
