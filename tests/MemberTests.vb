@@ -30,6 +30,21 @@ Public Class MemberTests
         g.CurrentCell = g.Rows(i).Cells(0)
     End Sub
 
+    ' Fires the greeting form's send button; returns the messages shown, and in sent SMSSend_One's list once it is done.
+    Private Shared Function Send(ByVal z As Form, ByRef sent As String()) As String()
+        Dim r As String() = {}
+        Dim m As String() = Ui.Fire(z, "Button13_Click", handle:=Function(o)
+                                                             Dim q As SMSSend_One = TryCast(o, SMSSend_One)
+                                                             If q Is Nothing Then Return True
+                                                             Assert.True(Ui.Until(Function() q.Button13.Enabled, 20))
+                                                             r = q.ListBox1.Items.Cast(Of String).ToArray
+                                                             q.Close()
+                                                             Return True
+                                                         End Function)
+        sent = r
+        Return m
+    End Function
+
     Private Shared Function Count(ByVal sql As String, ByVal ParamArray v() As Object) As Integer
         Return CInt(FIni_DB_Select(sql, "T", v).Tables("T").Rows(0).Item(0))
     End Function
@@ -64,13 +79,20 @@ Public Class MemberTests
     <Fact>
     Public Sub HolidayGreetings_ListsAllMembers_NoHoliday_SaysSo_ProgramGoesOn()
         AddMember("00001", "张三", "13800000001", #1/1/1990#)
-        Dim rows As Integer
+        Dim text As String = "%name%节日快乐%holiday% " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim rows As Integer, sent As String() = {}
         Dim seen As String() = Ui.Menu("会员节日祝福短信", handle:=Function(f)
-                                                               rows = CType(f, MemberJRZF).MySuperDataView1.GetRowsNumber
+                                                               Dim z As MemberJRZF = TryCast(f, MemberJRZF)
+                                                               If z Is Nothing Then Return True
+                                                               rows = z.MySuperDataView1.GetRowsNumber
+                                                               z.TextBox1.Text = text
+                                                               Send(z, sent)
                                                                f.DialogResult = DialogResult.Cancel
                                                                Return True
                                                            End Function)
         Assert.Equal(2, rows)
+        Dim holiday As String = Pub_DT_GetYLHoliday(Now.ToString("MM-dd"))
+        Assert.Equal(" 【成功】 13800000001 " & text.Replace("%name%", "张三").Replace("%holiday%", holiday), sent.Single.Substring(19))
         If Pub_DT_GetYLHoliday(Now.ToString("MM-dd")) = "" Then Assert.Contains("今天不是节日，无需发送祝福短信。", seen)
         Assert.NotNull(Opened(Of Main)())
     End Sub
@@ -145,14 +167,7 @@ Public Class MemberTests
                                                       z.TextBox1.Text = New String("长"c, 70)
                                                       seen.AddRange(Ui.Fire(z, "Button13_Click"))
                                                       z.TextBox1.Text = text
-                                                      seen.AddRange(Ui.Fire(z, "Button13_Click", handle:=Function(o)
-                                                                                                              Dim q As SMSSend_One = TryCast(o, SMSSend_One)
-                                                                                                              If q Is Nothing Then Return True
-                                                                                                              Assert.True(Ui.Until(Function() q.Button13.Enabled, 20))
-                                                                                                              sent = q.ListBox1.Items.Cast(Of String).ToArray
-                                                                                                              q.Close()
-                                                                                                              Return True
-                                                                                                          End Function))
+                                                      seen.AddRange(Send(z, sent))
                                                       z.Close()
                                                       Return True
                                                   End Function))
@@ -175,5 +190,48 @@ Public Class MemberTests
                                                          Return True
                                                      End Function)
         Assert.Contains("没有短信要发送，请退出此窗口。", seen)
+    End Sub
+
+    <Fact>
+    Public Sub SMSLog_ShowsLogs_DeletesOldOnes()
+        Dim dir As String = IO.Path.Combine(Application.StartupPath, "smslog")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "20200101.log"), "旧短信" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(dir, Now.ToString("yyyyMMdd") & ".log"), "今天的短信" & vbCrLf)
+        Ui.Menu("历史短信记录")
+        Dim f As XXWH_SMSLOG = Opened(Of XXWH_SMSLOG)()
+        Assert.Equal(2, f.ListBox1.Items.Count)
+        f.ListBox1.SelectedItem = "20200101.log"
+        Ui.Fire(f, "ListBox1_Click")
+        Assert.Contains("旧短信", f.RichTextBox1.Text)
+        f.ComboBox2.SelectedItem = "保留当月"
+        Assert.Contains("删除1个日志文件", Ui.Fire(f, "Button1_Click"))
+        Assert.Equal({Now.ToString("yyyyMMdd") & ".log"}, f.ListBox1.Items.Cast(Of String).ToArray)
+        Assert.Contains("没有可删除日志。", Ui.Fire(f, "Button1_Click"))
+    End Sub
+
+    <Fact>
+    Public Sub OffRepeat_FindsDuplicatesByGroup_DeletesTheTicked()
+        Assert.True(FIni_DB_Exece("insert into SMSGroup (GroupName) values ('朋友')"))
+        For Each m As String In {"13800000001", "13800000001", "13800000002"}
+            Assert.True(FIni_DB_Exece("insert into SMSMobileNote (Name, Mobile, GroupID) values ('甲', ?, 1)", m))
+        Next
+        Dim seen As New List(Of String)
+        seen.AddRange(Ui.Menu("过滤重复号码", handle:=Function(f)
+                                                     Dim o As XXWH_OFFREPEAT = TryCast(f, XXWH_OFFREPEAT)
+                                                     If o Is Nothing Then Return True
+                                                     Assert.Equal({"(朋友)组 --- --- 手机号(13800000001)重复"}, o.ComboBox1.Items.Cast(Of String).ToArray)
+                                                     seen.AddRange(Ui.Fire(o, "Button16_Click"))
+                                                     o.ComboBox1.SelectedIndex = 0
+                                                     Assert.Equal(3, o.MySuperDataView1.GetRowsNumber)
+                                                     o.MySuperDataView1.CheckBoxCellValue(1, 0) = False
+                                                     seen.AddRange(Ui.Fire(o, "Button16_Click"))
+                                                     o.Close()
+                                                     Return True
+                                                 End Function))
+        Assert.Contains("没有选择重复数据，请先选择重复数据！", seen)
+        Assert.Equal(1, Count("select count(*) from SMSMobileNote where Mobile = '13800000001'"))
+        Assert.Equal(2, Count("select count(*) from SMSMobileNote"))
     End Sub
 End Class
