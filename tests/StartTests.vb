@@ -80,4 +80,27 @@ Public Class StartTests
         Assert.Contains("用户名或密码错误，请重新输入。", seen)
     End Sub
 
+    <Fact>
+    Public Sub Menu_OpensEachScreen()
+        Menu("历史操作记录")
+        Dim m As Main = Opened(Of Main)()
+        Dim failed As New List(Of String)
+        For Each item As ToolStripMenuItem In m.MenuStrip1.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(t) t.DropDownItems.OfType(Of ToolStripMenuItem)).ToList
+            If item.Text = "退出系统" OrElse item.Text = "数据库修复" Then Continue For
+            Dim shown As New List(Of String), before As Form = m.ActiveMdiChild
+            Try
+                Msgs(Sub() item.PerformClick(), Function(f)
+                                                    shown.Add(f.GetType.Name)
+                                                    Return False
+                                                End Function)
+            Catch ex As Exception
+                failed.Add(item.Text & ": " & ex.GetBaseException.Message)
+                Continue For
+            End Try
+            Dim screen As Form = If(shown.Count > 0, Nothing, m.ActiveMdiChild)
+            If shown.Count = 0 AndAlso (screen Is Nothing OrElse screen Is before OrElse Not screen.Visible) Then failed.Add(item.Text & ": nothing shown")
+        Next
+        Assert.Empty(failed)
+    End Sub
+
 End Class
