@@ -29,13 +29,13 @@ Public Class SettingsTests
     <Fact>
     Public Sub Categories_ListedWithSizeGroups_RowShowsItsSizes()
         FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M\L")
-        FIni_DB_Exece("insert into GoodsTypeManage (TypeName, upLevel, SizeGroupID) values (?, 0, 1)", "上衣")
+        FIni_DB_Exece("update GoodsTypeManage set SizeGroupID = 1 where TypeName = ?", "服装")
         FIni_DB_Exece("insert into GoodsTypeManage (TypeName, upLevel, SizeGroupID) values (?, 1, 9)", "T恤")
         Ui.Menu("商品类别")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
         With f.MySuperDataView1
-            Assert.Equal({"上衣", "所有服装", "女装"}, {.setUnitValue_TextBox(1, 0), .setUnitValue_TextBox(2, 0), .setUnitValue_TextBox(3, 0)})
-            Assert.Equal({"T恤", "上衣"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1)})
+            Assert.Equal({"服装", "所有服装", "女装"}, {.setUnitValue_TextBox(1, 0), .setUnitValue_TextBox(2, 0), .setUnitValue_TextBox(3, 0)})
+            Assert.Equal({"T恤", "服装"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1)})
         End With
         Pick(f.MySuperDataView1, 0)
         Fire(f, "MySuperDataView1_Click")
