@@ -15,7 +15,7 @@ Friend Module Ui
                                    If msg Is Nothing AndAlso m.GetType.Name Like "MsgForm*" Then msg = CType(m.Controls("Msg"), Label).Text
                                    If Not seen.Contains(If(msg, m.Text)) OrElse msg IsNot Nothing Then seen.Add(If(msg, m.Text))
                                    If msg Is Nothing AndAlso handle IsNot Nothing AndAlso done.Add(m) AndAlso handle(m) Then Return
-                                   m.Close()
+                                   m.DialogResult = DialogResult.Cancel   ' closes a modal form, also while its Load runs
                                End Sub
             t.Start()
             act()
