@@ -15,9 +15,7 @@ Public Class DeviceTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
         PubForm = Nothing
         For Each n As String In {"Template/T0000.template", "Template/copy1.template", "open.exe", "drawer-opened"}
             IO.File.Delete(IO.Path.Combine(Application.StartupPath, n))
@@ -27,10 +25,6 @@ Public Class DeviceTests
     Private Function Open() As XXWH_PJDYKSJSZ
         Ui.Menu("打印外设配置")
         Return Opened(Of XXWH_PJDYKSJSZ)()
-    End Function
-
-    Private Function Row(ByVal sql As String) As DataRow
-        Return FIni_DB_Select(sql, "t").Tables("t").Rows(0)
     End Function
 
     ' Picks a tool, then clicks the canvas at (x, y); returns the object placed.
@@ -74,7 +68,7 @@ Public Class DeviceTests
         Assert.Contains("<H>S|[OrderID]|60|83</H>", text)
         Assert.Contains("<H>C|———————————————|0|103</H>", text)
         Assert.Equal({"默认模板(T0000)设置成功。"}, Fire(f, "PictureBox6_Click"))
-        Assert.Equal("T0000", Row("select Template from XPPrinter").Item(0))
+        Assert.Equal("T0000", Rows("select Template from XPPrinter")(0).Item(0))
     End Sub
 
     <Fact>
@@ -116,7 +110,7 @@ Public Class DeviceTests
         f.TextBox6.Text = "68"
         f.NumericUpDown5.Value = 2
         Assert.Equal({"小票打印机设置成功。"}, Fire(f, "Button5_Click"))
-        Assert.Equal({"", "2", "1"}, Row("select PrinterName, Times, Flg from XPPrinter").ItemArray.Select(Function(o) CStr(o)))
+        Assert.Equal({"", "2", "1"}, Rows("select PrinterName, Times, Flg from XPPrinter")(0).ItemArray.Select(Function(o) CStr(o)))
         Fire(f, "PictureBox7_Click")
         Assert.Equal({"74", "68"}, {f.ComboBox3.Text, f.TextBox6.Text})
         f.CheckBox5.Checked = True
@@ -127,7 +121,7 @@ Public Class DeviceTests
         f.CheckBox1.Checked = True
         Assert.Empty(Fire(f, "CheckBox1_Click"))
         Assert.Equal({"小票打印机设置成功。"}, Fire(f, "Button5_Click"))
-        Assert.Equal({NoPort, "9600", "2"}, Row("select ComName, BaudRate, Flg from XPPrinter").ItemArray.Select(Function(o) CStr(o)))
+        Assert.Equal({NoPort, "9600", "2"}, Rows("select ComName, BaudRate, Flg from XPPrinter")(0).ItemArray.Select(Function(o) CStr(o)))
         Assert.Equal("2", Ini_Printer_Flg)
     End Sub
 
@@ -153,7 +147,7 @@ Public Class DeviceTests
         f.ComboBox6.Text = "9600"
         f.CheckBox3.Checked = True
         Assert.Equal({"设置成功！请返回继续其他操作。"}, Fire(f, "Button21_Click"))
-        Assert.Equal({NoPort, "9600", "0"}, Row("select ComName, Parity, Flg from CustomerMonitor").ItemArray.Select(Function(o) CStr(o)))
+        Assert.Equal({NoPort, "9600", "0"}, Rows("select ComName, Parity, Flg from CustomerMonitor")(0).ItemArray.Select(Function(o) CStr(o)))
         Assert.Equal({"您是否看到了'88888888'显示？如果看到测试成功，否则测试失败。"}, Fire(f, "Button19_Click"))
     End Sub
 
@@ -168,7 +162,7 @@ Public Class DeviceTests
         Assert.True(f.RadioButton2.Checked)
         f.CheckBox2.Checked = True
         Assert.Equal({"钱箱设置成功。"}, Fire(f, "Button18_Click"))
-        Assert.Equal({"1", "0"}, Row("select MBType, Flg from MoneyBox").ItemArray.Select(Function(o) CStr(o)))
+        Assert.Equal({"1", "0"}, Rows("select MBType, Flg from MoneyBox")(0).ItemArray.Select(Function(o) CStr(o)))
         Fire(f, "Button16_Click")
         Assert.True(Until(Function() IO.File.Exists(opened), 5))
         f.RadioButton1.Checked = True

@@ -16,18 +16,11 @@ Public Class MemberTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
     End Sub
 
     Private Sub AddMember(ByVal id As String, ByVal name As String, ByVal mobile As String, ByVal birthday As Date, Optional ByVal level As Integer = 1)
         Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Age, Sex, Mobile, Tel, Email, ID_Card, Address, birthday, grade, balance, InDataTime, Discount) values (?, ?, ?, '30', '男', ?, '', '', '', '', ?, 0, 0, ?, 1)", id, name, level, mobile, birthday, Now.Date))
-    End Sub
-
-    Private Shared Sub SelectRow(ByVal v As Control, ByVal i As Integer)
-        Dim g As DataGridView = v.Controls.Find("DataGridView1", True).OfType(Of DataGridView).First
-        g.CurrentCell = g.Rows(i).Cells(0)
     End Sub
 
     ' Fires the greeting form's send button; returns the messages shown, and in sent SMSSend_One's list once it is done.
@@ -43,10 +36,6 @@ Public Class MemberTests
                                                          End Function)
         sent = r
         Return m
-    End Function
-
-    Private Shared Function Count(ByVal sql As String, ByVal ParamArray v() As Object) As Integer
-        Return CInt(FIni_DB_Select(sql, "T", v).Tables("T").Rows(0).Item(0))
     End Function
 
     <Fact>
@@ -68,7 +57,7 @@ Public Class MemberTests
         f.TextBox2.Text = "会员7"
         Ui.Fire(f, "Button5_Click")
         Assert.Equal({"共1页", "12"}, {f.Label13.Text, CStr(f.MySuperDataView1.GetRowsNumber)})
-        SelectRow(f.MySuperDataView1, 1)
+        Pick(f.MySuperDataView1, 1)
         Ui.Fire(f, "MySuperDataView1_Click")
         Assert.Equal("13800000070", f.Label21.Text)
         Ui.Fire(f, "Button1_Click")
@@ -120,22 +109,22 @@ Public Class MemberTests
         Assert.Contains("会员ID已经存在，请重新设置。", Ui.Fire(g, "Button5_Click"))
         g.TextBox2.Text = "00002"
         Assert.Contains("添加新会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
-        Assert.Equal(1, Count("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002"))
+        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002")))
         Assert.Equal(3, Opened(Of VIPXFTJ)().MySuperDataView1.GetRowsNumber)
         ' edit the selected member
-        SelectRow(g.MySuperDataView1, 1)
+        Pick(g.MySuperDataView1, 1)
         Ui.Fire(g, "Timer1_Tick")
         Ui.Fire(g, "Button4_Click")
         g.TextBox3.Text = "李四四"
         Assert.Contains("修改会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
-        Assert.Equal(1, Count("select count(*) from member_Info where memberID = '00002' and memberName = '李四四'"))
+        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四'")))
         ' export, then delete the selected member
         Ui.Fire(g, "Button13_Click")
         Assert.Contains(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "excel")), Function(x) IO.File.ReadAllText(x).Contains("李四四"))
-        SelectRow(g.MySuperDataView1, 1)
+        Pick(g.MySuperDataView1, 1)
         Ui.Fire(g, "Timer1_Tick")
         Assert.Contains("删除会员成功！请返回继续其他操作。", Ui.Fire(g, "Button6_Click"))
-        Assert.Equal(0, Count("select count(*) from member_Info where memberID = '00002'"))
+        Assert.Equal(0, CInt(Value("select count(*) from member_Info where memberID = '00002'")))
         Ui.Fire(g, "Button8_Click")
         Assert.Contains("13800000001", Opened(Of XXWH_SMSCENTER)().TextBox3.Text)
         Ui.Fire(g, "Button10_Click")
@@ -154,7 +143,7 @@ Public Class MemberTests
                                                       Dim z As MemberSRZF = TryCast(f, MemberSRZF)
                                                       If z Is Nothing Then Return True
                                                       Assert.Equal(4, z.MySuperDataView1.GetRowsNumber)
-                                                      SelectRow(z.MySuperDataView1, 1)
+                                                      Pick(z.MySuperDataView1, 1)
                                                       Ui.Fire(z, "MySuperDataView1_Click")
                                                       Assert.False(z.MySuperDataView1.CheckBoxCellValue(1, 1))
                                                       Ui.Fire(z, "MySuperDataView1_Click")
@@ -231,7 +220,7 @@ Public Class MemberTests
                                                      Return True
                                                  End Function))
         Assert.Contains("没有选择重复数据，请先选择重复数据！", seen)
-        Assert.Equal(1, Count("select count(*) from SMSMobileNote where Mobile = '13800000001'"))
-        Assert.Equal(2, Count("select count(*) from SMSMobileNote"))
+        Assert.Equal(1, CInt(Value("select count(*) from SMSMobileNote where Mobile = '13800000001'")))
+        Assert.Equal(2, CInt(Value("select count(*) from SMSMobileNote")))
     End Sub
 End Class

@@ -16,9 +16,7 @@ Public Class OrderTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
         PubForm = Nothing
     End Sub
 
@@ -33,13 +31,8 @@ Public Class OrderTests
     End Function
 
     Private Function State(ByVal id As String) As String
-        Return FIni_DB_Select("select State from OrderGoods where OrderGoodsID = ?", "T", id).Tables("T").Rows(0)(0).ToString
+        Return Value("select State from OrderGoods where OrderGoodsID = ?", id).ToString
     End Function
-
-    Private Shared Sub SelectRow(ByVal f As XSDH, ByVal i As Integer)
-        Dim g As DataGridView = CType(f.MySuperDataView1.Controls.Find("DataGridView1", True)(0), DataGridView)
-        g.CurrentCell = g.Rows(i).Cells(0)
-    End Sub
 
     <Fact>
     Public Sub O1_Opening_ListsPendingOrders()
@@ -70,7 +63,7 @@ Public Class OrderTests
         Assert.Equal(New String() {"100.00", "0.80", "160.00", "110.00", "张三", "红", "L"}, {f.Label13.Text, f.Label15.Text, f.Label17.Text, f.TextBox7.Text, f.TextBox10.Text, f.TextBox3.Text, f.TextBox4.Text})
         Assert.Equal({"订单号" & id & "定货成功。"}, Fire(f, "Button15_Click"))
         Assert.False(f.Panel4.Visible)
-        Dim r As DataRow = FIni_DB_Select("select GoodID, memberID, memberName, OrderNumber, OrderPrice, State from OrderGoods where OrderGoodsID = ?", "T", id).Tables("T").Rows(0)
+        Dim r As DataRow = Rows("select GoodID, memberID, memberName, OrderNumber, OrderPrice, State from OrderGoods where OrderGoodsID = ?", id)(0)
         Assert.Equal(New Object() {"G001", "M001", "张三", 2, 50D, "0"}, r.ItemArray)
         Assert.Equal("G001", f.MySuperDataView1.setUnitValue_TextBox(1, 0))
     End Sub
@@ -85,7 +78,7 @@ Public Class OrderTests
         f.TextBox10.Text = "李四"
         f.DateTimePicker2.Value = f.DateTimePicker1.Value
         Assert.Equal({"有效时间不能早于或同于定货时间。"}, Fire(f, "Button15_Click"))
-        Assert.Equal(0, FIni_DB_Select("select * from OrderGoods", "T").Tables("T").Rows.Count)
+        Assert.Equal(0, Rows("select * from OrderGoods").Count)
     End Sub
 
     Private Function Search(ByVal f As XSDH, ByVal index As Integer) As String()
@@ -117,7 +110,7 @@ Public Class OrderTests
     Public Sub O4_CancelOrder()
         Order("A01", "G001", "0")
         Dim f As XSDH = Open()
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Fire(f, "Button3_Click")
         Assert.True(f.Panel5.Visible)
         Assert.Equal({"A01", "M001", "路1号"}, {f.Label37.Text, f.Label78.Text, f.Label81.Text})
@@ -130,7 +123,7 @@ Public Class OrderTests
     Public Sub O5_SellOrder_TillOpensWithOrderAndDeposit()
         Order("A01", "G001", "0")
         Dim f As XSDH = Open()
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Fire(f, "Button2_Click")
         Assert.True(f.Panel10.Visible)
         Assert.Equal("80.00", f.TextBox15.Text)
@@ -151,9 +144,9 @@ Public Class OrderTests
         Order("A01", "G999", "0")
         Order("A02", "", "0")
         Dim f As XSDH = Open()
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Assert.Equal({"库存中还没有此商品记录，无法销售。您可先进货或作无码销售。"}, Fire(f, "Button2_Click"))
-        SelectRow(f, 1)
+        Pick(f.MySuperDataView1, 1)
         Fire(f, "Button2_Click")
         Assert.True(f.Panel8.Visible)
         f.TextBox8.Text = "5x"
@@ -185,15 +178,15 @@ Public Class OrderTests
         Order("A01", "G001", "0")
         Order("A02", "G001", "0")
         Dim f As XSDH = Open()
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Fire(f, "Button3_Click")
         Fire(f, "Button8_Click")
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Fire(f, "Button3_Click")
         Assert.Equal("A02", f.Label37.Text)
         Dim id As String = NewOrder(f)
         Fire(f, "Button15_Click")
-        SelectRow(f, 0)
+        Pick(f.MySuperDataView1, 0)
         Fire(f, "Button3_Click")
         Assert.Equal(id, f.Label37.Text)
     End Sub

@@ -20,19 +20,7 @@ Public Class PurchaseTests
     Public Sub Dispose() Implements IDisposable.Dispose
         PubForm = Nothing
         PubMiniForm = Nothing
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
-    End Sub
-
-    Private Shared Function Value(ByVal sql As String, ByVal ParamArray v() As Object) As Object
-        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows(0)(0)
-    End Function
-
-    ''' <summary>Makes row y of a MySuperDataView the selected one, as a click on it does.</summary>
-    Private Shared Sub Pick(ByVal v As MySuperDataView.MySuperDataView, ByVal y As Integer)
-        Dim g As DataGridView = CType(v.GetType.GetProperty("DataGridView1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(v), DataGridView)
-        g.CurrentCell = g.Rows(y).Cells(0)
+        CloseAll()
     End Sub
 
     Private Function OpenJHGL() As JHGL

@@ -47,20 +47,13 @@ Public Class ReportTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ini_decimal = places
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
     End Sub
 
     ' The grid's rows (without the empty last one) as "cell|cell|…" over the given columns.
     Private Shared Function Rows(ByVal g As MySuperDataView.MySuperDataView, ByVal ParamArray cols() As Integer) As String()
         Return Enumerable.Range(0, CInt(g.GetRowsNumber) - 1).Select(Function(r) String.Join("|", cols.Select(Function(c) g.setUnitValue_TextBox(c, r)))).ToArray
     End Function
-
-    Private Shared Sub Pick(ByVal g As Control, ByVal row As Integer)
-        Dim v As DataGridView = g.Controls.OfType(Of DataGridView).First
-        v.CurrentCell = v.Rows(row).Cells(0)
-    End Sub
 
     ' The lines of the sheet the Excel stand-in wrote, each split into its cells.
     Private Shared Function Sheet(ByVal name As String) As String()()
@@ -244,7 +237,7 @@ Public Class ReportTests
         Fire(f, "Button10_Click")
         Assert.Equal({"日常费用|【支出】|30.00|admin|电费", "其他收入|【收入】|50.00|admin|"}, Rows(f.MySuperDataView1, 2, 3, 4, 5, 6))
         Assert.Equal("-680.00", f.Label9.Text)
-        Assert.Equal({"1|-730", "0|-680"}, FIni_DB_Select("select Direction, MoneyBox from Payment order by ID", "P").Tables("P").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDec(r(1)).ToString("0")))
+        Assert.Equal({"1|-730", "0|-680"}, TestDb.Rows("select Direction, MoneyBox from Payment order by ID").Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDec(r(1)).ToString("0")))
         ' Edit the expense: its remark stays, the box takes back 30 and pays 45.
         Pick(f.MySuperDataView1, 0)
         Fire(f, "MySuperDataView1_Click")
@@ -259,7 +252,7 @@ Public Class ReportTests
         Fire(f, "Button13_Click")
         Assert.Equal(-745D, GetMoneyBox(0, 0))
         Assert.Equal("-745.00", f.Label9.Text)
-        Assert.Equal(1, FIni_DB_Select("select ID from Payment", "P").Tables("P").Rows.Count)
+        Assert.Equal(1, TestDb.Rows("select ID from Payment").Count)
         ' Look up by month and type, export.
         f.CheckBox2.Checked = True
         f.ComboBox1.SelectedIndex = 1
@@ -302,6 +295,6 @@ Public Class ReportTests
         Pick(f.MySuperDataView2, 1)
         Fire(f, "Button4_Click")
         Assert.Equal({"0001|日常费用"}, Rows(f.MySuperDataView2, 1, 2))
-        Assert.Equal(1, FIni_DB_Select("select ID from FeesType", "F").Tables("F").Rows.Count)
+        Assert.Equal(1, TestDb.Rows("select ID from FeesType").Count)
     End Sub
 End Class

@@ -27,7 +27,7 @@ Public Class ServerTests
         End Using
         Dim contacts As String = IO.File.ReadAllText(IO.Path.Combine(Server.Server.DataDir, "contacts.txt")).Trim
         Assert.Equal(contacts, String.Join("*", Module_Ini.Ini_KF_Address, Module_Ini.Ini_KF_TEL, Module_Ini.Ini_KF_QQ, Module_Ini.Ini_KF_MSN, Module_Ini.Ini_KF_Email, Module_Ini.Ini_KF_URL))
-        Dim row As DataRow = Module_Ini.FIni_DB_Select("select Address, KFTel, QQ, MSN, Email, Url from ZaldaRixInfo", "KF").Tables("KF").Rows(0)
+        Dim row As DataRow = Rows("select Address, KFTel, QQ, MSN, Email, Url from ZaldaRixInfo")(0)
         Assert.Equal(contacts, String.Join("*", row.ItemArray))
     End Sub
 

@@ -11,20 +11,8 @@ Public Class SettingsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
     End Sub
-
-    ' Makes row the current row of a MySuperDataView grid, as a click on it does.
-    Private Shared Sub Pick(ByVal v As Control, ByVal row As Integer)
-        Dim g As DataGridView = v.Controls.OfType(Of Control).SelectMany(Function(c) c.Controls.OfType(Of Control)().Concat({c})).OfType(Of DataGridView).First
-        g.CurrentCell = g.Rows(row).Cells(0)
-    End Sub
-
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray v() As Object) As DataRowCollection
-        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows
-    End Function
 
     <Fact>
     Public Sub Categories_ListedWithSizeGroups_RowShowsItsSizes()

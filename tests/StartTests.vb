@@ -11,9 +11,7 @@ Public Class StartTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
+        CloseAll()
     End Sub
 
     Private Function Start() As IniForm
@@ -56,18 +54,10 @@ Public Class StartTests
         Assert.Null(Opened(Of login)())
     End Sub
 
-    Private Function LogIn(ByVal pw As String) As Boolean
-        Dim f As New login
-        f.Show()
-        f.TextBox1.Text = "admin"
-        f.TextBox2.Text = pw
-        seen = Msgs(Sub() f.Button1.PerformClick())
-        Return Until(Function() Opened(Of Main)() IsNot Nothing, 3)
-    End Function
-
     <Fact>
     Public Sub Login_SeedEmployee_OpensMainWithRights()
-        Assert.True(LogIn("123456"))
+        LogIn("123456")
+        Assert.NotNull(Opened(Of Main)())
         Dim m As Main = Application.OpenForms.OfType(Of Main).First
         Dim sell As ToolStripMenuItem = CType(m.MenuStrip1.Items(0), ToolStripMenuItem)
         Assert.Equal(MIni_CheckRight(Ini_UserRight, 0), sell.DropDownItems(0).Enabled)
@@ -76,8 +66,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub Login_WrongPassword_Fails()
-        Assert.False(LogIn("wrong"))
-        Assert.Contains("用户名或密码错误，请重新输入。", seen)
+        Assert.Contains("用户名或密码错误，请重新输入。", LogIn("wrong"))
+        Assert.Null(Opened(Of Main)())
     End Sub
 
     <Fact>

@@ -11,4 +11,14 @@ Friend Module TestDb
         End Using
         Return db
     End Function
+
+    ''' <summary>The rows of a query of the program's database, with values for its ? placeholders.</summary>
+    Function Rows(ByVal sql As String, ByVal ParamArray v() As Object) As DataRowCollection
+        Return MiviTor.Module_Ini.FIni_DB_Select(sql, "T", v).Tables("T").Rows
+    End Function
+
+    ''' <summary>The first column of the first row of a query.</summary>
+    Function Value(ByVal sql As String, ByVal ParamArray v() As Object) As Object
+        Return Rows(sql, v)(0)(0)
+    End Function
 End Module

@@ -18,12 +18,6 @@ Public Class TillTests
         Ini_StockIsZero_Flg = zeroSell
     End Sub
 
-    Private Sub CloseAll()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Dispose()
-        Next
-    End Sub
-
     ''' <summary>Puts a good into goodStock and its batch table goodStock_B1 (as JHGL does).</summary>
     Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100)
         If Not FIni_IsExists("goodStock_B1") Then FIni_CreatTable_PICI("B1")
@@ -77,19 +71,14 @@ Public Class TillTests
         Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Sex, Address, grade, balance) values (?,?,?,?,?,?,?)", "M001", "张三", 2, "男", "北京", 500, 50))
     End Sub
 
-    Private Function Scalar(ByVal sql As String, ByVal ParamArray v() As Object) As Object
-        Return FIni_DB_Select(sql, "T", v).Tables("T").Rows(0)(0)
-    End Function
-
     ''' <summary>The first row of sql as trimmed texts.</summary>
     Private Function Row(ByVal sql As String) As String()
-        Return FIni_DB_Select(sql, "T").Tables("T").Rows(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
+        Return Rows(sql)(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
     End Function
 
     ''' <summary>Selects line y of the grid of a sheet: MySuperDataView1 (the first), myDV2 or myDV3.</summary>
     Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer, Optional ByVal sheet As String = "MySuperDataView1")
-        Dim g As DataGridView = CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control).Controls.OfType(Of DataGridView).First
-        g.CurrentCell = g.Rows(y).Cells(1)
+        Pick(CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control), y, 1)
     End Sub
 
     Private Function Key(ByVal f As XSGL, ByVal k As Keys) As String()
@@ -283,8 +272,8 @@ Public Class TillTests
         Assert.False(f.Panel13.Visible)
         Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
         Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, Row("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell))
-        Assert.Equal(3, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
-        Assert.Equal(200D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal(3, CInt(Value("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(200D, CDec(Value("select Money from MoneyBox")))
     End Sub
 
     ''' <summary>Opens the till, puts member M001 and one G1 (80.00 after the member discount) on the sale and opens checkout.</summary>
@@ -312,10 +301,10 @@ Public Class TillTests
         Fire(f, "Button16_Click")
         Assert.Equal({"30.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "30.00"))
-        Assert.Equal(0D, CDec(Scalar("select balance from member_Info")))
-        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Assert.Equal(0D, CDec(Value("select balance from member_Info")))
+        Assert.Equal(508, CInt(Value("select grade from member_Info")))
         Assert.Equal({"会员卡支付", "M001", "张三", "8", "80"}, Row("select CashType, MemberID, memberName, MemberPoint, ALLSellPrice from " & Sell))
-        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal(80D, CDec(Value("select Money from MoneyBox")))
         Assert.Equal("", f.TextBox1.Text)
     End Sub
 
@@ -329,9 +318,9 @@ Public Class TillTests
         Fire(f, "Button18_Click")
         Assert.Equal("77.00", f.TextBox8.Text)
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "77.00"))
-        Assert.Equal(200, CInt(Scalar("select grade from member_Info")))
-        Assert.Equal(0, CInt(Scalar("select MemberPoint from " & Sell)))
-        Assert.Equal(77D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal(200, CInt(Value("select grade from member_Info")))
+        Assert.Equal(0, CInt(Value("select MemberPoint from " & Sell)))
+        Assert.Equal(77D, CDec(Value("select Money from MoneyBox")))
     End Sub
 
     <Fact>
@@ -347,9 +336,9 @@ Public Class TillTests
         Assert.Empty(Fire(f, "Button20_Click"))
         Assert.Equal("50.00", f.TextBox8.Text)
         Assert.Contains("销售流水号000001销售完成。", Fire(f, "PictureBox15_Click"))
-        Assert.Equal(0, CInt(Scalar("select OFlg from Coupon where CouponID = ?", "C1")))
-        Assert.False(IsDBNull(Scalar("select UseTime from Coupon where CouponID = ?", "C1")))
-        Assert.Equal({"代金券支付", "50"}, {CStr(Scalar("select CashType from " & Sell)).Trim, CStr(Scalar("select Money from MoneyBox"))})
+        Assert.Equal(0, CInt(Value("select OFlg from Coupon where CouponID = ?", "C1")))
+        Assert.False(IsDBNull(Value("select UseTime from Coupon where CouponID = ?", "C1")))
+        Assert.Equal({"代金券支付", "50"}, {CStr(Value("select CashType from " & Sell)).Trim, CStr(Value("select Money from MoneyBox"))})
     End Sub
 
     <Fact>
@@ -357,8 +346,8 @@ Public Class TillTests
         Dim f As XSGL = MemberCheckout()
         PayType(f, 1)
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "0.00"))
-        Assert.Equal("银行卡支付", CStr(Scalar("select CashType from " & Sell)).Trim)
-        Assert.Equal(80D, CDec(Scalar("select Money from MoneyBox")))
+        Assert.Equal("银行卡支付", CStr(Value("select CashType from " & Sell)).Trim)
+        Assert.Equal(80D, CDec(Value("select Money from MoneyBox")))
         CloseAll()
         Assert.True(FIni_DB_Exece("update employee set popedom = ?", New String("1"c, 25) & "00000" & "11"))
         f = Till()
@@ -383,7 +372,7 @@ Public Class TillTests
         Dim c As CHONGZHI = Opened(Of CHONGZHI)()
         Assert.Equal("20.00", c.TextBox1.Text)
         Assert.Equal({"会员【张三】账户充值20.00元成功。"}, Fire(c, "Button1_Click"))
-        Assert.Equal(70D, CDec(Scalar("select balance from member_Info")))
+        Assert.Equal(70D, CDec(Value("select balance from member_Info")))
     End Sub
 
     <Fact>
@@ -404,9 +393,9 @@ Public Class TillTests
         r.TextBox3.Text = "1"
         r.TextBox4.Text = "尺码不合适"
         Assert.Equal({"流水号000001商品G1退货1件完成，退款100.00元。"}, Fire(r, "Button1_Click"))
-        Assert.Equal(5, CInt(Scalar("select InNumber from goodStock where GoodID = ?", "G1")))
-        Assert.Equal(0D, CDec(Scalar("select Money from MoneyBox")))
-        Assert.Equal("尺码不合适", CStr(Scalar("select Reason from returnGoods_" & Now.ToString("yyyyMM"))).Trim)
+        Assert.Equal(5, CInt(Value("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(0D, CDec(Value("select Money from MoneyBox")))
+        Assert.Equal("尺码不合适", CStr(Value("select Reason from returnGoods_" & Now.ToString("yyyyMM"))).Trim)
     End Sub
 
     <Fact>
@@ -443,7 +432,7 @@ Public Class TillTests
         Fire(f, "Button9_Click")
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "80.00"))
         Assert.Equal({"G2", "80", "M001", "8"}, Row("select GoodID, ALLSellPrice, MemberID, MemberPoint from " & Sell))
-        Assert.Equal(508, CInt(Scalar("select grade from member_Info")))
+        Assert.Equal(508, CInt(Value("select grade from member_Info")))
         Fire(f, "PictureBox4_Click")
         Assert.Equal(2, f.MySuperDataView1.GetRowsNumber)
     End Sub

@@ -33,17 +33,33 @@ Friend Module Ui
     ''' <summary>Logs in as the seed employee when Main is not open, then clicks Main's menu entry text
     ''' (handling the modal forms it shows as Msgs does); returns the messages shown.</summary>
     Function Menu(ByVal text As String, Optional ByVal handle As Func(Of Form, Boolean) = Nothing) As String()
-        If Opened(Of MiviTor.Main)() Is Nothing Then
-            Dim l As New MiviTor.login
-            l.Show()
-            l.TextBox1.Text = "admin"
-            l.TextBox2.Text = "123456"
-            Msgs(Sub() l.Button1.PerformClick())
-            Until(Function() Opened(Of MiviTor.Main)() IsNot Nothing, 5)
-        End If
+        If Opened(Of MiviTor.Main)() Is Nothing Then LogIn("123456")
         Dim item As ToolStripMenuItem = Opened(Of MiviTor.Main)().MenuStrip1.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)).First(Function(i) i.Text = text)
         Return Msgs(Sub() item.PerformClick(), handle)
     End Function
+
+    ''' <summary>Logs in as the seed employee admin with password pw; returns the messages shown.</summary>
+    Function LogIn(ByVal pw As String) As String()
+        Dim l As New MiviTor.login
+        l.Show()
+        l.TextBox1.Text = "admin"
+        l.TextBox2.Text = pw
+        LogIn = Msgs(Sub() l.Button1.PerformClick())
+        Until(Function() Opened(Of MiviTor.Main)() IsNot Nothing, 3)
+    End Function
+
+    ''' <summary>Makes row (column col) of a MySuperDataView the current cell, as a click on it does.</summary>
+    Sub Pick(ByVal grid As Control, ByVal row As Integer, Optional ByVal col As Integer = 0)
+        Dim g As DataGridView = CType(grid.Controls.Find("DataGridView1", True)(0), DataGridView)
+        g.CurrentCell = g.Rows(row).Cells(col)
+    End Sub
+
+    ''' <summary>Disposes every open form (a test's Dispose).</summary>
+    Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
+    End Sub
 
     Function Until(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim t As Date = Now.AddSeconds(seconds)
