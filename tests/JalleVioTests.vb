@@ -105,8 +105,8 @@ Public Class JalleVioTests
     <Fact>
     Public Sub N5_PublishUploadsTheShopsRows()
         ' The till's monthly sales table and a purchase batch table, as MiviTor creates them.
-        FIni_DB_Exece("CREATE TABLE sell_" & Ym & "([ID] autoincrement  primary key,[OrderID] char(6),[GoodID] char(25),[GoodName] char(30),[TypeName] char(5),[ColorName] char(10),[ColorEName] char(25),[Size] char(10),[OldPrice] MONEY ,[OutNumber] INTEGER,[Unit] char(6),[Supplier] char(20),[Season] char(2),[Discount] REAL,[SellPrice] MONEY,[AllSellPrice] MONEY,[OutDateTime] DATETIME,[EmployeeName] char(5),[MemberID] char(9),[memberName] char(10),[MemberPoint] INTEGER,[CashType] char(10),[Remark] char(5))")
-        FIni_DB_Exece("CREATE TABLE  goodStock_B1([ID] autoincrement  primary key,[GoodID] char(25),[GoodName] char(30),[BlockName] char(10),[TypeName] char(5),[ColorName] char(10),[ColorEName] char(25),[Size] char(10),[OldPrice] MONEY ,[InNumber] INTEGER,[Unit] char(6),[StockPrice] MONEY,[Supplier] char(20),[Season] char(2),[Discount] REAL,[SellPrice] MONEY,[InDateTime] DATETIME,[EmployeeName] char(5),[Remark] char(50),[IsPrint] char(1))")
+        MiviTor.Module_Ini.FIni_CreatTable_SellMonth(Ym)
+        MiviTor.Module_Ini.FIni_CreatTable_PICI("B1")
         For Each o As String In {"000001", "000002"}
             FIni_DB_Exece("insert into sell_" & Ym & " (OrderID,GoodID,GoodName,TypeName,OutNumber,SellPrice,AllSellPrice,OutDateTime,EmployeeName) values ('" & o & "','G1','衬衫','上衣',1,100,100,'" & Stamp & "','admin')")
         Next

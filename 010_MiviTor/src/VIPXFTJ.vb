@@ -268,6 +268,7 @@ Partial Public Class VIPXFTJ
 
         '关键字在别的窗体显示
         Call VIPXFTJ_GL.VIPXFTJ_GL_Ini(L, T)
+        VIPXFTJ_GL.MdiParent = Main
         VIPXFTJ_GL.Show()
     End Sub
 

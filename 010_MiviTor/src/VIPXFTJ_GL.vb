@@ -881,6 +881,7 @@ Public Class VIPXFTJ_GL
         Dim str As String = GetSMSList()
         XXWH_SMSCENTER.XXWH_SMSCENTER_Ini(nTop, nLeft)
         XXWH_SMSCENTER.TextBox3.Text = str
+        XXWH_SMSCENTER.MdiParent = Main
         XXWH_SMSCENTER.Show()
     End Sub
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
@@ -890,6 +891,7 @@ Public Class VIPXFTJ_GL
         XXWH_VSWSD.Top = nTop
         XXWH_VSWSD.Left = nLeft
         XXWH_VSWSD.Click_OnCase(2)
+        XXWH_VSWSD.MdiParent = Main
         XXWH_VSWSD.Show()
     End Sub
     Private Function GetMemberDis(ByVal p As String) As Decimal

@@ -708,6 +708,7 @@ Partial Public Class XSGL
                     Dim nLeft As Single = CSng(Me.Width / 2 + Me.Left - XSGL_TGGL.Width / 2)
                     Dim nTop As Single = CSng(Me.Height / 2 + Me.Top - XSGL_TGGL.Height / 2)
                     XSGL_TGGL.XSGL_TGGL_Ini(CInt(nLeft), CInt(nTop))
+                    XSGL_TGGL.MdiParent = Main
                     XSGL_TGGL.Show()
                 Else
                     myMsgBoxInfo(0, 0, "您没有销售退货权限，如需要此权限请联系超级管理员开通。")

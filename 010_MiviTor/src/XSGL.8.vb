@@ -573,6 +573,7 @@ Partial Public Class XSGL
             nTop = Me.Height / 2 + Me.Top - XSGL_TGGL.Height / 2
 
             XSGL_TGGL.XSGL_TGGL_Ini(nLeft, nTop)
+            XSGL_TGGL.MdiParent = Main
             XSGL_TGGL.Show()
         Else
             myMsgBoxInfo(0, 0, "您没有销售退货权限，如需要此权限请联系超级管理员开通。")

@@ -266,6 +266,7 @@ Partial Public Class XXWH_LYCXXSD
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         With XXWH_GPSD
             .XXWH_GPSD_Ini(Me.Left, Me.Top)
+            .MdiParent = Main
             .Visible = True
         End With
     End Sub

@@ -102,6 +102,7 @@ Public Class XXWH_SMSMOBILENOTE
         Next
         XXWH_SMSCENTER.XXWH_SMSCENTER_Ini(Me.Top, Me.Left)
         XXWH_SMSCENTER.TextBox3.Text = st
+        XXWH_SMSCENTER.MdiParent = Main
         XXWH_SMSCENTER.Show()
     End Sub
 
