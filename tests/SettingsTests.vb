@@ -31,6 +31,34 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Categories_NewEdit_SavedInGoodsTypeManage_EmptyNameRefused()
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M\L")
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "童装", "110\120")
+        Ui.Menu("商品类别")
+        Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
+        Fire(f, "Button8_Click")
+        Assert.True(f.Panel8.Visible)
+        Assert.Contains("类别名称输入错误，输入不能为空或包含单双引号。", Fire(f, "Button32_Click"))
+        f.TextBox6.Text = "T恤"
+        f.ComboBox5.SelectedItem = "服装"
+        f.ComboBox4.SelectedItem = "女装"
+        Assert.Equal("S\M\L", f.Label39.Text)
+        Assert.Contains("新建类别成功！请返回继续其他操作。", Fire(f, "Button32_Click"))
+        With f.MySuperDataView1
+            Assert.Equal({"T恤", "服装", "女装"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1), .setUnitValue_TextBox(3, 1)})
+        End With
+        Pick(f.MySuperDataView1, 1)
+        Fire(f, "Button9_Click")
+        Assert.Equal({"服装", "女装"}, {f.ComboBox2.Text, f.ComboBox3.Text})
+        f.CheckBox1.Checked = True
+        f.ComboBox3.SelectedItem = "童装"
+        Assert.Equal("110\120", f.Label5.Text)
+        Assert.Contains("修改类别成功！请返回继续其他操作。", Fire(f, "Button30_Click"))
+        Dim r As DataRow = Rows("select upLevel, SizeGroupID from GoodsTypeManage where TypeName=?", "T恤")(0)
+        Assert.Equal({0, 2}, {CInt(r(0)), CInt(r(1))})
+    End Sub
+
+    <Fact>
     Public Sub Colours_NewEditDelete_SavedInColor_BadNameRefused()
         Ui.Menu("颜色")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()

@@ -326,6 +326,50 @@ Partial Public Class XXWH_LYCXXSD
         ds.Dispose()
     End Function
 
+    '类别页：列出所属类别（GoodsTypeManage）和尺码组（SizeGroup）
+    Private Sub GoodsTypeCombo_Ini(ByVal cbType As ComboBox, ByVal cbSize As ComboBox)
+        cbType.Items.Clear()
+        cbSize.Items.Clear()
+        For Each r As DataRow In FIni_DB_Select("select TypeName from GoodsTypeManage order by ID", "SYXX").Tables("SYXX").Rows
+            cbType.Items.Add(r(0).ToString)
+        Next
+        For Each r As DataRow In FIni_DB_Select("select Name from SizeGroup order by ID", "SYXX").Tables("SYXX").Rows
+            cbSize.Items.Add(r(0).ToString)
+        Next
+    End Sub
+
+    '新建类别：打开 Panel8
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Try
+            GoodsTypeCombo_Ini(ComboBox5, ComboBox4)
+            TextBox6.Text = ""
+            Label39.Text = ""
+            Panel7.Visible = False
+            Panel8.Visible = True
+            TextBox6.Focus()
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
+        End Try
+    End Sub
+
+    '修改类别：打开 Panel7，选中所选类别现在的所属类别和尺码组
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Try
+            If MySuperDataView1.GetSelectRowNum >= ClassIDList.Count Then
+                myMsgBoxInfo(nTop, nLeft, "最后一行选择无效，请重新选择。")
+                Exit Sub
+            End If
+            GoodsTypeCombo_Ini(ComboBox2, ComboBox3)
+            CheckBox1.Checked = (MySuperDataView1.GetSelectRowsData(2) = "所有服装")
+            ComboBox2.SelectedIndex = ComboBox2.Items.IndexOf(MySuperDataView1.GetSelectRowsData(2))
+            ComboBox3.SelectedIndex = ComboBox3.Items.IndexOf(MySuperDataView1.GetSelectRowsData(3).Trim)
+            Panel8.Visible = False
+            Panel7.Visible = True
+        Catch ex As Exception
+            myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
+        End Try
+    End Sub
+
     '修改所选类别的所属类别和尺码组
     Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
         Dim n As Integer

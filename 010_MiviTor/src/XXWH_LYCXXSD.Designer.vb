@@ -34,6 +34,8 @@ Partial Class XXWH_LYCXXSD
         Me.MySuperDataView1 = New MySuperDataView.MySuperDataView
         Me.Label5 = New System.Windows.Forms.Label
         Me.Button29 = New System.Windows.Forms.Button
+        Me.Button8 = New System.Windows.Forms.Button
+        Me.Button9 = New System.Windows.Forms.Button
         Me.Panel7 = New System.Windows.Forms.Panel
         Me.Label23 = New System.Windows.Forms.Label
         Me.Label24 = New System.Windows.Forms.Label
@@ -192,6 +194,8 @@ Partial Class XXWH_LYCXXSD
         '
         Me.Panel2.Controls.Add(Me.Panel8)
         Me.Panel2.Controls.Add(Me.Panel7)
+        Me.Panel2.Controls.Add(Me.Button9)
+        Me.Panel2.Controls.Add(Me.Button8)
         Me.Panel2.Controls.Add(Me.Button29)
         Me.Panel2.Controls.Add(Me.Label5)
         Me.Panel2.Controls.Add(Me.MySuperDataView1)
@@ -213,7 +217,7 @@ Partial Class XXWH_LYCXXSD
         '
         Me.Label5.Location = New System.Drawing.Point(6, 312)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(360, 20)
+        Me.Label5.Size = New System.Drawing.Size(234, 20)
         Me.Label5.Text = ""
         '
         'Button29
@@ -223,6 +227,22 @@ Partial Class XXWH_LYCXXSD
         Me.Button29.Size = New System.Drawing.Size(94, 24)
         Me.Button29.TabIndex = 7
         Me.Button29.Text = "尺码组管理"
+        '
+        'Button8
+        '
+        Me.Button8.Location = New System.Drawing.Point(246, 308)
+        Me.Button8.Name = "Button8"
+        Me.Button8.Size = New System.Drawing.Size(60, 24)
+        Me.Button8.TabIndex = 41
+        Me.Button8.Text = "新建"
+        '
+        'Button9
+        '
+        Me.Button9.Location = New System.Drawing.Point(312, 308)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(60, 24)
+        Me.Button9.TabIndex = 42
+        Me.Button9.Text = "修改"
         '
         'Panel7
         '
@@ -783,6 +803,8 @@ Partial Class XXWH_LYCXXSD
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Button29 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents Label24 As System.Windows.Forms.Label

@@ -89,15 +89,14 @@ Partial Public Class XXWH_LYCXXSD
 
         select_table_name = "SYXX"
         Try
+            ClassIDList.Clear()
+            LBDJ_SizeGroupList.Clear()
+            MySuperDataView1.ClearMydataview()
             temp_ds = FIni_DB_Select(sql2, select_table_name)
             If temp_ds.Tables(select_table_name).Rows.Count > 0 Then
                 '定义表头和填充值
                 Dim cur_coumn As String
                 cur_row = 0
-                ' The grid and both lists are reset only when this first query returns rows.
-                ClassIDList.Clear()
-                LBDJ_SizeGroupList.Clear()
-                MySuperDataView1.ClearMydataview()
 
                 ' Result columns: 0 type name, 1 parent label, 2 size group name, 3 category id, 4
                 ' size group content. Only columns 0 to 2 are shown; the id and content go to the
