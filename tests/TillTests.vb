@@ -276,6 +276,15 @@ Public Class TillTests
         Assert.Equal(200D, CDec(Value("select Money from MoneyBox")))
     End Sub
 
+    <Fact>
+    Public Sub S9_ListPriceTotal_KeepsFractions_NoDiscountShowsNone()
+        Good("G1", 5, 59.5D)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Fire(f, "Button9_Click")
+        Assert.Equal({"59.50", "59.50", "0.00"}, {f.Label58.Text, f.Label66.Text, f.Label68.Text})
+    End Sub
+
     ''' <summary>Opens the till, puts member M001 and one G1 (80.00 after the member discount) on the sale and opens checkout.</summary>
     Private Function MemberCheckout() As XSGL
         Good("G1", 5, 100)
@@ -363,7 +372,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S10_Overpayment_IntoMemberAccount_NothingOverRefused()
+    Public Sub S10_Overpayment_IntoMemberAccount_OnceAndNoChange_NothingOverRefused()
         Dim f As XSGL = MemberCheckout()
         f.TextBox8.Text = "80"
         Assert.Equal({"没有多余金额可充入会员账户。"}, Fire(f, "PictureBox19_Click"))
@@ -373,10 +382,14 @@ Public Class TillTests
         Assert.Equal("20.00", c.TextBox1.Text)
         Assert.Equal({"会员【张三】账户充值20.00元成功。"}, Fire(c, "Button1_Click"))
         Assert.Equal(70D, CDec(Value("select balance from member_Info")))
+        Assert.Equal({"80.00", "0.00"}, {f.TextBox8.Text, f.Label62.Text})
+        Assert.Equal({"没有多余金额可充入会员账户。"}, Fire(f, "PictureBox19_Click"))
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "80.00"))
+        Assert.Equal({70D, 80D}, {CDec(Value("select balance from member_Info")), CDec(Value("select Money from MoneyBox"))})
     End Sub
 
     <Fact>
-    Public Sub S11_SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox()
+    Public Sub S11_SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox_NotTwice()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -396,6 +409,12 @@ Public Class TillTests
         Assert.Equal(5, CInt(Value("select InNumber from goodStock where GoodID = ?", "G1")))
         Assert.Equal(0D, CDec(Value("select Money from MoneyBox")))
         Assert.Equal("尺码不合适", CStr(Value("select Reason from returnGoods_" & Now.ToString("yyyyMM"))).Trim)
+        r.TextBox2.Text = "G1"
+        r.TextBox3.Text = "1"
+        r.TextBox4.Text = "尺码不合适"
+        Assert.Equal({"退货数量不能大于销售数量0。"}, Fire(r, "Button1_Click"))
+        Assert.Equal(5, CInt(Value("select InNumber from goodStock where GoodID = ?", "G1")))
+        Assert.Equal(0D, CDec(Value("select Money from MoneyBox")))
     End Sub
 
     <Fact>

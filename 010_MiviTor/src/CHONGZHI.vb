@@ -47,6 +47,9 @@ Public Class CHONGZHI
         End If
         Dim money As Decimal = CDec(TextBox1.Text.Trim)
         If FIni_DB_Exece("update member_Info set balance = balance + ? where memberID = ?", money, stMemberID) Then
+            ' 充入的多收金额不再作为找零退给顾客：调用的收银窗体的收款减去该金额。
+            Dim f As XSGL = TryCast(Application.OpenForms(stFormName), XSGL)
+            If f IsNot Nothing Then f.TextBox8.Text = (CDec(f.TextBox8.Text.Trim) - money).ToString("F2")
             Me.Close()
             myMsgBoxOK(0, 0, "会员【" & stMemberName & "】账户充值" & money.ToString("F2") & "元成功。")
         End If

@@ -721,7 +721,7 @@ Partial Public Class XSGL
     Private Function GetOldSellPriceOne() As Decimal
         Dim i, j As Integer
         Dim myPrice As Decimal
-        Dim value_price As Integer
+        Dim value_price As Decimal
         Dim value_Num As Integer
         Dim tempString As String
         Dim tempstr As String
@@ -737,10 +737,10 @@ Partial Public Class XSGL
 
         For i = 0 To MySuperDataView1.GetRowsNumber - 2
             tempstr = MySuperDataView1.setUnitValue_TextBox(6, i)
-            value_price = CInt(tempstr)
+            value_price = CDec(tempstr)
             tempstr = MySuperDataView1.setUnitValue_TextBox(9, i)
             value_Num = CInt(tempstr)
-            myPrice = CInt(value_Num * value_price) + myPrice
+            myPrice = value_Num * value_price + myPrice
         Next
 
         Return myPrice
@@ -754,7 +754,7 @@ Partial Public Class XSGL
     Private Function GetOldSellPriceTwo() As Decimal
         Dim i, j As Integer
         Dim myPrice As Decimal
-        Dim value_price As Integer
+        Dim value_price As Decimal
         Dim value_Num As Integer
         Dim tempString As String
         Dim tempstr As String
@@ -770,10 +770,10 @@ Partial Public Class XSGL
 
         For i = 0 To myDV2.GetRowsNumber - 2
             tempstr = myDV2.setUnitValue_TextBox(6, i)
-            value_price = CInt(tempstr)
+            value_price = CDec(tempstr)
             tempstr = myDV2.setUnitValue_TextBox(9, i)
             value_Num = CInt(tempstr)
-            myPrice = CInt(value_Num * value_price) + myPrice
+            myPrice = value_Num * value_price + myPrice
         Next
 
         Return myPrice
@@ -786,7 +786,7 @@ Partial Public Class XSGL
     Private Function GetOldSellPriceThree() As Decimal
         Dim i, j As Integer
         Dim myPrice As Decimal
-        Dim value_price As Integer
+        Dim value_price As Decimal
         Dim value_Num As Integer
         Dim tempString As String
         Dim tempstr As String
@@ -802,10 +802,10 @@ Partial Public Class XSGL
 
         For i = 0 To myDV3.GetRowsNumber - 2
             tempstr = myDV3.setUnitValue_TextBox(6, i)
-            value_price = CInt(tempstr)
+            value_price = CDec(tempstr)
             tempstr = myDV3.setUnitValue_TextBox(9, i)
             value_Num = CInt(tempstr)
-            myPrice = CInt(value_Num * value_price) + myPrice
+            myPrice = value_Num * value_price + myPrice
         Next
 
         Return myPrice

@@ -47,12 +47,16 @@ Public Class XSGL_TGGL
                 Exit Sub
             End If
             Dim r As DataRow = ds.Tables(t).Rows(0)
-            If nNumber > CInt(r(6)) Then
-                myMsgBoxInfo(0, 0, "退货数量不能大于销售数量" & r(6).ToString & "。")
+            Dim stMonth As String = Now.ToString("yyyyMM")
+            Dim nLeft As Integer = CInt(r(6))   '销售数量减去已退数量
+            If FIni_IsExists("returnGoods_" & stMonth) Then
+                nLeft -= Val(FIni_DB_Select("select sum([OutNumber]) from returnGoods_" & stMonth & " where OrderID=? and GoodID=?", t, stOrderID, stGoodID).Tables(t).Rows(0)(0).ToString)
+            End If
+            If nNumber > nLeft Then
+                myMsgBoxInfo(0, 0, "退货数量不能大于销售数量" & nLeft & "。")
                 Exit Sub
             End If
             Dim dReturn As Decimal = CDec(r(11)) * nNumber
-            Dim stMonth As String = Now.ToString("yyyyMM")
             If FIni_IsExists("returnGoods_" & stMonth) = False Then
                 FIni_CreatTable_returnGoods(stMonth)
             End If
