@@ -1,7 +1,7 @@
 Imports Xunit
 Imports MiviTor
 
-' Members and SMS (issue 11): VIPXFTJ, VIPXFTJ_GL, MemberSRZF, MemberJRZF, SMSSend_One, XXWH_SMSLOG, XXWH_OFFREPEAT,
+' Members and SMS (issue 11): VIPXFTJ, VIPXFTJ_GL, MemberSRZF, MemberJRZF, SMSSend_One, XXWH_SMSLOG, XXWH_SMSMOBILENOTE, XXWH_OFFREPEAT,
 ' opened from Main's menu, against the stand-in server (started in this process once, as ServerTests does).
 Public Class MemberTests
     Implements IDisposable
@@ -201,18 +201,25 @@ Public Class MemberTests
     End Sub
 
     <Fact>
-    Public Sub OffRepeat_FindsDuplicatesByGroup_DeletesTheTicked()
-        Assert.True(FIni_DB_Exece("insert into SMSGroup (GroupName) values ('朋友')"))
+    Public Sub OffRepeat_FindsPhoneBookDuplicatesByGroup_DeletesTheTicked()
+        Ui.Menu("手机号码簿")
+        Dim b As XXWH_SMSMOBILENOTE = Opened(Of XXWH_SMSMOBILENOTE)()
+        b.ComboBox1.Text = "朋友"
+        Ui.Fire(b, "Button1_Click")
         For Each m As String In {"13800000001", "13800000001", "13800000002"}
-            Assert.True(FIni_DB_Exece("insert into SMSMobileNote (Name, Mobile, GroupID) values ('甲', ?, 1)", m))
+            b.TextBox2.Text = "甲"
+            b.TextBox1.Text = m
+            Assert.Empty(Ui.Fire(b, "Button2_Click"))
         Next
+        Assert.Equal("13800000001  甲", b.ListBox1.GetItemText(b.ListBox1.Items(0)))
+        b.Close()
         Dim seen As New List(Of String)
         seen.AddRange(Ui.Menu("过滤重复号码", handle:=Function(f)
                                                      Dim o As XXWH_OFFREPEAT = TryCast(f, XXWH_OFFREPEAT)
                                                      If o Is Nothing Then Return True
                                                      Assert.Equal({"(朋友)组 --- --- 手机号(13800000001)重复"}, o.ComboBox1.Items.Cast(Of String).ToArray)
                                                      seen.AddRange(Ui.Fire(o, "Button16_Click"))
-                                                     o.ComboBox1.SelectedIndex = 0
+                                                     seen.AddRange(Ui.Msgs(Sub() o.ComboBox1.SelectedIndex = 0))
                                                      Assert.Equal(3, o.MySuperDataView1.GetRowsNumber)
                                                      o.MySuperDataView1.CheckBoxCellValue(1, 0) = False
                                                      seen.AddRange(Ui.Fire(o, "Button16_Click"))

@@ -20,6 +20,8 @@ Partial Class XXWH_SMSMOBILENOTE
         Me.ListBox1 = New System.Windows.Forms.ListBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button4 = New System.Windows.Forms.Button()
@@ -52,6 +54,7 @@ Partial Class XXWH_SMSMOBILENOTE
         '
         'ListBox1
         '
+        Me.ListBox1.DisplayMember = "Text"
         Me.ListBox1.ItemHeight = 12
         Me.ListBox1.Location = New System.Drawing.Point(20, 50)
         Me.ListBox1.Name = "ListBox1"
@@ -60,7 +63,7 @@ Partial Class XXWH_SMSMOBILENOTE
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(270, 50)
+        Me.Label2.Location = New System.Drawing.Point(270, 96)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(90, 20)
         Me.Label2.TabIndex = 4
@@ -69,14 +72,30 @@ Partial Class XXWH_SMSMOBILENOTE
         'TextBox1
         '
         Me.TextBox1.MaxLength = 11
-        Me.TextBox1.Location = New System.Drawing.Point(270, 73)
+        Me.TextBox1.Location = New System.Drawing.Point(270, 116)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(110, 21)
         Me.TextBox1.TabIndex = 5
         '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(270, 50)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(90, 20)
+        Me.Label3.TabIndex = 10
+        Me.Label3.Text = "姓名："
+        '
+        'TextBox2
+        '
+        Me.TextBox2.MaxLength = 20
+        Me.TextBox2.Location = New System.Drawing.Point(270, 70)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(110, 21)
+        Me.TextBox2.TabIndex = 4
+        '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(270, 105)
+        Me.Button2.Location = New System.Drawing.Point(270, 143)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(80, 25)
         Me.Button2.TabIndex = 6
@@ -84,7 +103,7 @@ Partial Class XXWH_SMSMOBILENOTE
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(270, 140)
+        Me.Button3.Location = New System.Drawing.Point(270, 172)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(80, 25)
         Me.Button3.TabIndex = 7
@@ -92,7 +111,7 @@ Partial Class XXWH_SMSMOBILENOTE
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(270, 175)
+        Me.Button4.Location = New System.Drawing.Point(270, 201)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(80, 25)
         Me.Button4.TabIndex = 8
@@ -100,7 +119,7 @@ Partial Class XXWH_SMSMOBILENOTE
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(270, 225)
+        Me.Button5.Location = New System.Drawing.Point(270, 230)
         Me.Button5.Name = "Button5"
         Me.Button5.Size = New System.Drawing.Size(80, 25)
         Me.Button5.TabIndex = 9
@@ -113,6 +132,8 @@ Partial Class XXWH_SMSMOBILENOTE
         Me.Controls.Add(Me.ComboBox1)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.ListBox1)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.TextBox2)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Button2)
@@ -135,6 +156,8 @@ Partial Class XXWH_SMSMOBILENOTE
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button

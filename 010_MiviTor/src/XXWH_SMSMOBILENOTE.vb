@@ -2,6 +2,15 @@
 ''' 手机号码簿：SMSGroup 分组及 SMSMobileNote 号码。
 ''' </summary>
 Public Class XXWH_SMSMOBILENOTE
+    ''' <summary>A number of the list: shows its name (Text, the DisplayMember) and reads as the number alone.</summary>
+    Private Class NoteItem
+        Public Property Mobile As String
+        Public Property Text As String
+        Public Overrides Function ToString() As String
+            Return Mobile
+        End Function
+    End Class
+
     Private myLeft As Integer
     Private myTop As Integer
     Private dsGroup As DataSet
@@ -44,9 +53,9 @@ Public Class XXWH_SMSMOBILENOTE
         Dim id As String = GetGroupID()
         If id = "" Then Exit Sub
         Try
-            Dim ds As DataSet = FIni_DB_Select("select Mobile from SMSMobileNote where GroupID = ? order by id", stTable, CInt(id))
+            Dim ds As DataSet = FIni_DB_Select("select Mobile, Name from SMSMobileNote where GroupID = ? order by id", stTable, CInt(id))
             For Each r As DataRow In ds.Tables(stTable).Rows
-                ListBox1.Items.Add(r(0).ToString.Trim)
+                ListBox1.Items.Add(New NoteItem With {.Mobile = r(0).ToString.Trim, .Text = r(0).ToString.Trim & "  " & r(1).ToString.Trim})
             Next
             ds.Dispose()
         Catch ex As Exception
@@ -81,8 +90,9 @@ Public Class XXWH_SMSMOBILENOTE
             myMsgBoxInfo(0, 0, "[" & stTel & "]手机号不正确")
             Exit Sub
         End If
-        If FIni_DB_Exece("insert into SMSMobileNote (Mobile, GroupID) values (?, ?)", stTel, CInt(id)) Then
+        If FIni_DB_Exece("insert into SMSMobileNote (Name, Mobile, GroupID) values (?, ?, ?)", TextBox2.Text.Trim, stTel, CInt(id)) Then
             TextBox1.Text = ""
+            TextBox2.Text = ""
             Mobile_Ini()
         End If
     End Sub
