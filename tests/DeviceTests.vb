@@ -17,7 +17,7 @@ Public Class DeviceTests
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
         PubForm = Nothing
-        For Each n As String In {"Template/T0000.template", "Template/copy1.template", "open.exe", "drawer-opened"}
+        For Each n As String In {"Template/T0000.template", "Template/copy1.template"}
             IO.File.Delete(IO.Path.Combine(Application.StartupPath, n))
         Next
     End Sub
@@ -152,19 +152,15 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub CashDrawer_SavedIntoMoneyBox_TestOpens()
+    Public Sub CashDrawer_SavedIntoMoneyBox_TestRunsTheOpener()
         Dim f As XXWH_PJDYKSJSZ = Open()
-        Dim opened As String = IO.Path.Combine(Application.StartupPath, "drawer-opened")
-        IO.File.Delete(opened)
-        IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "open.exe"), "#!/bin/sh" & vbLf & "touch '" & opened & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(Application.StartupPath, "open.exe")).WaitForExit()
         Fire(f, "PictureBox9_Click")
         Assert.True(f.RadioButton2.Checked)
         f.CheckBox2.Checked = True
         Assert.Equal({"钱箱设置成功。"}, Fire(f, "Button18_Click"))
         Assert.Equal({"1", "0"}, Rows("select MBType, Flg from MoneyBox")(0).ItemArray.Select(Function(o) CStr(o)))
-        Fire(f, "Button16_Click")
-        Assert.True(Until(Function() IO.File.Exists(opened), 5))
+        Assert.Empty(Fire(f, "Button16_Click"))   ' Shells open.exe beside the program (stubs/open)
+        Assert.Same(f, Opened(Of XXWH_PJDYKSJSZ)())
         f.RadioButton1.Checked = True
         Ini_Printer_Flg = "1"
         Assert.Equal({"请先设置小票打印机。"}, Fire(f, "Button16_Click"))
