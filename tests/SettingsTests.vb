@@ -212,9 +212,9 @@ Public Class SettingsTests
         Assert.Contains("没有可删除日志。", Fire(f, "Button1_Click_1"))
     End Sub
 
-    ' Main's 退出系统 with the SMS thread running and the backup folder set; act works inside SystemClose.
+    ' Main's 退出系统 with the SMS thread running and the backup folder dir (Nothing: the shipped one); act works inside SystemClose.
     Private Function Quit(ByVal dir As String, ByVal act As Action(Of Form)) As String()
-        FIni_DB_Exece("update System_Ini set Ini_DataBase_Path = ?", dir)
+        If dir IsNot Nothing Then FIni_DB_Exece("update System_Ini set Ini_DataBase_Path = ?", dir)
         Ini_SMS_ThreadFlg = False
         Ui.Menu("销售管理")
         Assert.True(ModuleThread.loginSMS_MyThread.IsAlive)
@@ -226,16 +226,22 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub Exit_WithBackup_CopiesDb_DropsThreeDaysOld_StopsSmsThread()
-        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath, "mivi13-bak") & "/"
-        IO.Directory.CreateDirectory(dir)
-        Dim old As String = dir & "opdb_" & Now.AddDays(-3).ToString("yyyyMMdd") & ".top3"
+        Dim cwd As String = Environment.CurrentDirectory, dir As String = IO.Path.Combine(Application.StartupPath, "db")
+        Dim old As String = IO.Path.Combine(dir, "opdb_" & Now.AddDays(-3).ToString("yyyyMMdd") & ".top3")
+        Dim backup As String = IO.Path.Combine(dir, "opdb_" & Now.ToString("yyyyMMdd") & ".top3")
         IO.File.WriteAllText(old, "")
-        Quit(dir, Sub(f) Fire(f, "Button9_Click"))
-        Assert.True(IO.File.Exists(dir & "opdb_" & Now.ToString("yyyyMMdd") & ".top3"))
-        Assert.False(IO.File.Exists(old))
+        Environment.CurrentDirectory = Application.StartupPath   ' the program is started from inside its folder
+        Try
+            Quit(Nothing, Sub(f) Fire(f, "Button9_Click"))
+            Assert.True(IO.File.Exists(backup))
+            Assert.False(IO.File.Exists(old))
+        Finally
+            Environment.CurrentDirectory = cwd
+            IO.File.Delete(old)
+            IO.File.Delete(backup)
+        End Try
         Assert.True(Until(Function() Not ModuleThread.loginSMS_MyThread.IsAlive, 3))
         Assert.Null(Opened(Of Main)())
-        IO.Directory.Delete(dir, True)
     End Sub
 
     <Fact>

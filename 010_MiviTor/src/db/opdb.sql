@@ -35,7 +35,7 @@ INSERT INTO CustomerMonitor (ComName, Parity, Flg) VALUES ('COM2', '2400', '1');
 INSERT INTO ZaldaRixInfo (Address, KFTel, QQ, MSN, Email, Url) VALUES ('', '', '', '', '', '');
 INSERT INTO NetQuery (Name, PW, ClentQuan) VALUES ('', '', '000000');
 INSERT INTO VersionInfo (RegisterID, SBID, DogOrderID, DogID, LoginPW) VALUES (NULL, NULL, NULL, NULL, NULL);
-INSERT INTO System_Ini (Ini_SellRound, Ini_decimal, Ini_GatheringModeFlg, Ini_ZeroSell, Ini_Company, Ini_DataBase_Path) VALUES (0, 2, '0', '1', '', 'db\');
+INSERT INTO System_Ini (Ini_SellRound, Ini_decimal, Ini_GatheringModeFlg, Ini_ZeroSell, Ini_Company, Ini_DataBase_Path) VALUES (0, 2, '0', '1', '', 'db/');
 INSERT INTO SMSWatch (WatchMobile, FirstLoginFlg, EachSellFlg, DeleteStockNoteFlg, DeleteSellNoteFlg, SellEmptyFlg, BuyerOrderFlg, HolidayBlessFlg, SellBriefingFlg, BirthdayBlessFlg, HolidayBless, BirthdayBless) VALUES ('', 0, 0, 0, 0, 0, 0, 0, 0, 0, '', '');
 INSERT INTO member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) VALUES ('非会员', 1, 0, 0, '0');
 INSERT INTO FeesType (Name, Direction, Money) VALUES ('日常费用', '1', 0);
