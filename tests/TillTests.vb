@@ -19,12 +19,12 @@ Public Class TillTests
     End Sub
 
     ''' <summary>Puts a good into goodStock and its batch table goodStock_B1 (as JHGL does).</summary>
-    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100)
+    Private Sub Good(ByVal id As String, ByVal stock As Integer, Optional ByVal price As Decimal = 100, Optional ByVal discount As Decimal = 1)
         If Not FIni_IsExists("goodStock_B1") Then FIni_CreatTable_PICI("B1")
         Assert.True(FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice, Supplier, Remark) values (?,?,?,?,?,?,?,?,?)",
-                                  id, "衬衫", "B1", "上衣", stock, 1, price, "供应商", ""))
+                                  id, "衬衫", "B1", "上衣", stock, discount, price, "供应商", ""))
         Assert.True(FIni_DB_Exece("insert into goodStock_B1 (GoodID, GoodName, BlockName, TypeName, ColorName, ColorEName, [Size], OldPrice, InNumber, Unit, StockPrice, Supplier, Season, Discount, SellPrice, InDateTime, EmployeeName, Remark, IsPrint) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
-                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", 1, price, Now, "admin", "", "0"))
+                                  id, "衬衫", "B1", "上衣", "红", "red", "L", price, stock, "件", 50, "供应商", "春", discount, price, Now, "admin", "", "0"))
     End Sub
 
     Private Function Till() As XSGL
@@ -63,6 +63,14 @@ Public Class TillTests
         Scan(f, New String("G"c, 26))
         Scan(f, "G'1")
         Assert.Equal(3, f.MySuperDataView1.GetRowsNumber)
+    End Sub
+
+    <Fact>
+    Public Sub S1_ScannedGood_ShowsItsStoredDiscount()
+        Good("G1", 5, 90, 0.9D)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Assert.Equal("0.9", Cell(f, 7, 0))
     End Sub
 
     ''' <summary>Member M001 张三 of level 金卡 (discount 0.8, 10 yuan a point, 100 points a yuan).</summary>

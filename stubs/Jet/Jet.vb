@@ -168,7 +168,8 @@ Namespace Global.System.Data.OleDb
             If decl.Contains("MONEY") OrElse decl.Contains("CURRENCY") OrElse decl.Contains("DECIMAL") Then Return GetType(Decimal)
             If decl.Contains("DATE") OrElse decl.Contains("TIME") Then Return GetType(Date)
             If decl.Contains("BIT") OrElse decl.Contains("YESNO") OrElse decl.Contains("BOOL") Then Return GetType(Boolean)
-            If decl.Contains("REAL") OrElse decl.Contains("FLOA") OrElse decl.Contains("DOUB") Then Return GetType(Double)
+            If decl.Contains("REAL") Then Return GetType(Single)
+            If decl.Contains("FLOA") OrElse decl.Contains("DOUB") Then Return GetType(Double)
             If decl.Contains("INT") OrElse decl.Contains("LONG") OrElse decl.Contains("COUNTER") Then Return GetType(Integer)
             Return Nothing
         End Function
