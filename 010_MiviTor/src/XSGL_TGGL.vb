@@ -49,7 +49,8 @@ Public Class XSGL_TGGL
             Dim r As DataRow = ds.Tables(t).Rows(0)
             Dim stMonth As String = Now.ToString("yyyyMM")
             Dim nLeft As Integer = CInt(r(6))   '销售数量减去已退数量
-            If FIni_IsExists("returnGoods_" & stMonth) Then
+            Dim bReturnTable As Boolean = FIni_IsExists("returnGoods_" & stMonth)
+            If bReturnTable Then
                 nLeft -= Val(FIni_DB_Select("select sum([OutNumber]) from returnGoods_" & stMonth & " where OrderID=? and GoodID=?", t, stOrderID, stGoodID).Tables(t).Rows(0)(0).ToString)
             End If
             If nNumber > nLeft Then
@@ -57,7 +58,7 @@ Public Class XSGL_TGGL
                 Exit Sub
             End If
             Dim dReturn As Decimal = CDec(r(11)) * nNumber
-            If FIni_IsExists("returnGoods_" & stMonth) = False Then
+            If bReturnTable = False Then
                 FIni_CreatTable_returnGoods(stMonth)
             End If
             If FIni_DB_Exece("insert into returnGoods_" & stMonth & " ([OrderID],[GoodID],[GoodName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[OutNumber],[Unit],[Supplier],[Season],[Discount],[SellPrice],[AllSellPrice],[OutDateTime],[EmployeeName],[MemberID],[MemberPoint],[CashType],[Reason],[ReasonEName],[REGoodsFlg],[Remark]) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", _
