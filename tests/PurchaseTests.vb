@@ -8,13 +8,10 @@ Public Class PurchaseTests
 
     Public Sub New()
         TestDb.Fresh()
-        ' The basic data a shop enters first (XXWH_LYCXXSD / XXWH_GPSD): a colour, a unit, the category (the shipped root),
-        ' a supplier and a size group.
-        FIni_DB_Exece("insert into color (ColorName, ColorEName) values (?, ?)", "红", "Red")
-        FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
+        ' The basic data a shop enters first (XXWH_LYCXXSD / XXWH_GPSD) beside the seed's colours, units and size group:
+        ' the category (the shipped root, given the seeded size group) and a supplier.
         FIni_DB_Exece("update GoodsTypeManage set TypeName = ?, SizeGroupID = 1", "上衣")
         FIni_DB_Exece("insert into Supplier (Name) values (?)", "甲厂")
-        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "常规", "S\M\L")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

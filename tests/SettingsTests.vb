@@ -16,23 +16,21 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub Categories_ListedWithSizeGroups_RowShowsItsSizes()
-        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M\L")
         FIni_DB_Exece("update GoodsTypeManage set SizeGroupID = 1 where TypeName = ?", "服装")
         FIni_DB_Exece("insert into GoodsTypeManage (TypeName, upLevel, SizeGroupID) values (?, 1, 9)", "T恤")
         Ui.Menu("商品类别")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
         With f.MySuperDataView1
-            Assert.Equal({"服装", "所有服装", "女装"}, {.setUnitValue_TextBox(1, 0), .setUnitValue_TextBox(2, 0), .setUnitValue_TextBox(3, 0)})
+            Assert.Equal({"服装", "所有服装", "常规"}, {.setUnitValue_TextBox(1, 0), .setUnitValue_TextBox(2, 0), .setUnitValue_TextBox(3, 0)})
             Assert.Equal({"T恤", "服装"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1)})
         End With
         Pick(f.MySuperDataView1, 0)
         Fire(f, "MySuperDataView1_Click")
-        Assert.Equal("S\M\L", f.Label5.Text)
+        Assert.Equal("S\M\L\XL\XXL", f.Label5.Text)
     End Sub
 
     <Fact>
     Public Sub Categories_NewEdit_SavedInGoodsTypeManage_EmptyNameRefused()
-        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M\L")
         FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "童装", "110\120")
         Ui.Menu("商品类别")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
@@ -41,15 +39,15 @@ Public Class SettingsTests
         Assert.Contains("类别名称输入错误，输入不能为空或包含单双引号。", Fire(f, "Button32_Click"))
         f.TextBox6.Text = "T恤"
         f.ComboBox5.SelectedItem = "服装"
-        f.ComboBox4.SelectedItem = "女装"
-        Assert.Equal("S\M\L", f.Label39.Text)
+        f.ComboBox4.SelectedItem = "常规"
+        Assert.Equal("S\M\L\XL\XXL", f.Label39.Text)
         Assert.Contains("新建类别成功！请返回继续其他操作。", Fire(f, "Button32_Click"))
         With f.MySuperDataView1
-            Assert.Equal({"T恤", "服装", "女装"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1), .setUnitValue_TextBox(3, 1)})
+            Assert.Equal({"T恤", "服装", "常规"}, {.setUnitValue_TextBox(1, 1), .setUnitValue_TextBox(2, 1), .setUnitValue_TextBox(3, 1)})
         End With
         Pick(f.MySuperDataView1, 1)
         Fire(f, "Button9_Click")
-        Assert.Equal({"服装", "女装"}, {f.ComboBox2.Text, f.ComboBox3.Text})
+        Assert.Equal({"服装", "常规"}, {f.ComboBox2.Text, f.ComboBox3.Text})
         f.CheckBox1.Checked = True
         f.ComboBox3.SelectedItem = "童装"
         Assert.Equal("110\120", f.Label5.Text)
@@ -62,30 +60,30 @@ Public Class SettingsTests
     Public Sub Colours_NewEditDelete_SavedInColor_BadNameRefused()
         Ui.Menu("颜色")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
-        Assert.Contains("Red", f.ComboBox1.Items.Cast(Of String))
+        Assert.Contains("Blue", f.ComboBox1.Items.Cast(Of String))
+        Assert.Equal(Color.Red.ToArgb, f.MySuperDataView2.SetCellColor(2, 2).ToArgb)
         Fire(f, "Button6_Click")
-        f.TextBox2.Text = "红"
-        f.ComboBox1.Text = "Red"
+        f.TextBox2.Text = "蓝"
+        f.ComboBox1.Text = "Blue"
         Assert.Contains("新建颜色成功！请返回继续其他操作。", Fire(f, "Button19_Click"))
-        Assert.Equal(Color.Red.ToArgb, f.MySuperDataView2.SetCellColor(2, 0).ToArgb)
+        Assert.Equal(Color.Blue.ToArgb, f.MySuperDataView2.SetCellColor(2, 3).ToArgb)
         Pick(f.MySuperDataView2, 0)
         Fire(f, "Button10_Click")
         f.TextBox2.Text = "深红"
         f.ComboBox1.Text = "DarkRed"
         Assert.Contains("修改颜色成功！请返回继续其他操作。", Fire(f, "Button19_Click"))
-        Dim r As DataRow = Rows("select ColorName, ColorEName from color").Cast(Of DataRow).Single
+        Dim r As DataRow = Rows("select ColorName, ColorEName from color where ColorID=1").Cast(Of DataRow).Single
         Assert.Equal({"深红", "DarkRed"}, {r(0), r(1)})
         Fire(f, "Button6_Click")
         f.TextBox2.Text = "a'b"
         Assert.Contains("颜色中文名称输入错误，输入不能为空或包含单双引号。", Fire(f, "Button19_Click"))
         Pick(f.MySuperDataView2, 0)
         Assert.Contains("删除颜色成功！请返回继续其他操作。", Fire(f, "Button20_Click"))
-        Assert.Equal(0, Rows("select ColorID from color").Count)
+        Assert.Equal({"白", "红", "蓝"}, Rows("select ColorName from color order by ColorID").Cast(Of DataRow).Select(Function(x) x(0)))
     End Sub
 
     <Fact>
     Public Sub Sizes_Delete_OpensSizeGroupManager()
-        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M")
         FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "童装", "110\120")
         Ui.Menu("尺码")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
@@ -104,21 +102,20 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub Units_NewEditDelete_SavedInUnit()
-        FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
         Ui.Menu("单位/季节")
         Dim f As XXWH_LYCXXSD = Opened(Of XXWH_LYCXXSD)()
         Assert.True(f.Panel4.Visible)
         Fire(f, "Button23_Click")
-        f.TextBox1.Text = "条"
+        f.TextBox1.Text = "双"
         Assert.Contains("单位添加成功！请返回继续其他操作。", Fire(f, "Button26_Click"))
-        Assert.Equal("条", f.MySuperDataView4.setUnitValue_TextBox(1, 1))
+        Assert.Equal("双", f.MySuperDataView4.setUnitValue_TextBox(1, 3))
         Pick(f.MySuperDataView4, 0)
         Fire(f, "Button12_Click")
-        f.TextBox1.Text = "套"
+        f.TextBox1.Text = "个"
         Assert.Contains("单位修改成功！请返回继续其他操作。", Fire(f, "Button26_Click"))
         Pick(f.MySuperDataView4, 0)
         Fire(f, "Button11_Click")
-        Assert.Equal("条", Rows("select UnitName from unit").Cast(Of DataRow).Single()(0))
+        Assert.Equal({"条", "套", "双"}, Rows("select UnitName from unit order by UnitID").Cast(Of DataRow).Select(Function(x) x(0)))
     End Sub
 
     <Fact>
@@ -134,7 +131,6 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SizeGroups_NewEditDelete_SavedInSizeGroup_BadNameRefused()
-        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "女装", "S\M")
         Ui.Menu("尺码组管理")
         Dim f As XXWH_LBSZ_CMZGL = Opened(Of XXWH_LBSZ_CMZGL)()
         Fire(f, "Button6_Click")
@@ -288,7 +284,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub DbRepair_CompactsDatabase_FailsOnLeftoverTarget()
         Dim tem As String = IO.Path.Combine(Application.StartupPath, "db", "opdb.dll.tem")
-        FIni_DB_Exece("insert into unit (UnitName) values (?)", "件")
         Assert.Contains("数据库修复完成。", Ui.Menu("数据库修复"))
         Assert.Equal("件", Rows("select UnitName from unit")(0)(0))
         Assert.False(IO.File.Exists(tem))

@@ -39,6 +39,13 @@ INSERT INTO System_Ini (Ini_SellRound, Ini_decimal, Ini_GatheringModeFlg, Ini_Ze
 INSERT INTO SMSWatch (WatchMobile, FirstLoginFlg, EachSellFlg, DeleteStockNoteFlg, DeleteSellNoteFlg, SellEmptyFlg, BuyerOrderFlg, HolidayBlessFlg, SellBriefingFlg, BirthdayBlessFlg, HolidayBless, BirthdayBless) VALUES ('', 0, 0, 0, 0, 0, 0, 0, 0, 0, '', '');
 INSERT INTO member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) VALUES ('非会员', 1, 0, 0, '0');
 INSERT INTO FeesType (Name, Direction, Money) VALUES ('日常费用', '1', 0);
+INSERT INTO unit (UnitName) VALUES ('件');
+INSERT INTO unit (UnitName) VALUES ('条');
+INSERT INTO unit (UnitName) VALUES ('套');
+INSERT INTO color (ColorName, ColorEName) VALUES ('黑', 'Black');
+INSERT INTO color (ColorName, ColorEName) VALUES ('白', 'White');
+INSERT INTO color (ColorName, ColorEName) VALUES ('红', 'Red');
+INSERT INTO SizeGroup (Name, Content) VALUES ('常规', 'S\M\L\XL\XXL');
 INSERT INTO GoodsTypeManage (TypeName, upLevel, SizeGroupID) VALUES ('服装', 0, 0);
 INSERT INTO employeeID_type (EmployeetypeName, popedom) VALUES ('营业员', '10101100100111110000000011111110');
 INSERT INTO employeeID_type (EmployeetypeName, popedom) VALUES ('店长', '11111111111111110111100111111111');
