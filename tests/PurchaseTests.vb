@@ -99,6 +99,30 @@ Public Class PurchaseTests
     End Function
 
     <Fact>
+    Public Sub GoodsBrowse_FromTheMenu_Searches_DoubleClickLeavesTheScreenBehind()
+        Receive()
+        FIni_DB_Exece("update goodStock set GoodName = ? where GoodID = ?", "裤子", "A002")
+        Dim f As JHGL = Ui.Opened(Of JHGL)(), code As String = f.ComboBox2.Text
+        Ui.Menu("商品浏览")
+        Dim g As JHGL_SPXZ = CType(PubMiniForm, JHGL_SPXZ)
+        g.ComboBox1.Text = "商品名称"
+        g.TextBox1.Text = "裤子"
+        Assert.Empty(Ui.Fire(g, "Button1_Click"))
+        Assert.Equal(2, g.MySuperDataView1.GetRowsNumber)   ' the goods found and the grid's empty row
+        Assert.Equal("A002", g.MySuperDataView1.setUnitValue_TextBox(1, 0))
+        g.ComboBox1.Text = "供货商"
+        g.TextBox1.Text = "甲"
+        Ui.Fire(g, "Button1_Click")
+        Assert.Equal(3, g.MySuperDataView1.GetRowsNumber)
+        Pick(g.MySuperDataView1, 0)
+        Ui.Fire(g, "MySuperDataView1_DoubleClick")
+        Until(Function() PubMiniForm Is Nothing, 2)
+        Assert.Null(PubMiniForm)
+        Assert.Same(f, PubForm)
+        Assert.Equal(code, f.ComboBox2.Text)
+    End Sub
+
+    <Fact>
     Public Sub JHGL_BadInput_GivesMessages()
         Dim f As JHGL = OpenJHGL()
         Assert.Equal({"您还没有选择批次，请先选择批次。"}, Ui.Fire(f, "Button2_Click"))

@@ -70,7 +70,7 @@ Public Class Main
         MenuAdd(m, "进货明细", 1, Sub() FIni_SelectForm("JHTJ_LIST"))
         MenuAdd(m, "采购退回", 6, Sub() FIni_SelectForm("PLDBDJ"))
         MenuAdd(m, "采购退货明细", 6, Sub() FIni_SelectForm("CAIGOUTUIHUILIST"))
-        MenuAdd(m, "商品浏览", 4, Sub() FIni_SelectForm("SPLL"))
+        MenuAdd(m, "商品浏览", 4, Sub() Mini("JHGL_SPXZ", 0))
         MenuAdd(m, "库存变动登记", 7, Sub() FIni_SelectForm("KCBDDJ"))
         MenuAdd(m, "盘点对照表录入", 8, Sub() FIni_SelectForm("PDDZBLR"))
         MenuAdd(m, "库存查询", 13, Sub() FIni_SelectForm("KCLWZFX"))
