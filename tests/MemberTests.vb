@@ -38,6 +38,50 @@ Public Class MemberTests
         Return m
     End Function
 
+    ''' <summary>DJJGL's row of voucher id: its amount, valid-until, used-at and state.</summary>
+    Private Function Voucher(ByVal f As DJJGL, ByVal id As String) As String()
+        Dim g As MySuperDataView.MySuperDataView = f.MySuperDataView1
+        Dim y As Integer = Enumerable.Range(0, g.GetRowsNumber).First(Function(i) g.setUnitValue_TextBox(1, i) = id)
+        Return {g.setUnitValue_TextBox(2, y), g.setUnitValue_TextBox(3, y), g.setUnitValue_TextBox(4, y), g.setUnitValue_TextBox(5, y)}
+    End Function
+
+    <Fact>
+    Public Sub Vouchers_AddedAndCancelled_BadOrRepeatedIdRefused_StatesAsTheTillSeesThem()
+        Assert.Empty(Ui.Menu("代金券管理"))
+        Dim f As DJJGL = Ui.Opened(Of DJJGL)()
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+        For Each v In {Tuple.Create("V1", "50", Now.AddYears(1)), Tuple.Create("V2", "30", Now.AddYears(1)), Tuple.Create("V3", "10", Now), Tuple.Create("V4", "10", Now.AddDays(-1))}
+            f.TextBox1.Text = v.Item1
+            f.TextBox2.Text = v.Item2
+            f.DateTimePicker1.Value = v.Item3
+            Assert.Equal({"代金券[" & v.Item1 & "]添加成功。"}, Ui.Fire(f, "Button1_Click"))
+        Next
+        Assert.Equal({"50", Now.AddYears(1).Date.AddDays(1).AddSeconds(-1).ToString, "", "激活"}, Voucher(f, "V1"))
+        Assert.Equal("激活", Voucher(f, "V3")(3))      ' valid to the end of today
+        Assert.Equal("过期", Voucher(f, "V4")(3))
+
+        For Each bad In {({"", "5", "代金券ID不能为空，不能包含单双引号，不能超过20个字符，请重新输入。"}),
+                         ({New String("X"c, 21), "5", "代金券ID不能为空，不能包含单双引号，不能超过20个字符，请重新输入。"}),
+                         ({"v1", "5", "代金券ID[v1]已经存在，请重新输入。"}),
+                         ({"V5", "0", "金额输入错误，请输入大于0的数字。"})}
+            f.TextBox1.Text = bad(0)
+            f.TextBox2.Text = bad(1)
+            Assert.Equal({bad(2)}, Ui.Fire(f, "Button1_Click"))
+        Next
+        Assert.Equal(5, f.MySuperDataView1.GetRowsNumber)
+
+        Pick(f.MySuperDataView1, 1)
+        Assert.Equal({"代金券[V2]已注销。"}, Ui.Fire(f, "Button2_Click"))
+        Assert.Equal("注销", Voucher(f, "V2")(3))
+        Pick(f.MySuperDataView1, 4)
+        Assert.Equal({"请先选择要注销的代金券。"}, Ui.Fire(f, "Button2_Click"))
+        ' Paid with at the till (XSGL's SetDaiJingUsed), then opened again.
+        FIni_DB_Exece("update Coupon set UseTime = #" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "#, OFlg = 0 where CouponID = 'V1'")
+        Ui.Menu("销售管理")
+        Ui.Menu("代金券管理")
+        Assert.Equal("使用", Voucher(Ui.Opened(Of DJJGL)(), "V1")(3))
+    End Sub
+
     <Fact>
     Public Sub VIPOverview_FillsOnOpening_SearchesAndPages_OpensMaintenance()
         For i As Integer = 1 To 101
