@@ -96,9 +96,9 @@ Module Module_Str
 
     Function MIni_SocktSendStr(ByVal p As String) As String
         Dim st As String = ""
+        Dim tcpClient As New System.Net.Sockets.TcpClient()
         Try
 
-            Dim tcpClient As New System.Net.Sockets.TcpClient()
 
             tcpClient.Connect(Ini_Service_IP, Convert.ToInt16(Ini_Service_Port))
 
@@ -110,12 +110,13 @@ Module Module_Str
             sendBytes = encoder.GetBytes(p)
             networkStream.Write(sendBytes, 0, sendBytes.Length)
 
-            networkStream.Read(bytes, 0, 256)
-            System.Console.WriteLine(System.Text.Encoding.Default.GetString(bytes))
-            st = System.Text.Encoding.UTF8.GetString(bytes)
+            Dim count As Integer = networkStream.Read(bytes, 0, 256)
+            System.Console.WriteLine(System.Text.Encoding.Default.GetString(bytes, 0, count))
+            st = System.Text.Encoding.UTF8.GetString(bytes, 0, count)
             tcpClient.Close()
             Return st
         Catch ex As Exception
+            tcpClient.Close()
             st = ""
             Return st
         End Try
@@ -159,7 +160,7 @@ Module Module_Str
                         sResult = "Windows95"
 
                     Case 10
-                        If (osv.Version.Revision.ToString() = "2222A") Then
+                        If (osv.Version.Build = 2222) Then
                             sResult = "Windows982ndEdition"
                         Else
                             sResult = "Windows98"
@@ -211,6 +212,9 @@ Module Module_Str
                             Case Else
                                 sResult = "UnKnown"
                         End Select
+
+                    Case Else
+                        sResult = "UnKnown"
 
                 End Select
 
