@@ -13,14 +13,15 @@ Module Module_SQL
             End If
             Dim mytest As String = "adasd.db"
             Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" + Ini_DB_Path & ";" & "Jet OLEDB:Database Password=" + Ini_DB_PW
-            Dim myCon As New Data.OleDb.OleDbConnection(strConnection)
-            Dim myDa As OleDbDataAdapter
-            myCon.Open()
-            myDa = New OleDbDataAdapter(stSql, myCon)
-            myDa.Fill(ds, stName)
-            myCon.Close()
-            myCon.Dispose()
-            myDa.Dispose()
+            Using myCon As New Data.OleDb.OleDbConnection(strConnection)
+                Using myDa As New OleDbDataAdapter(stSql, myCon)
+                    myCon.Open()
+                    myDa.Fill(ds, stName)
+                    myCon.Close()
+                    myCon.Dispose()
+                    myDa.Dispose()
+                End Using
+            End Using
             Return ds
         Catch ex As Exception
             MsgBox("数据库出错。", MsgBoxStyle.OkOnly, "错误")
@@ -33,13 +34,15 @@ Module Module_SQL
                 Exit Sub
             End If
             Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" + Ini_DB_Path & ";" & "Jet OLEDB:Database Password=" + Ini_DB_PW
-            Dim Mcn As New OleDbConnection(strConnection)
-            Mcn.Open()
-            Dim Mcm As OleDbCommand = New OleDbCommand(stSql, Mcn)
-            Mcm.ExecuteNonQuery()
-            Mcm.Dispose()
-            Mcn.Close()
-            Mcn.Dispose()
+            Using Mcn As New OleDbConnection(strConnection)
+                Mcn.Open()
+                Using Mcm As OleDbCommand = New OleDbCommand(stSql, Mcn)
+                    Mcm.ExecuteNonQuery()
+                    Mcm.Dispose()
+                End Using
+                Mcn.Close()
+                Mcn.Dispose()
+            End Using
         Catch ex As Exception
             MsgBox("数据库出错。", MsgBoxStyle.OkOnly, "错误")
         End Try
