@@ -134,7 +134,7 @@ Public Class MyDataView
             Return True
         End Get
         Set(ByVal value As Boolean)
-            DataGridView1.Rows(y).Visible = False
+            DataGridView1.Rows(y).Visible = value
         End Set
     End Property
     Property setRowReadOnly(ByVal y As Integer) As Boolean
@@ -266,9 +266,11 @@ Public Class MyDataView
         ' CurrentRow must be set. The selection wraps to the first cell after the last row.
         Dim n As Integer = DataGridView1.CurrentRow.Index
         If n = DataGridView1.Rows.Count - 1 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
             DataGridView1.Rows(0).Cells(0).Selected = True
         Else
             n += 1
+            DataGridView1.CurrentCell = DataGridView1.Rows(n).Cells(0)
             DataGridView1.Rows(n).Selected = True
         End If
     End Sub
