@@ -83,6 +83,9 @@ Public Class MY_Pie_Chart
         ' Labels aim at the running sum of earlier sweeps, not at startAngle, so slices must be
         ' set in order from angle 0 with no gaps.
         nAngle = nAngle + sweepAngle
+        myBrush.Dispose()
+        p.Dispose()
+        g.Dispose()
     End Sub
 
     '- 파이트 차트를 그리는 속성입니다.
