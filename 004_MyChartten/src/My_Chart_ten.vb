@@ -72,8 +72,8 @@ Public Class My_Chart_ten
 		nMax = 0
 		nAddV = 20
 
-		' Ten labels span nine gaps over the plot height of Height - 70. This is set only at load,
-		' so a later resize does not update it.
+		' Ten labels span nine gaps over the plot height of Height - 70. This is set at load and
+		' again on every Paint, so it follows a later resize.
 		nLHeight = (Me.Height - 70) / 9 '轴的间隔高度
 		nLF = 20  '上移距离
 		nLAdd = 20  '轴增加值
@@ -141,6 +141,8 @@ Public Class My_Chart_ten
 			Next
 			leftScale = lx_Start + tLeft + 3
 		End If
+		p.Dispose()
+		myGraphics.Dispose()
 		Return re
 	End Function
 
@@ -614,6 +616,8 @@ Public Class My_Chart_ten
             myGraphics.DrawString(tV.ToString("F2"), Me.Font, bsWordColor, x1, key1 - 10)  '写数字
             myGraphics.DrawLine(tColor, x1, key1, x2, y2)
 		End If
+		tColor.Dispose()
+		myGraphics.Dispose()
 
 	End Sub
 
@@ -811,6 +815,7 @@ Public Class My_Chart_ten
 		myGraphics = Me.CreateGraphics()
 		' setMax must run before leftScale and the columns, because both read nMaxScale and nLAdd.
 		setMax()
+		nLHeight = (Me.Height - 70) / 9 '轴的间隔高度
 		Call leftScale()
         t1_Start = getWordLen()
 		y1_Start = 20
@@ -851,6 +856,8 @@ Public Class My_Chart_ten
             End If
         Next
 
+        p.Dispose()
+        myGraphics.Dispose()
     End Sub
 
     Private Sub My_HistogramChart_MM_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
