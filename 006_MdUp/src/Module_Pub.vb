@@ -17,8 +17,8 @@ Module Module_Pub
     End Function
     Public Function SocktSendStr(ByVal p As String) As String
         SocktSendStr = ""
+        Dim tcpClient As New TcpClient()
         Try
-            Dim tcpClient As New TcpClient()
             tcpClient.Connect(IP, Convert.ToInt16(PORT))
             Dim recvBytes(256) As Byte
 
@@ -28,14 +28,16 @@ Module Module_Pub
             Dim sendBytes As Byte() = encode.GetBytes(p)
             networkStream.Write(sendBytes, 0, sendBytes.Length)
 
-            networkStream.Read(recvBytes, 0, 256)
+            Dim n As Integer = networkStream.Read(recvBytes, 0, 256)
             Dim st As String
-            System.Console.WriteLine(System.Text.Encoding.Default.GetString(recvBytes))
-            st = System.Text.Encoding.UTF8.GetString(recvBytes)
+            System.Console.WriteLine(System.Text.Encoding.Default.GetString(recvBytes, 0, n))
+            st = System.Text.Encoding.UTF8.GetString(recvBytes, 0, n)
             tcpClient.Close()
             SocktSendStr = st
         Catch ex As Exception
             SocktSendStr = ""
+        Finally
+            tcpClient.Close()
         End Try
     End Function
 
@@ -69,12 +71,12 @@ Module Module_Pub
 
     Public Function FIni_DB_Select(ByVal stSql As String, ByVal stName As String) As DataSet
         FIni_DB_Select = New DataSet
+        Dim Conn As OleDbConnection = Nothing
         Try
             If stSql = Nothing And stName = Nothing Then Exit Function
             Dim FilePath As String
             FilePath = "adasd.db"
 
-            Dim Conn As OleDbConnection
             Conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Ini_DB_Path + ";Jet OLEDB:Database Password=" + Ini_DB_PW)
             Conn.Open()
             Dim Da As OleDbDataAdapter
@@ -85,16 +87,19 @@ Module Module_Pub
             Da.Dispose()
         Catch ex As Exception
             MsgBox("数据库出错。", , "错误")
+        Finally
+            If Conn IsNot Nothing Then Conn.Dispose()
         End Try
     End Function
 
     Public Sub FIni_DB_Exece(ByVal stSql As String)
+        Dim Conn As OleDbConnection = Nothing
+        Dim Com As OleDbCommand = Nothing
         Try
             If stSql = Nothing Then Exit Sub
-            Dim Conn As OleDbConnection
             Conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Ini_DB_Path + ";Jet OLEDB:Database Password=" + Ini_DB_PW)
             Conn.Open()
-            Dim Com As New OleDbCommand(stSql, Conn)
+            Com = New OleDbCommand(stSql, Conn)
             Com.ExecuteNonQuery()
 
             Com.Dispose()
@@ -102,6 +107,9 @@ Module Module_Pub
             Conn.Dispose()
         Catch ex As Exception
             MsgBox("数据库出错。", , "错误")
+        Finally
+            If Com IsNot Nothing Then Com.Dispose()
+            If Conn IsNot Nothing Then Conn.Dispose()
         End Try
     End Sub
 
@@ -193,6 +201,7 @@ Module Module_Pub
         isP1 = False
 
         sr = fi.OpenText
+        Try
         st = sr.ReadLine()
         While (st IsNot Nothing)
             If (InStr(st, "<DIR>") > 0) Then
@@ -219,7 +228,9 @@ Module Module_Pub
             st = sr.ReadLine()
         End While
 
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
     End Function
 
     Private Function IsInsideFolder(ByVal baseDir As String, ByVal target As String) As Boolean
@@ -295,15 +306,15 @@ Module Module_Pub
         For Each st In Directory.GetFileSystemEntries(p)
             _FileInfo = New FileInfo(st)
             If ((_FileInfo.Attributes And FileAttributes.Directory) = FileAttributes.Directory) Then
-                DeleteTempFile = DeleteTempFile(st)
-                If (DeleteTempFile) Then
+                If (DeleteTempFile(st)) Then
                     Dim d As New DirectoryInfo(st)
                     d.Delete()
+                Else
+                    DeleteTempFile = False
                 End If
             Else
                 Try
                     _FileInfo.Delete()
-                    DeleteTempFile = True
                 Catch ex As Exception
                     DeleteTempFile = False
                 End Try
