@@ -12,7 +12,7 @@ Public Class MY_Pie_Chart_new
     Dim x As Single
     Dim y As Single
     Dim nAngle As Single = 0
-    Dim ArrayKeyList As ArrayList
+    Dim ArrayKeyList As New ArrayList
 
 
     Public Sub New()
@@ -21,17 +21,15 @@ Public Class MY_Pie_Chart_new
 
     Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Load keeps a 100 margin: 531 x 329 gives nLeng 229, x 151, y 50.
+        ' Load uses the same 40 margin as Resize: 531 x 329 gives nLeng 289, x 121, y 20.
         If Me.Width < Me.Height Then
             nAvg = Me.Width
         Else
             nAvg = Me.Height
         End If
-        nLeng = nAvg - 100
+        nLeng = nAvg - 40
         x = (Me.Width - nLeng) / 2
         y = (Me.Height - nLeng) / 2
-        ' The list exists only after Load, and Paint and both properties need it.
-        ArrayKeyList = New ArrayList
     End Sub
 
 
@@ -54,13 +52,13 @@ Public Class MY_Pie_Chart_new
         Dim yState As Single
         Dim yEnd As Single
 
-        ' The leader line points at the slice middle, nAngle + sweep/2. Cos(90 - a) equals Sin(a),
-        ' and y grows downward, matching FillPie's clockwise angles: a 90 sweep at nAngle 0 aims
+        ' The leader line points at the slice middle, startAngle + sweep/2. Cos(90 - a) equals Sin(a),
+        ' and y grows downward, matching FillPie's clockwise angles: a 90 sweep at startAngle 0 aims
         ' at 45 degrees, lower right.
-        xState = x + r + r * Math.Cos(((sweepAngle / 2) + nAngle) * (Math.PI / 180))
-        yState = y + r + r * Math.Cos((90 - (sweepAngle / 2 + nAngle)) * (Math.PI / 180))
-        xEnd = x + r + (r + 10) * Math.Cos((sweepAngle / 2 + nAngle) * (Math.PI / 180))
-        yEnd = y + r + (r + 10) * Math.Cos((90 - (sweepAngle / 2 + nAngle)) * (Math.PI / 180))
+        xState = x + r + r * Math.Cos(((sweepAngle / 2) + startAngle) * (Math.PI / 180))
+        yState = y + r + r * Math.Cos((90 - (sweepAngle / 2 + startAngle)) * (Math.PI / 180))
+        xEnd = x + r + (r + 10) * Math.Cos((sweepAngle / 2 + startAngle) * (Math.PI / 180))
+        yEnd = y + r + (r + 10) * Math.Cos((90 - (sweepAngle / 2 + startAngle)) * (Math.PI / 180))
         g.DrawLine(p, xState, yState, xEnd, yEnd)
 
 
@@ -93,8 +91,11 @@ Public Class MY_Pie_Chart_new
         mybrush.Color = Color.Blue
         g.DrawString(key, Me.Font, mybrush, temp, txtY)
 
-        ' Running total of sweeps. Each leader line starts from this total, so labels follow list
-        ' order and startAngle moves only the fill.
+        mybrush.Dispose()
+        p.Dispose()
+        g.Dispose()
+
+        ' Running total of sweeps. Leader lines use startAngle, as the fill does.
         nAngle = nAngle + sweepAngle
     End Sub
 
