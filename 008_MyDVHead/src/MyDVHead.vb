@@ -35,7 +35,9 @@ Public Class MyDVHead
     Public WriteOnly Property HeadPicPath() As String
         Set(ByVal value As String)
             ' Image.FromFile keeps the file open while the image is in use.
+            Dim oldImage As Image = Panel1.BackgroundImage
             Panel1.BackgroundImage = Image.FromFile(value)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End Set
 
     End Property
