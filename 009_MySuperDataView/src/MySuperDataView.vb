@@ -99,7 +99,9 @@ Public Class MySuperDataView
         Set(ByVal value As String)
             Dim i As Integer
 
+            Dim oldImage As System.Drawing.Image = Panel1.BackgroundImage
             Panel1.BackgroundImage = System.Drawing.Image.FromFile(value)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
             ' Every head added so far gets the same picture. Image.FromFile throws if the file
             ' cannot be read.
@@ -269,7 +271,7 @@ Public Class MySuperDataView
             Return True
         End Get
         Set(ByVal value As Boolean)
-            DataGridView1.Rows(y).Visible = False
+            DataGridView1.Rows(y).Visible = value
 
         End Set
     End Property
@@ -381,9 +383,11 @@ Public Class MySuperDataView
         x = Me.DataGridView1.CurrentRow.Index
 
         If x = DataGridView1.Rows.Count - 1 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
             DataGridView1.Rows(0).Cells(0).Selected = True
         Else
             x = x + 1
+            DataGridView1.CurrentCell = DataGridView1.Rows(x).Cells(Me.DataGridView1.CurrentCell.ColumnIndex)
             DataGridView1.Rows(x).Selected = True
         End If
     End Sub
