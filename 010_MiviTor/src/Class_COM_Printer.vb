@@ -349,7 +349,7 @@ Public Class Class_COM_Printer
                             If mystrH.Chars(0) = "C" AndAlso myArrayList.Count = 0 Then
                                 myTitle = 1  '明细标题开始了
                                 ' y keeps the Y position where detail rows start.
-                                Call myHashList.Add("y", myYPos + 2)
+                                myHashList.Item("y") = myYPos + 2
                             End If
                             '取[]内的值
 
@@ -449,6 +449,7 @@ Public Class Class_COM_Printer
                             Call ComWrite(myMemoPrint)
                             myMemoPrint = ""
                             myTitle = 0
+                            myArrayList.Clear()
                         End If
                         ' InStr is 1-based, so adding 3 gives the length through the end of
                         ' "</H>". For "<H>x</H><H>y</H>" this is 8, which keeps "<H>y</H>".
@@ -474,6 +475,8 @@ Public Class Class_COM_Printer
                 tFileStreamReader.Close()
             Catch ex As Exception
                 Call myMsgBoxInfo(0, 0, "小票模板(" & Me.stTemplate & ".template)读取错误，请重新设置模板。")
+            Finally
+                If tFileStreamReader IsNot Nothing Then tFileStreamReader.Close()
             End Try
             ' Runs even after a template error, so the port is always closed and the drawer still
             ' opens.
