@@ -80,6 +80,10 @@ Public Class Class_COM_Printer_Test
             End If
             Call ComClose()
         Catch ex As Exception
+            Try
+                Call ComClose()
+            Catch
+            End Try
             Call myMsgBoxError(0, 0, "打印出错，请重试。请检查打印机是否连接正常?")
         End Try
     End Sub
