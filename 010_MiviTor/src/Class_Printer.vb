@@ -126,6 +126,7 @@ Public Class Class_MyPrinter
             AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             AddHandler pd.EndPrint, AddressOf pd_EndPrint
             pd.Print()
+            pd.Dispose()
         Catch ex As Exception
             Module_Ini.myMsgBoxError(0, 0, "打印出错，请重试。请检查打印机是否连接正常？")
         End Try
@@ -168,9 +169,10 @@ Public Class Class_MyPrinter
         Dim Flg As Integer = 0
         Dim MyChar As Char
 
+        Dim MyStream As StreamReader = Nothing
         Try
             Dim MyFileInfo As FileInfo = New FileInfo(Application.StartupPath & "\Template\" & stTemplate & ".template")
-            Dim MyStream As StreamReader = MyFileInfo.OpenText()
+            MyStream = MyFileInfo.OpenText()
 
             ' The first template line is read and dropped; cells are parsed from the second line
             ' on.
@@ -263,7 +265,7 @@ Public Class Class_MyPrinter
                         ' starting Y, kept in myHashList under "y".
                         If string_value.Chars(0) = "C" AndAlso stArry_List.Count = 0 Then
                             Flg = 1
-                            myHashList.Add("y", Y + PrintFont.GetHeight(ev.Graphics))
+                            myHashList("y") = Y + PrintFont.GetHeight(ev.Graphics)
                         End If
                         string_flg = MIni_Right(string_value, "|")
                         string_flg = MIni_Right(string_flg, "|")
@@ -391,6 +393,11 @@ Public Class Class_MyPrinter
             MyStream.Close()
         Catch ex As Exception
             Module_Ini.myMsgBoxInfo(0, 0, "小票模板(" & stTemplate & ".template)读取错误，请重新设置模板。")
+        Finally
+            If MyStream IsNot Nothing Then
+                MyStream.Close()
+            End If
+            PrintFont.Dispose()
         End Try
 
         ' line is cleared first, so HasMorePages is always False and the receipt prints as one
