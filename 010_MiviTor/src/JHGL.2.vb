@@ -174,6 +174,7 @@ Partial Public Class JHGL
 
         End Try
     End Sub
+    Private piCiCheckFailed As Boolean = False
     '检查批次号是否唯一
     Private Function CheckPiCiNum(ByVal pi As String) As Boolean
         Dim dsName As String
@@ -183,8 +184,8 @@ Partial Public Class JHGL
         ' Single quotes are doubled so the value stays inside the SQL string literal.
         dssql = "select id from  blockorder where BlockName='" & Replace(pi, "'", "''") & "'"
         dsName = "PICI"
-        ' A query error shows a message and returns False, so Create_PICICode treats that number
-        ' as taken and tries the next one.
+        ' A query error shows a message, returns False and sets piCiCheckFailed, so
+        ' Create_PICICode stops trying further numbers.
         CheckPiCiNum = False
         Try
             myDataSet = FIni_DB_Select(dssql, dsName)
@@ -199,6 +200,7 @@ Partial Public Class JHGL
 
             myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
             CheckPiCiNum = False
+            piCiCheckFailed = True
         End Try
     End Function
 
@@ -207,6 +209,7 @@ Partial Public Class JHGL
     Private Sub Create_PICICode()
         Dim i As Integer = 1
         Dim nPiCiCode As String = ""
+        piCiCheckFailed = False
 
         For i = 1 To 99
             nPiCiCode = i
@@ -223,6 +226,7 @@ Partial Public Class JHGL
 
                 Exit Sub
             End If
+            If piCiCheckFailed Then Exit Sub
         Next
 
     End Sub
@@ -522,7 +526,7 @@ Partial Public Class JHGL
             .Top = MySuperDataView1.Top + MySuperDataView1.Height
             .Left = 0
             .Width = Me.Width
-            .Height = Me.Height - MySuperDataView1.Height
+            .Height = Me.Height - MySuperDataView1.Top - MySuperDataView1.Height
         End With
 
 
@@ -713,7 +717,7 @@ Partial Public Class JHGL
 
             If myDataSet.Tables(dsName).Rows.Count <= 0 Then
                 ' A batch no longer in BlockOrder resets the list through stock_List_Ini.
-                myMsgBoxError(nTop, nLeft, MySuperDataView1.GetSelectRowsData(0) & "此批次已被删除，请重新选择。")
+                myMsgBoxError(nTop, nLeft, ComboBox1.Text & "此批次已被删除，请重新选择。")
                 stock_List_Ini()
             Else
                 If IsDBNull(myDataSet.Tables(dsName).Rows(0).Item(1)) Then
