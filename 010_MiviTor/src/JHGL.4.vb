@@ -35,7 +35,7 @@ Partial Public Class JHGL
         Dim S() As String
         Dim Title As String
 
-        Dim value1 As Decimal : value1 = CDec(FactoryPrice)
+        Dim value1 As Decimal : value1 = If(IsNumeric(FactoryPrice), CDec(FactoryPrice), 0D)
 
         If (value1 < 0) Then
             myMsgBoxInfo(nTop, nLeft, "铭牌价不能负数，请重新输入。")
@@ -44,15 +44,15 @@ Partial Public Class JHGL
             Exit Sub
         End If
 
-        value1 = CDec(BuyPrice)
+        value1 = If(IsNumeric(BuyPrice), CDec(BuyPrice), 0D)
 
         If (value1 < 0) Then
             myMsgBoxInfo(nTop, nLeft, "进货价不能负数，请重新输入。")
-            Me.TextBox2.Text = ""
-            Me.TextBox2.Focus()
+            Me.TextBox3.Text = ""
+            Me.TextBox3.Focus()
             Exit Sub
         End If
-        value1 = CDec(Discount_F)
+        value1 = If(IsNumeric(Discount_F), CDec(Discount_F), 0D)
 
         If (value1 < 0) Then
             myMsgBoxInfo(nTop, nLeft, "销售折扣不能负数，请重新输入。")
@@ -60,7 +60,7 @@ Partial Public Class JHGL
             Me.TextBox4.Focus()
             Exit Sub
         End If
-        value1 = CDec(SellPrice_F)
+        value1 = If(IsNumeric(SellPrice_F), CDec(SellPrice_F), 0D)
 
         If (value1 < 0) Then
             myMsgBoxInfo(nTop, nLeft, "售价不能负数，请重新输入。")
@@ -84,17 +84,17 @@ Partial Public Class JHGL
         End If
 
 
-        If (IsNumeric(FactoryPrice) = False And FactoryPrice = "") Then
+        If (IsNumeric(FactoryPrice) = False Or FactoryPrice = "") Then
             myMsgBoxInfo(nTop, nLeft, "铭牌价不能为空，输入必须是数字，请重新输入。")
             Me.TextBox2.Text = ""
             Me.TextBox2.Focus()
             Exit Sub
         End If
 
-        If (IsNumeric(BuyPrice) = False And BuyPrice = "") Then
+        If (IsNumeric(BuyPrice) = False Or BuyPrice = "") Then
             myMsgBoxInfo(nTop, nLeft, "进货价不能为空，输入必须是数字，请重新输入。")
-            Me.TextBox2.Text = ""
-            Me.TextBox2.Focus()
+            Me.TextBox3.Text = ""
+            Me.TextBox3.Focus()
             Exit Sub
         End If
 
@@ -668,6 +668,9 @@ Partial Public Class JHGL
             Price = CDec(Me.TextBox5.Text)
             ' For example, a price of 160 on a tag price of 200 gives a discount of 0.8. A price
             ' above the tag price gives more than 1 and is rejected.
+            If (FaPrice = 0) Then
+                Exit Sub
+            End If
             Discount = Price / FaPrice
             If (Discount > 1) Then
                 myMsgBoxInfo(nTop, nLeft, "销售价格必须是数字，其他输入不合法。")
