@@ -55,22 +55,22 @@ Partial Public Class JHGL
 
         ' All amounts start at zero so that an early exit leaves no value from an earlier field.
         Disc = 0.00 : GoodOldPriceMM = 0.00 : GoodSellPriceMM = 0.00 : GoodStockPriceMM = 0.00 : SellPriceMM = 0.00
-        If CDec(GoodOldPrice) < 0 Then
+        If IsNumeric(GoodOldPrice) AndAlso CDec(GoodOldPrice) < 0 Then
             myMsgBoxInfo(nTop, nLeft, "铭牌价不能负数，请重新输入。")
             TextBox2.Text = ""
             TextBox2.Focus()
             Exit Sub
-        ElseIf CDec(GoodStockPrice) < 0 Then
+        ElseIf IsNumeric(GoodStockPrice) AndAlso CDec(GoodStockPrice) < 0 Then
             myMsgBoxInfo(nTop, nLeft, "进货价不能负数，请重新输入。")
-            TextBox2.Text = ""
-            TextBox2.Focus()
+            TextBox3.Text = ""
+            TextBox3.Focus()
             Exit Sub
-        ElseIf CDec(Discount) < 0 Then
+        ElseIf IsNumeric(Discount) AndAlso CDec(Discount) < 0 Then
             myMsgBoxInfo(nTop, nLeft, "销售折扣不能负数，请重新输入。")
             TextBox4.Text = ""
             TextBox4.Focus()
             Exit Sub
-        ElseIf CDec(DisName) < 0 Then
+        ElseIf IsNumeric(DisName) AndAlso CDec(DisName) < 0 Then
             myMsgBoxInfo(nTop, nLeft, "售价不能负数，请重新输入。")
             TextBox5.Text = ""
             TextBox5.Focus()
@@ -85,20 +85,20 @@ Partial Public Class JHGL
             TextBox8.Text = ""
             TextBox8.Focus()
             Exit Sub
-        ElseIf IsNumeric(GoodInNumber) = False And MIni_CheckInteger(CDec(GoodInNumber)) = False Then
+        ElseIf IsNumeric(GoodInNumber) = False OrElse MIni_CheckInteger(CDec(GoodInNumber)) = False OrElse CDec(GoodInNumber) <= 0 Then
             myMsgBoxInfo(nTop, nLeft, "进货数量不能为空，输入必须是大于零的整数，请重新输入。")
             TextBox1.Text = ""
             TextBox1.Focus()
             Exit Sub
-        ElseIf IsNumeric(GoodOldPrice) = False And GoodOldPrice = "" Then
+        ElseIf IsNumeric(GoodOldPrice) = False Or GoodOldPrice = "" Then
             myMsgBoxInfo(nTop, nLeft, "铭牌价不能为空，输入必须是数字，请重新输入。")
             TextBox2.Text = ""
             TextBox2.Focus()
             Exit Sub
-        ElseIf IsNumeric(GoodStockPrice) = False And GoodStockPrice = "" Then
+        ElseIf IsNumeric(GoodStockPrice) = False Or GoodStockPrice = "" Then
             myMsgBoxInfo(nTop, nLeft, "进货价不能为空，输入必须是数字，请重新输入。")
-            TextBox2.Text = ""
-            TextBox2.Focus()
+            TextBox3.Text = ""
+            TextBox3.Focus()
             Exit Sub
         ElseIf IsNumeric(Discount) = False Then
             myMsgBoxInfo(nTop, nLeft, "销售折扣率输入必须是数字，请重新输入。")
@@ -309,6 +309,7 @@ Partial Public Class JHGL
     End Sub
     Private Sub SaveAllStock()
         Dim i As Integer
+        Dim nRow As Integer = 0
         Dim TableName As String = "goodStock_" & PubPICI
         Dim OutPrice As Decimal
         ' Each batch has its own table, goodStock_ plus the batch number. The BlockOrder row is
@@ -318,22 +319,24 @@ Partial Public Class JHGL
             InsertIntoBlockOrder(PubPICI)
         End If
         i = 0
-        ' Each saved row is deleted, which moves the next one up to index 0, so the loop always
-        ' reads row 0 and only counts passes. The count is fixed at the start: with 4 grid rows (3
+        ' Each saved row is deleted, which moves the next one up to index nRow, so the loop
+        ' reads row nRow and only counts passes. The count is fixed at the start: with 4 grid rows (3
         ' entries plus the extra row), i runs 0 to 2.
         For i = 0 To MySuperDataView1.GetRowsNumber - 2
-            ' A row that fails to save stays in the grid, and the check after the loop reports how
-            ' many are left.
-            If InStock_Sub(TableName, 0) = True Then
+            ' A row that fails to save stays in the grid and is skipped, and the check after the
+            ' loop reports how many are left.
+            If InStock_Sub(TableName, nRow) = True Then
                 ' Column 11 holds the stock price times the quantity, e.g. 12.50 x 4 = 50.00,
                 ' which is the amount taken from the cash box.
-                OutPrice = MySuperDataView1.setUnitValue_TextBox(11, 0).ToString.Trim
+                OutPrice = MySuperDataView1.setUnitValue_TextBox(11, nRow).ToString.Trim
                 If MoneyBox_Decrease(OutPrice) = False Then
                     ' By this point the stock rows are already written and the grid row is still
                     ' removed, so the message gives the amount to take out by hand.
                     myMsgBoxError(0, 0, "系统错误，此笔进货金额未能正确从钱箱提取，您可把进货金额" & OutPrice.ToString("F2") & "元，在钱箱管理窗口手动从钱箱提取。")
                 End If
-                MySuperDataView1.DeleteRows_X(0)
+                MySuperDataView1.DeleteRows_X(nRow)
+            Else
+                nRow = nRow + 1
             End If
         Next
         ' One row always remains in the grid and is not an entry, so 1 or fewer means every entry
@@ -358,8 +361,8 @@ Partial Public Class JHGL
         ' to the grid.
         If Button4.Enabled = True Then
             SaveAllStock()
-            ' The hash table is cleared after every batch save.
-            myHashTable.Clear()
+            ' The hash table is cleared once every entry of the batch is saved.
+            If MySuperDataView1.GetRowsNumber <= 1 Then myHashTable.Clear()
         Else
             SaveSelectItem()
         End If
