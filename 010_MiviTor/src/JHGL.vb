@@ -62,8 +62,9 @@ Partial Public Class JHGL
             lDataSet_WLZL = Module_Ini.FIni_DB_Select(Sql_WLZL, sTable_Name)
             If lDataSet_WLZL.Tables(sTable_Name).Rows.Count > 0 Then
                 Dim sMyA As String = lDataSet_WLZL.Tables(sTable_Name).Rows(0).Item(0).ToString.Trim
-                ' The total is compared as text, so only a sum whose text is exactly "0" counts as
-                ' no stock.
+                If IsDBNull(lDataSet_WLZL.Tables(sTable_Name).Rows(0).Item(0)) Then sMyA = "0"
+                ' The total is compared as text, so only a sum whose text is exactly "0", or a null
+                ' sum, counts as no stock.
                 If String.Compare(sMyA.Trim, "0") <> 0 Then
                     bReturn = True
                 Else
