@@ -36,8 +36,9 @@ Public Class JHGL_SPXZ
         GraphPath.AddArc(TopLeft, 270, 90)
         TopLeft.Y = Rectangle.Bottom - r
 
-        GraphPath.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        GraphPath.AddArc(TopLeft, 0, 90)
         TopLeft.X = Rectangle.Left
+        GraphPath.AddArc(TopLeft, 90, 90)
 
         GraphPath.CloseFigure()
         Return GraphPath
@@ -243,7 +244,7 @@ Public Class JHGL_SPXZ
     End Sub
 
     Private Sub JHGL_SPXZ_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        e.Graphics.DrawRectangle(New Pen(Color.Gray), 0, 0, Me.ClientSize.Width - 2, Me.ClientSize.Height - 1)
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -256,19 +257,25 @@ Public Class JHGL_SPXZ
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' These paths are relative to the current working directory, not Application.StartupPath
         ' as used in Load.
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
+    End Sub
+
+    Private Sub SetCloseImage(ByVal path As String)
+        Dim old As Image = PictureBox2.BackgroundImage
+        PictureBox2.BackgroundImage = Image.FromFile(path)
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ComboBox1.Text = ""
+        ComboBox1.SelectedIndex = 0
         TextBox1.Text = ""
         RadioButton4.Checked = True
     End Sub
@@ -320,16 +327,20 @@ Public Class JHGL_SPXZ
                         .setUnitValue_TextBox(2, n) = myDataSet.Tables(name_s).Rows(n).Item(2).ToString.Trim
                         .setUnitValue_TextBox(3, n) = myDataSet.Tables(name_s).Rows(n).Item(3).ToString.Trim
                         ' Only the first row of the batch table is used for colour and price. If
-                        ' that table has no rows, or GetGoodsInfoPici returned Nothing, this line
-                        ' throws. The catch then shows the error and the remaining goods are not
-                        ' listed.
-                        .setUnitValue_TextBox(4, n) = myDataSet1.Tables(name_s).Rows(0).Item(0).ToString.Trim
+                        ' that table has no rows, those cells are left empty. If GetGoodsInfoPici
+                        ' returned Nothing, this throws. The catch then shows the error and the
+                        ' remaining goods are not listed.
+                        If myDataSet1.Tables(name_s).Rows.Count > 0 Then
+                            .setUnitValue_TextBox(4, n) = myDataSet1.Tables(name_s).Rows(0).Item(0).ToString.Trim
+                        End If
                         .setUnitValue_TextBox(5, n) = myDataSet.Tables(name_s).Rows(n).Item(4).ToString.Trim
-                        ' Assigning a DBNull OldPrice to Decimal throws here. A price of 128.5 is
+                        ' A null OldPrice leaves the price cell empty. A price of 128.5 is
                         ' shown as "128.50".
-                        k = myDataSet1.Tables(name_s).Rows(0).Item(2)
-                        kq = k.ToString("F2")
-                        .setUnitValue_TextBox(6, n) = kq
+                        If myDataSet1.Tables(name_s).Rows.Count > 0 AndAlso Not IsDBNull(myDataSet1.Tables(name_s).Rows(0).Item(2)) Then
+                            k = myDataSet1.Tables(name_s).Rows(0).Item(2)
+                            kq = k.ToString("F2")
+                            .setUnitValue_TextBox(6, n) = kq
+                        End If
 
                         ' A null supplier is shown as an empty cell.
                         If IsDBNull(myDataSet.Tables(name_s).Rows(n).Item(5)) Then
