@@ -303,9 +303,9 @@ Public Class JHTJFX
         Next
         For i = 0 To nLenth
             sTmp = ""
-            ' TmpLast = 0 stands for "no candidate yet in this pass", and k falls back to index 0.
+            ' k = -1 and TmpLast = 0 stand for "no candidate yet in this pass".
             TmpLast = 0
-            k = 0
+            k = -1
             For j = 0 To myArrayList.Count - 1
                 If t.Item(j) = 1 Then
                 Else
@@ -324,7 +324,7 @@ Public Class JHTJFX
                             TmpLast = TmpValue
                         End If
                     Else
-                        If TmpLast = 0 Or TmpValue <= TmpLast Then
+                        If k = -1 Or TmpValue <= TmpLast Then
                             k = j
                             TmpLast = TmpValue
                         End If
@@ -427,10 +427,13 @@ Public Class JHTJFX
                 Next
 
             Else
-                ' The grid and myArrayList were already cleared above. The two charts keep the
-                ' previous result.
+                ' The grid and myArrayList were already cleared above. The two charts are reset
+                ' and the user is told.
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
@@ -646,7 +649,7 @@ Public Class JHTJFX
         For i = 0 To nLenth
             sTmp = ""
             TmpLast = 0
-            k = 0
+            k = -1
             For j = 0 To myArrayList.Count - 1
                 If t.Item(j) = 1 Then
                 Else
@@ -663,7 +666,7 @@ Public Class JHTJFX
                             TmpLast = TmpValue
                         End If
                     Else
-                        If TmpLast = 0 Or TmpValue <= TmpLast Then
+                        If k = -1 Or TmpValue <= TmpLast Then
                             k = j
                             TmpLast = TmpValue
                         End If
@@ -762,6 +765,9 @@ Public Class JHTJFX
             Else
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
@@ -989,6 +995,9 @@ Public Class JHTJFX
             Else
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
@@ -1201,6 +1210,9 @@ Public Class JHTJFX
             Else
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
@@ -1417,6 +1429,9 @@ Public Class JHTJFX
             Else
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
@@ -1640,6 +1655,9 @@ Public Class JHTJFX
             Else
                 DatasetINFO.Clear()
                 DatasetINFO.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, "在" & Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "期间没有进货记录！")
                 Exit Sub
 
             End If
