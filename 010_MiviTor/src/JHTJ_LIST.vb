@@ -34,8 +34,8 @@ Public Class JHTJ_LIST
                 Dim TempStr As String
                 TempStr = ds.Tables(TName).Rows(0).Item(0).ToString.Trim
                 ' Returns True whenever the summed text is not exactly "0". An empty table sums to
-                ' null, which reads as empty text and so also returns True.
-                If String.Compare(TempStr.Trim, "0") <> 0 Then
+                ' null, which reads as empty text and returns False.
+                If TempStr <> "" AndAlso String.Compare(TempStr.Trim, "0") <> 0 Then
                     BoolReturn = True
                 Else
                     BoolReturn = False
