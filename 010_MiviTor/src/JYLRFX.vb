@@ -224,7 +224,7 @@ Public Class JYLRFX
                 myValue = DS1.Tables("INFO").Rows(0).Item(0).ToString.Trim
                 GetStockPrice = CDec(myValue)
             Else
-                GetStockPrice = CDec("")
+                GetStockPrice = 0
             End If
             DS1.Clear()
             DS1.Dispose()
@@ -319,7 +319,7 @@ Public Class JYLRFX
         For k = 0 To n
             tmp = ""
             tmpValue = 0
-            tmpIndex = 0
+            tmpIndex = -1
             For i = 0 To (myArray.Count - 1)
                 ' myHash marks positions already placed. A key that is missing returns Nothing,
                 ' which does not equal 1, so records not yet taken are considered.
@@ -338,15 +338,15 @@ Public Class JYLRFX
 
                 'bFlg = True 前,否则,后
                 If bFlg Then
-                    ' A tmpValue of zero also stands for "nothing picked yet in this pass", so any
+                    ' A tmpIndex of -1 stands for "nothing picked yet in this pass", so any
                     ' candidate replaces it. Because of >= (and <= below), a later record wins a
                     ' tie.
-                    If tmpValue = 0 Or Value1 >= tmpValue Then
+                    If tmpIndex = -1 Or Value1 >= tmpValue Then
                         tmpIndex = i
                         tmpValue = Value1
                     End If
                 Else
-                    If tmpValue = 0 Or Value1 <= tmpValue Then
+                    If tmpIndex = -1 Or Value1 <= tmpValue Then
                         tmpIndex = i
                         tmpValue = Value1
                     End If
@@ -472,6 +472,9 @@ Public Class JYLRFX
             Else
                 DS1.Clear()
                 DS1.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "没有销售记录。")
                 Exit Sub
             End If
 
@@ -823,6 +826,9 @@ Public Class JYLRFX
             Else
                 DS1.Clear()
                 DS1.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "没有销售记录。")
                 Exit Sub
             End If
             ' The per-row strings built in the loop are never added to the list. Instead, one
@@ -1137,6 +1143,9 @@ Public Class JYLRFX
             Else
                 DS1.Clear()
                 DS1.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "没有销售记录。")
                 Exit Sub
             End If
             For Each KeyObjects In tmpHash_KucunList
@@ -1448,6 +1457,9 @@ Public Class JYLRFX
             Else
                 DS1.Clear()
                 DS1.Dispose()
+                MY_Pie_Chart_new1_Clear()
+                My_Chart_ten1_Clear()
+                myMsgBoxInfo(0, 0, Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "没有销售记录。")
                 Exit Sub
             End If
             For Each KeyObjects In tmpHash_KucunList
