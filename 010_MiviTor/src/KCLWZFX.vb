@@ -89,7 +89,7 @@ Public Class KCLWZFX
             .Width = Me.Width
         End With
         With Label6
-            .Top = Panel2.Top + Panel3.Height
+            .Top = Panel2.Top + Panel2.Height
             .Left = 0
             .Width = Me.Width
         End With
