@@ -104,8 +104,10 @@ Public Class LSCZJL
 
         Me.RichTextBox1.Text = ""
         If FIni_ReadLog(fileName, Me.RichTextBox1) = False Then
-            ' Label3 is never hidden again in this form once shown.
+            ' Label3 is shown only while the selected log cannot be read.
             Me.Label3.Visible = True
+        Else
+            Me.Label3.Visible = False
         End If
     End Sub
 
@@ -207,8 +209,8 @@ Public Class LSCZJL
     '删除保留三个月
     Private Sub DeleteFile_3Month()
         Dim nowDate As String = Now.ToString("yyyyMM")
-        ' nowDate_1 holds a month as a number, e.g. 202402 for March 2024, so logDate is compared
-        ' numerically and must parse as a number. AddMonths crosses years: January 2024 minus one
+        ' nowDate_1 holds a month as a number, e.g. 202402 for March 2024, and is compared with
+        ' logDate as text. AddMonths crosses years: January 2024 minus one
         ' gives 202312.
         Dim nowDate_1 As Integer = Now.AddMonths(-1).ToString("yyyyMM")
         Dim nowDate_2 As Integer = Now.AddMonths(-2).ToString("yyyyMM")
@@ -226,7 +228,7 @@ Public Class LSCZJL
             ' A file is kept if its first six characters match any of the three months, e.g. in
             ' March 2024 it keeps 202403, 202402 and 202401; every other file in the folder is
             ' deleted.
-            If logDate <> nowDate And logDate <> nowDate_1 And logDate <> nowDate_2 Then
+            If logDate <> nowDate And logDate <> nowDate_1.ToString And logDate <> nowDate_2.ToString Then
                 fi.Delete()
                 i = i + 1
             End If
@@ -264,7 +266,7 @@ Public Class LSCZJL
             logDate = Strings.Left(fi.Name.Trim, 6)
             ' Keeps the current month and the five before it; in March 2024 that is 202310 through
             ' 202403.
-            If logDate <> nowDate And logDate <> nowDate_1 And logDate <> nowDate_2 And logDate <> nowDate_3 And logDate <> nowDate_4 And logDate <> nowDate_5 Then
+            If logDate <> nowDate And logDate <> nowDate_1.ToString And logDate <> nowDate_2.ToString And logDate <> nowDate_3.ToString And logDate <> nowDate_4.ToString And logDate <> nowDate_5.ToString Then
                 fi.Delete()
                 i = i + 1
             End If
@@ -310,7 +312,7 @@ Public Class LSCZJL
             logDate = Strings.Left(fi.Name.Trim, 6)
             ' Keeps the current month and the eleven before it, so one month of last year is
             ' dropped each month.
-            If logDate <> nowDate And logDate <> nowDate_1 And logDate <> nowDate_2 And logDate <> nowDate_3 And logDate <> nowDate_4 And logDate <> nowDate_5 And logDate <> nowDate_6 And logDate <> nowDate_7 And logDate <> nowDate_8 And logDate <> nowDate_9 And logDate <> nowDate_10 And logDate <> nowDate_11 Then
+            If logDate <> nowDate And logDate <> nowDate_1.ToString And logDate <> nowDate_2.ToString And logDate <> nowDate_3.ToString And logDate <> nowDate_4.ToString And logDate <> nowDate_5.ToString And logDate <> nowDate_6.ToString And logDate <> nowDate_7.ToString And logDate <> nowDate_8.ToString And logDate <> nowDate_9.ToString And logDate <> nowDate_10.ToString And logDate <> nowDate_11.ToString Then
                 fi.Delete()
                 i = i + 1
             End If
