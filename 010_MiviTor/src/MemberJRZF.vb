@@ -25,9 +25,10 @@ Public Class MemberJRZF
         myRect.Y = Rectangle.Bottom - r '重新设定矩形的位于右下角
 
         '增加边缘
-        path.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        path.AddArc(myRect, 0, 90)
 
         myRect.X = Rectangle.Left '重新设定矩形的位于左下角
+        path.AddArc(myRect, 90, 90)
         path.CloseFigure()
         Return path
     End Function
@@ -176,20 +177,27 @@ Public Class MemberJRZF
 
     Private Sub MemberJRZF_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim grafic As Graphics = e.Graphics
-        Dim pen = New Pen(Color.Gray)
-        grafic.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using pen As New Pen(Color.Gray)
+            grafic.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        End Using
+    End Sub
+
+    Private Sub SetCloseImage(ByVal stFile As String)
+        Dim oldImage As Image = PictureBox2.BackgroundImage
+        PictureBox2.BackgroundImage = Image.FromFile(stFile)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
