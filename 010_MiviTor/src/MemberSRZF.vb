@@ -78,17 +78,13 @@ Public Class MemberSRZF
         Dim mydataset As DataSet
         Dim ii As Integer
         Dim mytable As String
-        Dim d_time1 As String
-        Dim d_time2 As String
         Dim sql_str As String
-        ' The # delimiters are Access/Jet date literals, and the range spans the whole current
-        ' day. Only birthday values that fall on today's date, as stored, are returned.
-        d_time1 = Now.ToString("yyyy-MM-dd 00:00:00")
-        d_time2 = Now.ToString("yyyy-MM-dd 23:59:59")
+        ' Month and Day compare only the month and day of the stored birthday, so the year is
+        ' ignored. Only birthdays whose month and day are today's are returned.
         sql_str = "select memberID, memberName, b.memberlevelName, Mobile, birthday  " _
                 & "from member_Info as a, member_level as b " _
                 & "where  b.memberLevelID=a.memberlevelID" _
-                & " and birthday between #" + d_time1 + "# and #" + d_time2 + "#"
+                & " and Month(birthday) = " & Now.Month & " and Day(birthday) = " & Now.Day
 
 
         mytable = "SYXX"
@@ -185,20 +181,27 @@ Public Class MemberSRZF
         Dim g As Graphics = e.Graphics
         Dim pen As New Drawing.Pen(Color.Gray)
 
-        ' This draws around the clip area, not the whole form. The -2 and -1 keep the right and
+        ' This draws around the whole client area. The -2 and -1 keep the right and
         ' bottom lines inside it.
-        g.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        g.DrawRectangle(pen, 0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        pen.Dispose()
+    End Sub
+
+    Private Sub SetCloseImage(ByVal file As String)
+        Dim oldImage As Image = Me.PictureBox2.BackgroundImage
+        Me.PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(file)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        Me.PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        Me.PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        Me.PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
