@@ -168,6 +168,8 @@ Module Module_COM
             For i = 0 To lx
                 If sz.Chars(i) = "." Then
                     bf(3 + i) = &H2E
+                ElseIf sz.Chars(i) = "-" Then
+                    bf(3 + i) = &H2D
                 Else
                     a = Val(sz.Chars(i))
                     bf(3 + i) = 48 + a
