@@ -356,8 +356,8 @@ Module Module_DataTime
         ' answer for the day before or after.
         Dim s As String = ""
         Select Case p
-            Case "腊月廿八日" : s = "春节"
-            Case "正月一日" : s = "春节"
+            Case "腊月廿八" : s = "春节"
+            Case "正月初一" : s = "春节"
             Case "正月十四" : s = "元宵节"
             Case "正月十五" : s = "元宵节"
             Case "正月十六" : s = "元宵节"
@@ -367,8 +367,8 @@ Module Module_DataTime
             Case "七月初七" : s = "七夕节"
             Case "八月十四" : s = "中秋节"
             Case "八月十五" : s = "中秋节"
-            Case "九月八日" : s = "重阳节"
-            Case "九月九日" : s = "重阳节"
+            Case "九月初八" : s = "重阳节"
+            Case "九月初九" : s = "重阳节"
         End Select
         Return s
     End Function
