@@ -126,7 +126,12 @@ Module Module_WriteEXCEL
             .ActiveSheet.range(aa & ":" & bb).font.size = 15
             .ActiveSheet.range(aa & ":" & bb).font.name = "黑体"
             .ActiveSheet.range(aa & ":" & bb).interior.colorindex = 35
-            .Sheets("sheet1").name = name.Trim
+            Dim sheetName As String = name.Trim
+            For Each c As Char In ":\/?*[]"
+                sheetName = sheetName.Replace(c, "_"c)
+            Next
+            If sheetName.Length > 31 Then sheetName = sheetName.Substring(0, 31)
+            .Sheets("sheet1").name = sheetName.Trim("'"c)
         End With
 
     End Sub
