@@ -18,7 +18,7 @@ Public Class Printer_ProcessShow
         fRectangle.Y = Rectangle.Bottom - r
         path.AddArc(fRectangle, 0, 90)
 
-        path.AddLine(Me.Width, (Me.Left + Me.Width), 0, Me.Height)
+        path.AddLine(Rectangle.Right - r, Rectangle.Bottom - 1, Rectangle.Left + r, Rectangle.Bottom - 1)
 
         fRectangle.X = Rectangle.Left
         path.AddArc(fRectangle, 90, 90)
