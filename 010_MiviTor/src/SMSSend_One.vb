@@ -39,10 +39,11 @@ Public Class SMSSend_One
 
         '/*左下*/
         arc.Y = Rectangle.Bottom - r
-        path.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height) ' /*倒角成直线*/
+        path.AddArc(arc, 0, 90)
 
         '/*右下*/
         arc.X = Rectangle.Left
+        path.AddArc(arc, 90, 90)
         path.CloseFigure() ' /*CloseFigure是关,AddArc是开*/
         Return path
     End Function
@@ -109,8 +110,7 @@ Public Class SMSSend_One
                 stAll = SMSSend_One_arraryList(i - 1).ToString.Trim
                 stTel = Microsoft.VisualBasic.Strings.Left(stAll, 11)
                 ' An entry shorter than 11 characters gives Right a negative length, which throws;
-                ' the Catch below then skips that entry with no log line, list entry or progress
-                ' step.
+                ' the Catch below then records that entry as failed.
                 stMessage = Microsoft.VisualBasic.Strings.Right(stAll, stAll.Length - 11)
 
                 ' A number that fails the format check is logged as failed without ever being
@@ -130,22 +130,43 @@ Public Class SMSSend_One
                 '记录日志文件
                 ModuleThread_WriteLog(stTemp)
                 ''日志信息在列表第一行
-                ListBox1.Items.Insert(0, Now.ToString("yyyy-MM-dd HH:mm:ss") & stTemp)
-                ListBox1.Refresh()
-
-                ProgressBar1.PerformStep()
-                Label2.Text = "共" & sendCount & "条短信 已发送" & i & "条"
+                InvokeOnForm(New ShowSendLineDelegate(AddressOf ShowSendLine), stTemp, i, sendCount)
                 ' Pauses 200 ms after each entry, so a batch of 50 takes at least 10 seconds.
                 Threading.Thread.Sleep(200)
             Catch ex As Exception
-
+                stTemp = " 【失败】 " & Convert.ToString(SMSSend_One_arraryList(i - 1)) & " " & ex.Message
+                InvokeOnForm(New ShowSendLineDelegate(AddressOf ShowSendLine), stTemp, i, sendCount)
+                ModuleThread_WriteLog(stTemp)
             End Try
         Next
         '清除arraylist数据
         SMSSend_One_arraryList.Clear()  '清除arraylist数据
         ' The return button is enabled again only after every entry has been tried, or earlier in
         ' Load when the list is empty.
+        InvokeOnForm(New MethodInvoker(AddressOf EnableReturnButton))
+    End Sub
+
+    Private Delegate Sub ShowSendLineDelegate(ByVal stLine As String, ByVal nSent As Integer, ByVal nCount As Integer)
+
+    Private Sub ShowSendLine(ByVal stLine As String, ByVal nSent As Integer, ByVal nCount As Integer)
+        ListBox1.Items.Insert(0, Now.ToString("yyyy-MM-dd HH:mm:ss") & stLine)
+        ListBox1.Refresh()
+        ProgressBar1.PerformStep()
+        Label2.Text = "共" & nCount & "条短信 已发送" & nSent & "条"
+    End Sub
+
+    Private Sub EnableReturnButton()
         Button13.Enabled = True
+    End Sub
+
+    Private Sub InvokeOnForm(ByVal method As [Delegate], ByVal ParamArray args() As Object)
+        Try
+            If Me.IsHandleCreated AndAlso Not Me.IsDisposed Then Me.Invoke(method, args)
+        Catch ex As ObjectDisposedException
+            ' The form has been closed; nothing left to show.
+        Catch ex As InvalidOperationException
+            ' The form has been closed; nothing left to show.
+        End Try
     End Sub
 
     Private Sub SMSSend_One_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -178,7 +199,7 @@ Public Class SMSSend_One
         End If
 
         ''progress控件开始运行
-        ProgressBar1.Maximum = SMSSend_One_arraryList.Count - 1
+        ProgressBar1.Maximum = SMSSend_One_arraryList.Count
         ProgressBar1.Step = 1
         Label2.Text = "共" & SMSSend_One_arraryList.Count & "条短信"
 
