@@ -38,9 +38,10 @@ Public Class SystemClose
 
         fRectangle.Y = Rectangle.Bottom - r
 
-        path.AddLine(Me.Width, (Me.Left + Me.Width), 0, Me.Height)
+        path.AddArc(fRectangle, 0, 90)
 
         fRectangle.X = Rectangle.Left
+        path.AddArc(fRectangle, 90, 90)
         path.CloseFigure()
         Return path
     End Function
@@ -74,22 +75,31 @@ Public Class SystemClose
     End Sub
 
     Private Sub SystemClose_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using borderPen As New Pen(Color.Gray)
+            e.Graphics.DrawRectangle(borderPen, Me.ClientRectangle.X, Me.ClientRectangle.Y, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        End Using
+    End Sub
+
+    Private Sub SetCloseImage(imagePath As String)
+        Dim newImage As Image = Image.FromFile(imagePath)
+        Dim oldImage As Image = PictureBox2.BackgroundImage
+        PictureBox2.BackgroundImage = newImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
 
     Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseDown
         ' Relative paths resolve against the current working directory. A missing file throws, and
         ' the button image stays unchanged.
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
 
