@@ -241,7 +241,7 @@ Public Class THTJFX
                 tempS = myDs.Tables(tabName).Rows(0)(0).ToString.Trim()
                 result = CDec(tempS)
             Else
-                result = CDec("")
+                result = CDec(0)
             End If
             myDs.Clear()
             myDs.Dispose()
@@ -317,7 +317,7 @@ Public Class THTJFX
 
             Value = ""
             Value1 = CDec(0)
-            m_int = 0
+            m_int = -1
             For j = 0 To myArrayList.Count - 1
                 ' A key that is not there yields Nothing, which does not equal 1, so entries not
                 ' yet placed are scanned.
@@ -351,7 +351,7 @@ Public Class THTJFX
                         Value1 = Value3
                     End If
                 Else
-                    If Value1 = 0 Or Value3 <= Value1 Then
+                    If m_int = -1 Or Value3 <= Value1 Then
                         m_int = j
                         Value1 = Value3
                     End If
