@@ -550,9 +550,14 @@ Partial Public Class VIPXFTJ
             RS = FIni_DB_Select(SelectStr, TempStr)
             If RS.Tables(TempStr).Rows.Count > 0 Then
                 '会员生日
-                Dim TempDate1 As Date = CDate(RS.Tables(TempStr).Rows(0).Item(0).ToString.Trim)
-                ' Month and day are zero-padded to two digits.
-                Label10.Text = TempDate1.ToString("yyyy年MM月dd日")
+                Dim TempBirth As String = RS.Tables(TempStr).Rows(0).Item(0).ToString.Trim
+                If TempBirth = "" Then
+                    Label10.Text = ""
+                Else
+                    Dim TempDate1 As Date = CDate(TempBirth)
+                    ' Month and day are zero-padded to two digits.
+                    Label10.Text = TempDate1.ToString("yyyy年MM月dd日")
+                End If
                 ' Labels follow the SELECT order: 24 Sex, 26 ID_Card, 21 Mobile, 22 Address, 23
                 ' Age, 28 Email, 30 balance.
                 Label24.Text = RS.Tables(TempStr).Rows(0).Item(1).ToString.Trim
@@ -593,9 +598,9 @@ Partial Public Class VIPXFTJ
         Dim NowDate_Mon As Date = Now
         '是否是售出过的月表
         Dim TempMon As String = tempTableName & NowDate_Mon.ToString("yyyyMM")
-        ' When this month's table does not exist, the method returns before the grid is cleared,
-        ' so the previous member's rows stay on screen.
+        ' When this month's table does not exist, the grid is cleared and the method returns.
         If Not FIni_IsExists(TempMon) Then
+            MySuperDataView2.ClearMydataview()
             Exit Sub
         End If
         ' The Item indices below depend on this column order. Adding or moving a column means
