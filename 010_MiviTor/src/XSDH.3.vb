@@ -405,6 +405,10 @@ Partial Public Class XSDH
             Me.Label138.Text = Me.GetOldPrice(GoodID, tableName)
             '==================================================================================
             Dim getOldpriceStr As String = Me.Label138.Text.Trim
+            If getOldpriceStr = "" Then
+                Call Module_Ini.myMsgBoxInfo(nTop, nLeft, "库存中此商品没有原售价记录，无法销售。")
+                Exit Sub
+            End If
             GetOldPriceNum = CDec(getOldpriceStr)
             '==================================================================================
             tmpMemberPriceDiscount = Me.GetPriceDis(tableName, GoodID)
@@ -454,11 +458,16 @@ Partial Public Class XSDH
             ' CancelEmployeeName and dealDate record the employee and time for sales as well as
             ' for cancellations.
             mySqlCode = "update OrderGoods set State='1' , CancelEmployeeName='" & Replace(Ini_UserName, "'", "''") & "', dealDate=#" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "#  where OrderGoodsID='" & Replace(Me.OrderGoodsIDList(Me.MySuperDataView1.GetSelectRowNum).ToString.Trim, "'", "''") & "'"
-            Call Module_Ini.FIni_DB_Exece(mySqlCode)
-            Me.MySuperDataView1.DeleteRows_X(Me.MySuperDataView1.GetSelectRowNum)
-            Me.Panel5.Visible = False
+            If Module_Ini.FIni_DB_Exece(mySqlCode) = False Then Return False
+            Dim soldRow As Integer = Me.MySuperDataView1.GetSelectRowNum
+            Dim soldID As String = Me.OrderGoodsIDList(soldRow).ToString.Trim
+            Me.MySuperDataView1.DeleteRows_X(soldRow)
+            Me.OrderGoodsIDList.RemoveAt(soldRow)
+            Me.MemberIDList.RemoveAt(soldRow)
+            Me.Panel8.Visible = False
+            Me.Panel10.Visible = False
             myss = True
-            Call Module_Ini.myMsgBoxOK(nTop, nLeft, "订单号" & Me.OrderGoodsIDList(Me.MySuperDataView1.GetSelectRowNum).ToString.Trim & "转销售成功。")
+            Call Module_Ini.myMsgBoxOK(nTop, nLeft, "订单号" & soldID & "转销售成功。")
         Catch ex As Exception
             Call Module_Ini.myMsgBoxError(nTop, nLeft, "系统错误，订单号" & Me.OrderGoodsIDList(Me.MySuperDataView1.GetSelectRowNum).ToString.Trim & "转销售失败，请查找原因重试，或联系我们客服帮您解决此问题。")
             myss = False
@@ -493,7 +502,7 @@ Partial Public Class XSDH
         ' The non-member marker and an empty ID are both passed on as an empty member ID.
         If tmpMemberID = "非会员" Or tmpMemberID = "" Then tmpMemberID = ""
         '===================================================================================================
-        Call Me.UpdateSellState()
+        If Me.UpdateSellState() = False Then Exit Sub
         Call Module_Ini.FIni_OpenXSGLForm(GoodID, tmpGoodNum, GoodPrice, tmpDiscount, tmpMemberID)
     End Sub
 
@@ -521,7 +530,7 @@ Partial Public Class XSDH
         tmpMemberID = Me.MemberIDList(Me.MySuperDataView1.GetSelectRowNum)
         If tmpMemberID = "非会员" Or tmpMemberID = "" Then tmpMemberID = ""
         '===================================================================================================
-        Call Me.UpdateSellState()
+        If Me.UpdateSellState() = False Then Exit Sub
         Call Module_Ini.FIni_OpenXSGLForm(GoodID, tmpGoodNum, GoodPrice, tmpDiscount, tmpMemberID)
     End Sub
 
