@@ -51,11 +51,10 @@ Partial Public Class XSGL
         ' The switch only happens while nFlg_A is 1. Switching sets it to 0 and sets the other two
         ' flags to 1, so clicking PictureBox4 again while its grid is showing does nothing.
         If nFlg_A = 1 Then
-            ' "./img" resolves against the current working directory, whereas Form_Ini builds its
-            ' image paths from Application.StartupPath.
-            PictureBox4.BackgroundImage = Image.FromFile("./img/label_aa.gif")
-            PictureBox9.BackgroundImage = Image.FromFile("./img/label_bb.gif")
-            PictureBox10.BackgroundImage = Image.FromFile("./img/label_cb.gif")
+            ' Image paths are built from Application.StartupPath, as in Form_Ini.
+            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_aa.gif")
+            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
+            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
             nFlg_B = 1
             nFlg_C = 1
             nFlg_A = 0
@@ -68,10 +67,15 @@ Partial Public Class XSGL
             Label9.Text = SellPrice.ToString("F2")
             Dim num1 As Integer = GetSellNum()
             Dim SellPrice2 As Decimal = GetOldSellPrice()
-            Label10.Text = "数量" + num1.ToString() + "个 原价" + SellPrice2.ToString() + "元"
+            Label10.Text = "数量" + num1.ToString() + "个 原价" + SellPrice2.ToString("F2") + "元"
             ' Puts stMID_A back into TextBox1 whenever this grid becomes the visible one.
             TextBox1.Text = stMID_A
         End If
+    End Sub
+    Private Sub SetBackImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal path As String)
+        Dim oldImage As Image = pb.BackgroundImage
+        pb.BackgroundImage = Image.FromFile(path)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     Private Sub MyDataView2_Ini()
         ' The grid is added first and then given MySuperDataView1's exact bounds, so it lies over
