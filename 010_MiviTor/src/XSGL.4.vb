@@ -63,7 +63,7 @@ Partial Public Class XSGL
 
             .setUnitValue_TextBox(11, index) = ok.ToString("F2")
 
-            If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8).ToString.Trim) Then
+            If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8)) Then
                 .setUnitValue_TextBox(12, index) = ""
                 .setUnitValue_TextBox(13, index) = "●"
                 .SetCellForeColor(13, index) = Color.Green
@@ -83,6 +83,7 @@ Partial Public Class XSGL
                     .setUnitValue_TextBox(7, index) = "0.00"
                     .setUnitValue_TextBox(8, index) = "0.00"
                     .setUnitValue_TextBox(11, index) = "0.00"
+                    ok = 0
                 End If
 
             End If
@@ -170,7 +171,7 @@ Partial Public Class XSGL
 
             .setUnitValue_TextBox(11, index) = ok.ToString("F2")
 
-            If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8).ToString.Trim) Then
+            If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8)) Then
                 .setUnitValue_TextBox(12, index) = ""
                 .setUnitValue_TextBox(13, index) = "●"
                 .SetCellForeColor(13, index) = Color.Green
@@ -188,6 +189,7 @@ Partial Public Class XSGL
                     .setUnitValue_TextBox(7, index) = "0.00"
                     .setUnitValue_TextBox(8, index) = "0.00"
                     .setUnitValue_TextBox(11, index) = "0.00"
+                    ok = 0
                 End If
 
             End If
@@ -594,7 +596,7 @@ Partial Public Class XSGL
 
         ' From here myRows is the selected row index, not the row count.
         myRows = GetSelectViewRow()
-        ' None of these commands change Label9 or Label10.
+        ' Label9 is recomputed from the line amounts afterwards; Label10 is not changed.
         Select Case str1
             ' S sets a new sell price. The amount becomes quantity × price and the discount
             ' becomes new price / original price: original 200, S150 at quantity 2 gives 300.00
@@ -694,6 +696,8 @@ Partial Public Class XSGL
                     '///////////////////////////////////////////
                 End If
         End Select
+
+        If ret Then Label9.Text = GetSellPrice().ToString("F2")
 
         Return ret
     End Function
