@@ -638,7 +638,7 @@ Partial Public Class XSGL
                 GetMemberYEtoS = 0
             Else
 
-                If IsDBNull(myTable.Tables(stTable).Rows(0).Item(0).ToString.Trim) Then
+                If IsDBNull(myTable.Tables(stTable).Rows(0).Item(0)) Then
                     GetMemberYEtoS = 0
                 Else
                     Dim stTemp = myTable.Tables(stTable).Rows(0).Item(0).ToString.Trim
@@ -698,7 +698,7 @@ Partial Public Class XSGL
             ' With no matching row the result stays 0.
             If myTable.Tables(stTable).Rows.Count > 0 Then
 
-                If IsDBNull(myTable.Tables(stTable).Rows(0).Item(0).ToString.Trim) Then
+                If IsDBNull(myTable.Tables(stTable).Rows(0).Item(0)) Then
 
                     GetMemeberGrade_Return = 0
 
