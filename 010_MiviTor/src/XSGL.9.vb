@@ -336,13 +336,13 @@ Partial Public Class XSGL
             mReadDS = FIni_DB_Select(sReadSQL, sReadTable)
             If mReadDS.Tables(sReadTable).Rows.Count > 0 Then
 
-                If IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(0).ToString.Trim) Then
+                If IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(0)) Then
                     Label97.Text = 0
                 Else
                     Label97.Text = mReadDS.Tables(sReadTable).Rows(0).Item(0).ToString.Trim
                 End If
 
-                If IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(3).ToString.Trim) Then
+                If IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(3)) Then
                     Label101.Text = "注销"
                     Label101.ForeColor = Color.Red
                 Else
@@ -358,7 +358,7 @@ Partial Public Class XSGL
 
                 ' Later checks overwrite the status. A non-empty UseTime marks the voucher used,
                 ' and a past EndTime then marks it expired, whatever the flag said.
-                If Not IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(2).ToString.Trim) And mReadDS.Tables(sReadTable).Rows(0).Item(2).ToString.Trim <> "" Then
+                If Not IsDBNull(mReadDS.Tables(sReadTable).Rows(0).Item(2)) And mReadDS.Tables(sReadTable).Rows(0).Item(2).ToString.Trim <> "" Then
                     Label101.Text = "使用"
                     Label101.ForeColor = Color.Red
                 End If
@@ -396,7 +396,7 @@ Partial Public Class XSGL
         End If
         If CheckStr(TextBox11.Text.Trim, 20) = False Then
             myMsgBoxInfo(nTop, nLeft, "代金券输入不合法，请重新输入。")
-            TextBox1.Text = ""
+            TextBox11.Text = ""
             Exit Sub
         End If
         GetDaiJinJuanInfo(TextBox11.Text.Trim)
@@ -409,7 +409,7 @@ Partial Public Class XSGL
         End If
         If CheckStr(TextBox11.Text.Trim, 20) = False Then
             myMsgBoxInfo(nTop, nLeft, "代金券输入不合法，请重新输入。")
-            TextBox1.Text = ""
+            TextBox11.Text = ""
             Exit Sub
         End If
         ' Only a voucher whose last lookup showed 激活 is accepted. A missing voucher leaves the
