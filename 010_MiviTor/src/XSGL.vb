@@ -80,9 +80,9 @@ Partial Public Class XSGL
         If nFlg_B = 1 Then
             ' Relative paths resolve against the current working directory, not the program
             ' folder. A missing image throws here, before any flag or list changes.
-            PictureBox4.BackgroundImage = System.Drawing.Image.FromFile("./img/label_ab.gif")
-            PictureBox9.BackgroundImage = System.Drawing.Image.FromFile("./img/label_ba.gif")
-            PictureBox10.BackgroundImage = System.Drawing.Image.FromFile("./img/label_cb.gif")
+            SetBackImage(PictureBox4, "./img/label_ab.gif")
+            SetBackImage(PictureBox9, "./img/label_ba.gif")
+            SetBackImage(PictureBox10, "./img/label_cb.gif")
 
             ' Exactly one flag is 0, marking the active tab. The other two are set to 1 so their
             ' tabs respond to clicks again.
@@ -126,9 +126,9 @@ Partial Public Class XSGL
     ''' </summary>
     Private Sub PictureBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
         If nFlg_C = 1 Then
-            PictureBox4.BackgroundImage = System.Drawing.Image.FromFile("./img/label_ab.gif")
-            PictureBox9.BackgroundImage = System.Drawing.Image.FromFile("./img/label_bb.gif")
-            PictureBox10.BackgroundImage = System.Drawing.Image.FromFile("./img/label_ca.gif")
+            SetBackImage(PictureBox4, "./img/label_ab.gif")
+            SetBackImage(PictureBox9, "./img/label_bb.gif")
+            SetBackImage(PictureBox10, "./img/label_ca.gif")
 
             nFlg_A = 1
             nFlg_B = 1
