@@ -112,9 +112,10 @@ Public Class XSTH_LIST
         ' Each month has its own table named by year and month, so March gives a name ending in
         ' 03.
         filename = "returnGoods_" & Me.DateTimePicker1.Value.ToString("yyyyMM")
-        ' A missing table means that month has no returns; the grid keeps whatever rows it already
-        ' showed.
+        ' A missing table means that month has no returns; the grid is cleared of any rows it
+        ' already showed.
         If Not FIni_IsExists(filename) Then
+            Me.MySuperDataView1.ClearMydataview()
             myMsgBoxInfo(0, 0, Me.DateTimePicker1.Value.ToString("yyyy年MM月") & "没有退货记录。")
             Exit Sub
         End If
