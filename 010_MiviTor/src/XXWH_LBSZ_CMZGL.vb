@@ -23,6 +23,8 @@ Public Class XXWH_LBSZ_CMZGL
 
     '尺码组新建修改时使用1=新建，0=修改
     Private SizeGroupCU_Flg As Integer = 0
+    '修改时记录的尺码组ID
+    Private EditSizeGroupID As Object = Nothing
 
     Public Sub New()
         InitializeComponent()
@@ -41,8 +43,9 @@ Public Class XXWH_LBSZ_CMZGL
         ArcRectangle.X = Rectangle.Right - r
         Path.AddArc(ArcRectangle, 270, 90)
         ArcRectangle.Y = Rectangle.Bottom - r
-        Path.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        Path.AddArc(ArcRectangle, 0, 90)
         ArcRectangle.X = Rectangle.Left
+        Path.AddArc(ArcRectangle, 90, 90)
         Path.CloseFigure()
         Return Path
     End Function
@@ -66,20 +69,21 @@ Public Class XXWH_LBSZ_CMZGL
         Try
             myds = Module_Ini.FIni_DB_Select(strsql, tableName)
 
-            ' An empty SizeGroup table is reported as an error and returns before clearing
-            ' anything. The grid and ID list keep their previous contents.
+            ' Both the ID list and the grid are cleared before refilling, so their indices restart
+            ' together at zero.
+            SizeGroupID_List.Clear()
+            MySuperDataView1.ClearMydataview()
+            ' An empty SizeGroup table leaves the grid and ID list empty.
             If myds.Tables(tableName).Rows.Count <= 0 Then
-                Call Module_Ini.myMsgBoxError(nTop, nLeft, "系统错误，请恢复系统重新操作或联系我们的客服帮您解决！")
+                MySuperDataView1.updateHead()
+                Label3.Text = "共" & MySuperDataView1.GetRowsNumber - 1 & "条"
+                myds.Dispose()
                 Exit Sub
             End If
             Dim i As Integer = 0
             Dim j As Integer = 0
             Dim gn As String
             Dim gnInt As String
-            ' Both the ID list and the grid are cleared before refilling, so their indices restart
-            ' together at zero.
-            SizeGroupID_List.Clear()
-            MySuperDataView1.ClearMydataview()
             For i = 0 To myds.Tables(tableName).Rows.Count - 1 Step 1
                 j = 1
                 With MySuperDataView1
@@ -206,7 +210,9 @@ Public Class XXWH_LBSZ_CMZGL
     '边框
     Private Sub XXWH_LBSZ_CMZGL_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         '标记A
-        e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using borderPen As New Pen(Color.Gray)
+            e.Graphics.DrawRectangle(borderPen, Me.ClientRectangle.X, Me.ClientRectangle.Y, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        End Using
         ' Recomputed on every paint so message boxes centre on the form's current position and
         ' size.
         nTop = Me.Height / 2 + Me.Top - MsgFormERROR.Height / 2
@@ -221,15 +227,21 @@ Public Class XXWH_LBSZ_CMZGL
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' Image.FromFile resolves "./img" against the current working directory and throws if the
         ' file is absent.
-        Me.PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
+    End Sub
+
+    Private Sub SetCloseImage(ByVal imgPath As String)
+        Dim oldImage As Image = Me.PictureBox2.BackgroundImage
+        Me.PictureBox2.BackgroundImage = Image.FromFile(imgPath)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        Me.PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        Me.PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
@@ -451,11 +463,10 @@ Public Class XXWH_LBSZ_CMZGL
 
                 NanJing_T_str = "修改"
 
-                ' The ID comes from the row selected at save time. The grid stays usable while the
-                ' panel is open, so this can differ from the row whose values were loaded by
-                ' Button10_Click.
+                ' The ID is the one recorded by Button10_Click for the row whose values were
+                ' loaded into the panel.
                 strc2 = "update SizeGroup  set name='" & sizeGroupName & "', Content='" & sizeGroupNR & _
-                    "' where ID=" & SizeGroupID_List(MySuperDataView1.GetSelectRowNum)
+                    "' where ID=" & EditSizeGroupID
             End If
 
             Call Module_Ini.FIni_DB_Exece(strc2)
@@ -516,6 +527,7 @@ Public Class XXWH_LBSZ_CMZGL
         TextBox8.Text = MySuperDataView1.GetSelectRowsData(7)
         TextBox9.Text = MySuperDataView1.GetSelectRowsData(8)
         TextBox10.Text = MySuperDataView1.GetSelectRowsData(9)
+        EditSizeGroupID = SizeGroupID_List(NanJing_Num)
         SizeGroupCU_Flg = 0
 
 
