@@ -236,7 +236,7 @@ Partial Public Class XXWH_LYCXXSD
     ''' </summary>
     Private Sub LYCXXSD_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim p As Point = sender.findform.mouseposition
+            Dim p As Point = Me.Parent.PointToClient(MousePosition)
             p.Offset(-mouse_offset.X, -mouse_offset.Y)
             sender.findform.location = p
             Me.Refresh()
@@ -245,10 +245,11 @@ Partial Public Class XXWH_LYCXXSD
 
     Private Sub LYCXXSD_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim p As Graphics = e.Graphics
-        Dim pen As New Pen(Color.Gray)
-        ' The gray border is drawn over the clip rectangle. DrawRectangle covers Width + 1 pixels,
-        ' so the reductions keep the right and bottom lines inside the painted area.
-        p.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using pen As New Pen(Color.Gray)
+            ' The gray border is drawn around the client area. DrawRectangle covers Width + 1 pixels,
+            ' so the reductions keep the right and bottom lines inside the form.
+            p.DrawRectangle(pen, 0, 0, Me.ClientSize.Width - 2, Me.ClientSize.Height - 1)
+        End Using
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
@@ -258,15 +259,15 @@ Partial Public Class XXWH_LYCXXSD
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         ' The minimise image files are read from ./img under the current directory: _min3 when
         ' pressed, _min2 while hovering and _min after leaving.
-        PictureBox1.BackgroundImage = Image.FromFile("./img/child_min3.gif")
+        Call SwapBackgroundImage(PictureBox1, "./img/child_min3.gif")
     End Sub
 
     Private Sub PictureBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseLeave
-        PictureBox1.BackgroundImage = Image.FromFile("./img/child_min.gif")
+        Call SwapBackgroundImage(PictureBox1, "./img/child_min.gif")
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-        PictureBox1.BackgroundImage = Image.FromFile("./img/child_min2.gif")
+        Call SwapBackgroundImage(PictureBox1, "./img/child_min2.gif")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -278,15 +279,21 @@ Partial Public Class XXWH_LYCXXSD
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' The close image files are read the same way: Close3 when pressed, close while hovering
         ' and Close2 after leaving.
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        Call SwapBackgroundImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        Call SwapBackgroundImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        Call SwapBackgroundImage(PictureBox2, "./img/child_close.gif")
+    End Sub
+
+    Private Sub SwapBackgroundImage(ByVal box As PictureBox, ByVal file As String)
+        Dim old As Image = box.BackgroundImage
+        box.BackgroundImage = Image.FromFile(file)
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
     ''' <summary>
