@@ -64,8 +64,9 @@ Partial Public Class XXWH_LYCXXSD
         RR.X = Rectangle.Right - r
         GraphicsP.AddArc(RR, 270, 90)
         RR.Y = Rectangle.Bottom - r
-        GraphicsP.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        GraphicsP.AddArc(RR, 0, 90)
         RR.X = Rectangle.Left
+        GraphicsP.AddArc(RR, 90, 90)
         GraphicsP.CloseFigure()
         Return GraphicsP
     End Function
@@ -193,10 +194,9 @@ Partial Public Class XXWH_LYCXXSD
             myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
             Exit Sub
         End Try
-        ' SizeGroup is listed in FROM with no join condition, so each category repeats once per
-        ' size group row. DISTINCT collapses these repeats because no SizeGroup column is
-        ' selected.
-        sql2 = "select distinct  a.TypeName, b.typename, ' ', a.id , ' ' from GoodsTypeManage as a , GoodsTypeManage as b, SizeGroup where " _
+        ' SizeGroup is used only in the subquery, so each category appears once per parent row.
+        ' DISTINCT removes any remaining duplicate rows.
+        sql2 = "select distinct  a.TypeName, b.typename, ' ', a.id , ' ' from GoodsTypeManage as a , GoodsTypeManage as b where " _
             & " a.uplevel= b.id" _
             & " and a.SizeGroupID not in (select id from sizegroup)"
         Try
