@@ -19,6 +19,7 @@ Public Class XXWH_OFFREPEAT
 
     Dim MyTop As Integer
     Dim MyLeft As Integer
+    Dim CloseMoveImage As System.Drawing.Image
 
     Public Sub New()
         InitializeComponent()
@@ -38,9 +39,10 @@ Public Class XXWH_OFFREPEAT
         gP.AddArc(rTL, 270, 90)
 
         rTL.Y = Rectangle.Bottom - r
-        gP.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        gP.AddArc(rTL, 0, 90)
 
         rTL.X = Rectangle.Left
+        gP.AddArc(rTL, 90, 90)
         gP.CloseFigure()
 
         Return gP
@@ -151,7 +153,9 @@ Public Class XXWH_OFFREPEAT
     End Sub
 
     Private Sub XXWH_OFFREPEAT_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using borderPen As New Pen(Color.Gray)
+            e.Graphics.DrawRectangle(borderPen, Me.ClientRectangle.X, Me.ClientRectangle.Y, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        End Using
 
         '下面两个代码是定位错误信息框位置
         nTop = Me.Height / 2 + Me.Top - MsgFormERROR.Height / 2
@@ -173,7 +177,8 @@ Public Class XXWH_OFFREPEAT
     End Sub
 
     Private Sub PictureBox2_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_close.gif")
+        If CloseMoveImage Is Nothing Then CloseMoveImage = System.Drawing.Image.FromFile("./img/child_close.gif")
+        If PictureBox2.BackgroundImage IsNot CloseMoveImage Then PictureBox2.BackgroundImage = CloseMoveImage
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
