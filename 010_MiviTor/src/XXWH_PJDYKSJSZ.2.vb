@@ -153,6 +153,7 @@ Partial Public Class XXWH_PJDYKSJSZ
             .Left = (Panel3.Width - Panel26.Width) / 2
 
         End With
+        g.Dispose()
 
 
     End Sub
@@ -166,6 +167,7 @@ Partial Public Class XXWH_PJDYKSJSZ
             .Left = (Panel3.Width - Panel4.Width) / 2
 
         End With
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' Loads a template file from the Template folder onto Panel4. The first line must carry
@@ -186,10 +188,11 @@ Partial Public Class XXWH_PJDYKSJSZ
         Dim myX As Integer
         Dim lll As Integer
         Dim myTable As String
+        Dim mytext As StreamReader = Nothing
         Try
             myTable = ""
             Dim myfile As New FileInfo(Application.StartupPath & "\" & "Template" & "\" & p)
-            Dim mytext As StreamReader = myfile.OpenText
+            mytext = myfile.OpenText
             mystr = mytext.ReadLine
             ' An empty file makes ReadLine return Nothing. InStr then gives 0, so it is reported
             ' here as a read error.
@@ -356,6 +359,8 @@ Partial Public Class XXWH_PJDYKSJSZ
         Catch ex As Exception
             myMsgBoxInfo(0, 0, "小票模板(" & p & ")读取错误，请重新设置模板。")
 
+        Finally
+            If mytext IsNot Nothing Then mytext.Close()
         End Try
 
     End Sub
@@ -584,6 +589,7 @@ Partial Public Class XXWH_PJDYKSJSZ
         Dim j As Single = PhysicalToPixels(10.0F, g.DpiX)
 
         Panel26.Left = (Panel3.Width - Panel26.Width) / 2
+        g.Dispose()
 
         With ListBox1
             .Height = Panel3.Height - ListBox1.Top - 12
