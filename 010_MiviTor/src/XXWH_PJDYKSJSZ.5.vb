@@ -54,6 +54,7 @@ Partial Public Class XXWH_PJDYKSJSZ
                 fPixels = PixelsToPhysical(fPixels, stGraphics.DpiX) '获取当前宽度，单位：寸
                 iBank = CInt(fPixels)
                 TextBox6.Text = iBank  '空白处的宽度值
+                stGraphics.Dispose()
 
                 If IsDBNull(SBDataSet.Tables(SBTableName).Rows(0).Item(2)) Then        '是否切刀
                     CheckBox1.Checked = False
@@ -220,6 +221,7 @@ Partial Public Class XXWH_PJDYKSJSZ
 
             Panel4.Width = PhysicalToPixels(iPBank, stGraphics.DpiX)
             Panel4.Left = (Panel3.Width - Panel4.Width) / 2
+            stGraphics.Dispose()
 
 
             ' In driver mode Flg is 0 with the cutter and 1 without. GetXiaoPiaoWidth ticks the
@@ -288,6 +290,7 @@ Partial Public Class XXWH_PJDYKSJSZ
 
             Panel4.Width = PhysicalToPixels(iPBank, stGraphics.DpiX)
             Panel4.Left = (Panel3.Width - Panel4.Width) / 2
+            stGraphics.Dispose()
 
 
             ' COM mode stores 2 with the cutter and 1 without. This branch leaves PrinterName and
@@ -726,6 +729,7 @@ Partial Public Class XXWH_PJDYKSJSZ
             fPixels = Panel4.Width
             fPixels = PixelsToPhysical(fPixels, stGraphics.DpiX) '获取当前宽度，单位：寸
             k2 = CInt(fPixels)
+            stGraphics.Dispose()
 
             ' The header holds Panel26's width as WA and Panel4's width as WT. Both are converted
             ' by PixelsToPhysical at the screen's horizontal DPI and rounded with CInt.
@@ -739,9 +743,8 @@ Partial Public Class XXWH_PJDYKSJSZ
                 iReturn = MyArrayList(jReturn)
                 Label1 = Me.Panel4.Controls(iReturn)
                 ' A new <START> group opens whenever Top differs from the previous entry.
-                ' bStartFlg = 0 also means "no entry yet", so an entry that follows one at Top 0
-                ' stays in that group even when its Top differs.
-                If Label1.Top <> bStartFlg And bStartFlg <> 0 Then
+                ' The first entry opens no new group.
+                If Label1.Top <> bStartFlg And jReturn > 0 Then
                     stTitle = stTitle & "</START>" & Chr(10) & "<START>"
                 End If
                 bStartFlg = Label1.Top
