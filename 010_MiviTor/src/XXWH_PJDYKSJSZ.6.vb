@@ -179,8 +179,8 @@ Partial Public Class XXWH_PJDYKSJSZ
         ' values as combo text.
         CustomerMonitor_Ini() '显示系统的设置信息
         With Panel30
-            .Top = (Panel3.Height - Panel13.Height) / 2
-            .Left = (Panel3.Width - Panel13.Width) / 2
+            .Top = (Panel3.Height - Panel30.Height) / 2
+            .Left = (Panel3.Width - Panel30.Width) / 2
             .Visible = True
         End With
 
