@@ -35,11 +35,11 @@ Partial Public Class XXWH_PJDYKSJSZ
         ' combined, which equals neither value, so the panel stays put.
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             Dim MyPoint As System.Drawing.Point = MousePosition
-            MyPoint.Offset(-(mouse_offset.X + 11 + Panel30.Width), -(mouse_offset.Y + 33 + Panel30.Height))
-            Panel7.Location = MyPoint
+            MyPoint.Offset(-(mouse_offset.X + 11 + Panel2.Width), -(mouse_offset.Y + 33 + Panel5.Height))
+            Panel30.Location = MyPoint
             ' Refresh repaints at once, so the panel keeps up with the cursor instead of waiting
             ' for the next paint.
-            Panel7.Refresh()
+            Panel30.Refresh()
         End If
     End Sub
     Private Sub Panel9_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel9.MouseMove
