@@ -78,13 +78,13 @@ Public Class XXWH_SMSLOG
     Private Sub DeleteFile_3Month()
         '将smslog文件下的所有文件删除 => 保留三个月
         Dim _date As String = Now.ToString("yyyyMM")
-        Dim _date_2, _date_1 As Integer
+        Dim _date_2, _date_1 As String
         Dim atr As String = ""
         ' AddMonths rolls over the year, so a run in a January keeps that January plus December
         ' and November of the year before.
         _date_1 = Now.AddMonths(-1).ToString("yyyyMM")
-        ' The yyyyMM text is stored in an Integer, so the comparison below matches a name prefix
-        ' with that number, such as "202312".
+        ' The yyyyMM text is kept as a String, so the comparison below matches a name prefix
+        ' with that text, such as "202312".
         _date_2 = Now.AddMonths(-2).ToString("yyyyMM")
 
         Dim dtr As New IO.DirectoryInfo(Application.StartupPath & "\smslog\")
@@ -109,7 +109,7 @@ Public Class XXWH_SMSLOG
     Private Sub DeleteFile_6Month()
         '将smslog文件下的所有文件删除 => 保留半年
         Dim _date As String = Now.ToString("yyyyMM")
-        Dim _date_5, _date_4, _date_3, _date_2, _date_1 As Integer
+        Dim _date_5, _date_4, _date_3, _date_2, _date_1 As String
         Dim atr As String = ""
         _date_1 = Now.AddMonths(-1).ToString("yyyyMM")
         _date_2 = Now.AddMonths(-2).ToString("yyyyMM")
@@ -139,7 +139,7 @@ Public Class XXWH_SMSLOG
     Private Sub DeleteFile_1Year()
         '将smslog文件下的所有文件删除 => 保留一年
         Dim _date As String = Now.ToString("yyyyMM")
-        Dim _date_11, _date_10, _date_9, _date_8, _date_7, _date_6, _date_5, _date_4, _date_3, _date_2, _date_1 As Integer
+        Dim _date_11, _date_10, _date_9, _date_8, _date_7, _date_6, _date_5, _date_4, _date_3, _date_2, _date_1 As String
         Dim atr As String = ""
         _date_1 = Now.AddMonths(-1).ToString("yyyyMM")
         _date_2 = Now.AddMonths(-2).ToString("yyyyMM")
@@ -275,6 +275,7 @@ Public Class XXWH_SMSLOG
         If ListBox1.Items.Count < 1 Then Exit Sub
         Dim fname As String = ListBox1.SelectedItem.ToString.Trim
         RichTextBox1.Text = ""
+        Label3.Visible = False
         If FIni_ReadSMSLog(fname, RichTextBox1) = False Then Label3.Visible = True
 
     End Sub
