@@ -79,7 +79,7 @@ Module login_Module
             ds.Dispose()
             Return isCorrect
         Catch ex As Exception
-
+            Call myMsgBoxError(0, 0, "系统错误，请重试操作或联系我们的客服帮您解决此问题！")
         End Try
     End Function
 End Module
