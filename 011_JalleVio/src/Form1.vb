@@ -184,7 +184,9 @@ Public Class Form1
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim g As Graphics = e.Graphics
-        g.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using borderPen As New Pen(Color.Gray)
+            g.DrawRectangle(borderPen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        End Using
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -249,9 +251,7 @@ Public Class Form1
             '''''''将用户名和密码记录在db中
             Dim sSqlText As String = "UPDATE NetQuery set [Name]='" + Replace(PubName, "'", "''") + "', [PW]='" + Replace(PubPW, "'", "''") + "'"
 
-            FIni_DB_Exece(sSqlText)
-
-            bReturn = True
+            bReturn = FIni_DB_Exece(sSqlText)
         Catch ex As Exception
             bReturn = False
         End Try
