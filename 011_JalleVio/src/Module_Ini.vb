@@ -79,13 +79,14 @@ Module Module_Ini
     End Function
     Public Function FIni_DB_Select(ByVal stSql As String, ByVal stName As String) As DataSet
         Dim ds As New DataSet
+        Dim myConn As OleDb.OleDbConnection = Nothing
         Try
             If stSql = Nothing And stName = Nothing Then
                 Return ds
             End If
             Dim str_DB_Name As String = "adasd.db"
             Dim DB_StrConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            Dim myConn As New OleDb.OleDbConnection(DB_StrConn)
+            myConn = New OleDb.OleDbConnection(DB_StrConn)
             myConn.Open()
             Dim strSQL As String = stSql
             Dim myCmd As New OleDb.OleDbDataAdapter(strSQL, myConn)
@@ -95,6 +96,7 @@ Module Module_Ini
             myCmd.Dispose()
             Return ds
         Catch ex As Exception
+            If myConn IsNot Nothing Then myConn.Dispose()
             MsgBox("数据库操作出错~!")
             Return ds
         End Try
@@ -103,18 +105,22 @@ Module Module_Ini
     End Function
     Public Function FIni_DB_Exece(ByVal stSql As String) As Boolean
         Dim myVal As Boolean = False
+        Dim myConn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim myCommand As System.Data.OleDb.OleDbCommand = Nothing
         Try
             If stSql = Nothing Then Exit Function
             Dim DB_StrConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            Dim myConn As New System.Data.OleDb.OleDbConnection(DB_StrConn)
+            myConn = New System.Data.OleDb.OleDbConnection(DB_StrConn)
             myConn.Open()
-            Dim myCommand As New System.Data.OleDb.OleDbCommand(stSql, myConn)
+            myCommand = New System.Data.OleDb.OleDbCommand(stSql, myConn)
             myCommand.ExecuteNonQuery()
             myCommand.Dispose()
             myConn.Close()
             myConn.Dispose()
             myVal = True
         Catch Ex As Exception
+            If myCommand IsNot Nothing Then myCommand.Dispose()
+            If myConn IsNot Nothing Then myConn.Dispose()
             myVal = False
         End Try
         Return myVal
@@ -143,25 +149,28 @@ Module Module_Ini
         Dim myVal As Boolean = False
         Try
             Dim myStr As String = "DROP TABLE " & p
-            FIni_DB_Exece(myStr)
-            myVal = True
+            myVal = FIni_DB_Exece(myStr)
             Return myVal
         Catch
             myVal = False
             Return myVal
         End Try
     End Function
+    ' Escapes what would split or change a posted value (% & = +); every other character is sent as before.
+    Public Function FIni_PostValue(ByVal p As String) As String
+        Return Replace(Replace(Replace(Replace(p, "%", "%25"), "&", "%26"), "=", "%3D"), "+", "%2B")
+    End Function
     Public Function netQuery_Login(ByVal name As String, ByVal pw As String) As Boolean
         Dim myVal As Boolean = False
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQueryLogin.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & name & "&" & "pw=" & pw 'post的数值串形为id=x&name=y..
+            SendString = "name=" & FIni_PostValue(name) & "&" & "pw=" & FIni_PostValue(pw) 'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
             req.ContentLength = SendByte.Length
@@ -182,21 +191,22 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
     End Function
     Public Function netQuery_Open(ByVal name As String, ByVal pw As String, ByVal right As String) As Boolean
         Dim myVal As Boolean = False
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQueryOpen.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & name & "&" & "pw=" & pw & "&" & "right=" & right 'post的数值串形为id=x&name=y..
+            SendString = "name=" & FIni_PostValue(name) & "&" & "pw=" & FIni_PostValue(pw) & "&" & "right=" & right 'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
             req.ContentLength = SendByte.Length
@@ -217,21 +227,22 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch ex As Exception
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
     End Function
     Public Function netQuery_Close(ByVal name As String, ByVal pw As String) As Boolean
         Dim myVal As Boolean = False
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQueryClose.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & name & "&" & "pw=" & pw 'post的数值串形为id=x&name=y..
+            SendString = "name=" & FIni_PostValue(name) & "&" & "pw=" & FIni_PostValue(pw) 'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
             req.ContentLength = SendByte.Length
@@ -252,6 +263,7 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
@@ -263,23 +275,23 @@ Module Module_Ini
             Return myVal
         End If
 
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQuerysale.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & PubName & "&pw=" & PubPW & _
-                        "&OrderID=" & myArr(0) & "&GoodID=" & myArr(1) & _
-                        "&GoodName=" & myArr(2) & "&TypeName=" & myArr(3) & _
-                        "&ColorName=" & myArr(4) & "&Size=" & myArr(5) & _
-                        "&OldPrice=" & myArr(6) & "&OutNumber=" & myArr(7) & _
-                        "&Unit=" & myArr(8) & "&Supplier=" & myArr(9) & "&Discount=" & myArr(10) & _
-                        "&SellPrice=" & myArr(11) & "&AllSellPrice=" & myArr(12) & "&OutDateTime=" & myArr(13) & _
-                        "&EmployeeName=" & myArr(14) & "&MemberID=" & myArr(15) & "&memberName=" & myArr(16) & _
-                        "&MemberPoint=" & myArr(17) & "&CashType=" & myArr(18)
+            SendString = "name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW) & _
+                        "&OrderID=" & FIni_PostValue(myArr(0)) & "&GoodID=" & FIni_PostValue(myArr(1)) & _
+                        "&GoodName=" & FIni_PostValue(myArr(2)) & "&TypeName=" & FIni_PostValue(myArr(3)) & _
+                        "&ColorName=" & FIni_PostValue(myArr(4)) & "&Size=" & FIni_PostValue(myArr(5)) & _
+                        "&OldPrice=" & FIni_PostValue(myArr(6)) & "&OutNumber=" & FIni_PostValue(myArr(7)) & _
+                        "&Unit=" & FIni_PostValue(myArr(8)) & "&Supplier=" & FIni_PostValue(myArr(9)) & "&Discount=" & FIni_PostValue(myArr(10)) & _
+                        "&SellPrice=" & FIni_PostValue(myArr(11)) & "&AllSellPrice=" & FIni_PostValue(myArr(12)) & "&OutDateTime=" & FIni_PostValue(myArr(13)) & _
+                        "&EmployeeName=" & FIni_PostValue(myArr(14)) & "&MemberID=" & FIni_PostValue(myArr(15)) & "&memberName=" & FIni_PostValue(myArr(16)) & _
+                        "&MemberPoint=" & FIni_PostValue(myArr(17)) & "&CashType=" & FIni_PostValue(myArr(18))
             'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
@@ -301,6 +313,7 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
@@ -312,24 +325,24 @@ Module Module_Ini
             Return myVal
         End If
 
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQueryReturn.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & PubName & "&pw=" & PubPW & _
-                        "&OrderID=" & myArr(0) & "&GoodID=" & myArr(1) & _
-                        "&GoodName=" & myArr(2) & "&TypeName=" & myArr(3) & _
-                        "&ColorName=" & myArr(4) & "&Size=" & myArr(5) & _
-                        "&OldPrice=" & myArr(6) & "&OutNumber=" & myArr(7) & _
-                        "&Unit=" & myArr(8) & "&Supplier=" & myArr(9) & "&Discount=" & myArr(10) & _
-                        "&SellPrice=" & myArr(11) & "&AllSellPrice=" & myArr(12) & "&OutDateTime=" & myArr(13) & _
-                        "&EmployeeName=" & myArr(14) & "&MemberID=" & myArr(15) & _
-                        "&MemberPoint=" & myArr(16) & "&CashType=" & myArr(17) & _
-                        "&Reason=" & myArr(18) & "&ReasonEName=" & myArr(19) & "&REGoodsFlg=" & myArr(20)
+            SendString = "name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW) & _
+                        "&OrderID=" & FIni_PostValue(myArr(0)) & "&GoodID=" & FIni_PostValue(myArr(1)) & _
+                        "&GoodName=" & FIni_PostValue(myArr(2)) & "&TypeName=" & FIni_PostValue(myArr(3)) & _
+                        "&ColorName=" & FIni_PostValue(myArr(4)) & "&Size=" & FIni_PostValue(myArr(5)) & _
+                        "&OldPrice=" & FIni_PostValue(myArr(6)) & "&OutNumber=" & FIni_PostValue(myArr(7)) & _
+                        "&Unit=" & FIni_PostValue(myArr(8)) & "&Supplier=" & FIni_PostValue(myArr(9)) & "&Discount=" & FIni_PostValue(myArr(10)) & _
+                        "&SellPrice=" & FIni_PostValue(myArr(11)) & "&AllSellPrice=" & FIni_PostValue(myArr(12)) & "&OutDateTime=" & FIni_PostValue(myArr(13)) & _
+                        "&EmployeeName=" & FIni_PostValue(myArr(14)) & "&MemberID=" & FIni_PostValue(myArr(15)) & _
+                        "&MemberPoint=" & FIni_PostValue(myArr(16)) & "&CashType=" & FIni_PostValue(myArr(17)) & _
+                        "&Reason=" & FIni_PostValue(myArr(18)) & "&ReasonEName=" & FIni_PostValue(myArr(19)) & "&REGoodsFlg=" & FIni_PostValue(myArr(20))
             'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
@@ -351,6 +364,7 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
@@ -366,7 +380,7 @@ Module Module_Ini
             Return myVal
         End If
         Try
-            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\NetQIni.xml", "http://www.netquery.example/lyb/netQuerySysIni.php?action=save&name=" & PubName & "&pw=" & PubPW, "", "", False, 500)
+            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\NetQIni.xml", "http://www.netquery.example/lyb/netQuerySysIni.php?action=save&name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW), "", "", False, 500)
             myVal = True
         Catch ex As Exception
             myVal = False
@@ -384,7 +398,7 @@ Module Module_Ini
             Return myVal
         End If
         Try
-            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myStock.xml", "http://www.netquery.example/lyb/netQueryStock.php?action=save&name=" & PubName & "&pw=" & PubPW, "", "", False, 500)
+            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myStock.xml", "http://www.netquery.example/lyb/netQueryStock.php?action=save&name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW), "", "", False, 500)
             myVal = True
         Catch ex As Exception
             myVal = False
@@ -398,17 +412,17 @@ Module Module_Ini
             Return myVal
         End If
 
+        Dim resp As System.Net.WebResponse = Nothing
         Try
             Dim req As System.Net.WebRequest
-            Dim resp As System.Net.WebResponse
             Dim SendString As String, mypost As String, SendByte() As Byte, returnStr As String
             Dim sendStream As System.IO.Stream
             Dim srRead As System.IO.StreamReader
             req = System.Net.WebRequest.Create("http://www.netquery.example/lyb/netQueryProft.php?action=save")
             req.Method = "POST"
-            SendString = "name=" & PubName & "&pw=" & PubPW & _
-                        "&GoodName=" & myArr(0) & "&Number=" & myArr(1) & _
-                        "&Cost=" & myArr(2) & "&StockNum=" & myArr(3) & "&Profit=" & myArr(4) & "&type=" & myArr(5) 'post的数值串形为id=x&name=y..
+            SendString = "name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW) & _
+                        "&GoodName=" & FIni_PostValue(myArr(0)) & "&Number=" & FIni_PostValue(myArr(1)) & _
+                        "&Cost=" & FIni_PostValue(myArr(2)) & "&StockNum=" & FIni_PostValue(myArr(3)) & "&Profit=" & FIni_PostValue(myArr(4)) & "&type=" & FIni_PostValue(myArr(5)) 'post的数值串形为id=x&name=y..
             SendByte = System.Text.Encoding.UTF8.GetBytes(SendString)
             req.ContentType = "application/x-www-form-urlencoded"
             req.ContentLength = SendByte.Length
@@ -429,6 +443,7 @@ Module Module_Ini
             sendStream.Close()
             resp.Close()
         Catch
+            If resp IsNot Nothing Then resp.Close()
             myVal = False
         End Try
         Return myVal
@@ -445,7 +460,7 @@ Module Module_Ini
             Return myVal
         End If
         Try
-            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myInStock.xml", "http://www.netquery.example/lyb/netQueryInStock.php?action=save&name=" & PubName & "&pw=" & PubPW, "", "", False, 500)
+            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myInStock.xml", "http://www.netquery.example/lyb/netQueryInStock.php?action=save&name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW), "", "", False, 500)
             myVal = True
         Catch ex As Exception
             myVal = False
@@ -463,7 +478,7 @@ Module Module_Ini
             Return myVal
         End If
         Try
-            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myMember.xml", "http://www.netquery.example/lyb/netQueryMember.php?action=save&name=" & PubName & "&pw=" & PubPW, "", "", False, 500)
+            My.Computer.Network.UploadFile(Application.StartupPath & "\etc\myMember.xml", "http://www.netquery.example/lyb/netQueryMember.php?action=save&name=" & FIni_PostValue(PubName) & "&pw=" & FIni_PostValue(PubPW), "", "", False, 500)
             myVal = True
         Catch ex As Exception
             myVal = False
