@@ -22,7 +22,7 @@ Module Module_SQL
                 Exit Sub
             End If
             starTime = Now.ToString("yyyy-MM-dd 00:00:00")
-            endTime = Now.ToString("yyyy-MM-dd 23:59:58")
+            endTime = Now.ToString("yyyy-MM-dd 23:59:59")
             ' p is the last ID already passed on. CDec turns a non-numeric p into an exception,
             ' which the Catch swallows, so nothing is sent. Only today's rows are read, and the #
             ' marks delimit the date literals. The 22 columns keep this order because the loops
@@ -73,7 +73,7 @@ Module Module_SQL
                 Return ArrName
             End If
             starTime = Now.ToString("yyyy-MM-dd 00:00:00")
-            endTime = Now.ToString("yyyy-MM-dd 23:59:58")
+            endTime = Now.ToString("yyyy-MM-dd 23:59:59")
             mySQL = "select [OrderID],[GoodID],[GoodName],[TypeName],[ColorName],[Size],[OldPrice],[OutNumber],[Unit],[Supplier],[Discount],[SellPrice],[AllSellPrice],[OutDateTime],[EmployeeName],[MemberID],[memberName],[MemberPoint],[CashType],[ID]from " & stTableName & " where id>" & CStr(CDec(p)) & " and OutDateTime between #" & starTime & "# and #" & endTime & "# order by id"
             myDS = FIni_DB_Select(mySQL, TableName)
             If myDS.Tables(TableName).Rows.Count <= 0 Then
@@ -948,9 +948,9 @@ Module Module_SQL
             totalPrice = 0
             Return totalPrice
         End If
-        ' StockPrice is summed once per row, without InNumber. A missing table, a NULL sum or a
+        ' StockPrice is multiplied by InNumber on each row and summed. A missing table, a NULL sum or a
         ' failure gives 0.
-        mySQL = "select sum(StockPrice) from " & stTableName
+        mySQL = "select sum(StockPrice * InNumber) from " & stTableName
         TableName = "INFO"
         Try
 
