@@ -8,7 +8,7 @@ Public Class MY_Pie_Chart
         '- nAvg 변수에 현재 컨트롤의 Width와 Height 둘 중 작은 변수의 값을 대입합니다.
         'Width가 크면 Height값이 nAvg가 되고, Height가 크면 Width값이
         If Me.Width < Me.Height Then nAvg = Me.Width Else nAvg = Me.Height
-        nLeng = nAvg - 100
+        nLeng = nAvg - 40
         x = (Me.Width - nLeng) / 2
         y = (Me.Height - nLeng) / 2
     End Sub
@@ -35,14 +35,14 @@ Public Class MY_Pie_Chart
         Rx = size1 / 2                                                          '- 타원의 반경입니다.
         Ry = Rx
         '- x = 중심점 + 반경 * cos(라디언 값)
-        Tx = x + Rx + (Rx * Math.Cos((sweepAngle / 2 + nAngle) * Math.PI / 180))
+        Tx = x + Rx + (Rx * Math.Cos((sweepAngle / 2 + startAngle) * Math.PI / 180))
         ' cos(90 - a) equals sin(a). Angles run clockwise from the x-axis with y down. E.g. nLeng
-        ' 200, x = y = 0, first sweep 180: midpoint 90, so Tx = 100, Ty = 200 (bottom of the rim).
-        Ty = y + Ry + (Ry * Math.Cos((90 - (sweepAngle / 2 + nAngle)) * Math.PI / 180))
+        ' 200, x = y = 0, startAngle 0, sweep 180: midpoint 90, so Tx = 100, Ty = 200 (bottom of the rim).
+        Ty = y + Ry + (Ry * Math.Cos((90 - (sweepAngle / 2 + startAngle)) * Math.PI / 180))
         '- 원에서 라인이 길게 나올 좌표입니다.
-        Bb = y + Ry + ((Ry + 10) * Math.Cos((90 - (sweepAngle / 2 + nAngle)) * Math.PI / 180))
+        Bb = y + Ry + ((Ry + 10) * Math.Cos((90 - (sweepAngle / 2 + startAngle)) * Math.PI / 180))
         ' The leader ends 10 pixels outside the rim.
-        Aa = x + Rx + ((Rx + 10) * Math.Cos((sweepAngle / 2 + nAngle) * Math.PI / 180))
+        Aa = x + Rx + ((Rx + 10) * Math.Cos((sweepAngle / 2 + startAngle) * Math.PI / 180))
         g.DrawLine(p, Tx, Ty, Aa, Bb)
         '- "Len = blen1 = Len2", "Len3= blen2"
         Dim blen1, blen2 As Single
@@ -80,8 +80,7 @@ Public Class MY_Pie_Chart
         '- 사각형 안에 파란색의 문자열을 출력합니다.
         myBrush.Color = Color.Blue
         g.DrawString(key, Me.Font, myBrush, Lx, blen2)
-        ' Labels aim at the running sum of earlier sweeps, not at startAngle, so slices must be
-        ' set in order from angle 0 with no gaps.
+        ' Running total of sweeps. Labels aim at startAngle, as the fill does.
         nAngle = nAngle + sweepAngle
         myBrush.Dispose()
         p.Dispose()
@@ -103,8 +102,7 @@ Public Class MY_Pie_Chart
     'MY_Pie_Chart의 크기를 조절 할 때 실행됩니다.
     Private Sub MY_Pie_Chart_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If Me.Width < Me.Height Then nAvg = Me.Width Else nAvg = Me.Height   '- Width값과 Height 값을 비교하여 nAvg에 크기가 작은 값을 대입합니다.
-        ' Leaves 20 pixels per side for the leader and label, replacing Load's 100-pixel total
-        ' margin.
+        ' Leaves 20 pixels per side for the leader and label, as Load does.
         nLeng = nAvg - 40                                       '- Font와의 간격입니다.
         x = (Me.Width - nLeng) / 2                              '- 그래프가 나올 원의 시작x좌표입니다.
         y = (Me.Height - nLeng) / 2                             '- 그래프가 나올 원의 시작y좌표입니다.
