@@ -80,7 +80,9 @@ Public Class MyDataView
     End Sub
     WriteOnly Property HeadPicPath() As String
         Set(ByVal Value As String)
+            Dim oldImage As Image = Panel1.BackgroundImage
             Panel1.BackgroundImage = Image.FromFile(Value)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End Set
     End Property
     WriteOnly Property SetEvenColor() As Color
