@@ -138,4 +138,16 @@ Public Class ControlTests
             Assert.Equal(Color.Red.ToArgb(), b.GetPixel(150, 130).ToArgb())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub MyPieChartNew_SlicesSetBeforeLoadAreDrawn()
+        ' A screen may clear and fill the chart before the chart has loaded.
+        Dim p As New MY_Pie_Chart_new.MY_Pie_Chart_new
+        p.ClearList = True
+        p.SetPieChartKey(Color.Lime, 0, 360) = "100.00%"
+        Using f As Form = Host(p, 300, 300)
+            Dim b As Bitmap = Shot(p)
+            Assert.Equal(Color.Lime.ToArgb(), b.GetPixel(150, 130).ToArgb())
+        End Using
+    End Sub
 End Class
