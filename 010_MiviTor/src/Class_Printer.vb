@@ -372,6 +372,7 @@ Public Class Class_MyPrinter
                                 End If
                             Next
                             Flg = 0
+                            stArry_List.Clear()
                         End If
                     End If
 
