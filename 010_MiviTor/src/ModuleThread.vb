@@ -92,9 +92,9 @@ Module ModuleThread
     Public Function Pub_SMS_Login(ByVal name As String, ByVal pw As String) As Integer
 
         Pub_SMS_Login = 0
+        Dim SMS As New TcpClient
         Try
 
-            Dim SMS As New TcpClient
 
             SMS.Connect(Ini_SMSService_IP, Convert.ToInt16(Ini_SMSService_Post))
 
@@ -120,6 +120,7 @@ Module ModuleThread
             SMS.Close()
 
         Catch ex As Exception
+            SMS.Close()
             Pub_SMS_Login = -1
             Return Pub_SMS_Login
         End Try
@@ -130,8 +131,8 @@ Module ModuleThread
 
 
         Pub_SMS_Send = 0
+        Dim SMS As New TcpClient
         Try
-            Dim SMS As New TcpClient
 
             SMS.Connect(Ini_SMSService_IP, Convert.ToInt16(Ini_SMSService_Post))
 
@@ -157,6 +158,7 @@ Module ModuleThread
             SMS.Close()
 
         Catch ex As Exception
+            SMS.Close()
             Pub_SMS_Send = -1
             Return Pub_SMS_Send
         End Try
