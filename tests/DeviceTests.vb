@@ -182,8 +182,9 @@ Public Class DeviceTests
         Assert.True(ok)
     End Sub
 
-    ' The box the ink of the receipt page lies in, printed from the shipped template with n items.
-    Private Function Ink(ByVal n As Integer) As Rectangle
+    ' The box the ink of the receipt page lies in, printed from a template (the shipped one unless named) with n items;
+    ' dark counts the inked pixels.
+    Private Function Ink(ByVal n As Integer, Optional ByVal template As String = "default", Optional ByRef dark As Integer = 0) As Rectangle
         Dim p As New Class_MyPrinter
         p.addOtherData("1", CStr(n))
         For i As Integer = 1 To n
@@ -191,14 +192,14 @@ Public Class DeviceTests
                 p.addOtherData(k & i, "1")
             Next
         Next
-        Assert.Equal({"连接打印机错误，请选择打印机。"}, Msgs(Sub() p.printStart("default", "")))
+        Assert.Equal({"连接打印机错误，请选择打印机。"}, Msgs(Sub() p.printStart(template, "")))
         Dim r As New Rectangle(200, 800, -200, -800)
         Using b As New Bitmap(200, 800), g As Graphics = Graphics.FromImage(b)
             g.Clear(Color.White)
             Assert.Empty(Fire(p, "pd_PrintPage", e:=New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 200, 800), New Rectangle(0, 0, 200, 800), Nothing)))
             For y As Integer = 0 To b.Height - 1
                 For x As Integer = 0 To b.Width - 1
-                    If b.GetPixel(x, y).R < 128 Then r = Rectangle.FromLTRB(Math.Min(r.Left, x), Math.Min(r.Top, y), Math.Max(r.Right, x), Math.Max(r.Bottom, y))
+                    If b.GetPixel(x, y).R < 128 Then dark += 1 : r = Rectangle.FromLTRB(Math.Min(r.Left, x), Math.Min(r.Top, y), Math.Max(r.Right, x), Math.Max(r.Bottom, y))
                 Next
             Next
         End Using
@@ -211,5 +212,20 @@ Public Class DeviceTests
         Dim one As Rectangle = Ink(1)
         Assert.InRange(Ink(3).Bottom - one.Bottom, 20, 60)
         Assert.InRange(one.Right, 170, 190)
+    End Sub
+
+    ' A rule after the item table (a third C cell) does not print the items again: it adds the same ink to a
+    ' receipt of one item as to one of three.
+    <Fact>
+    Public Sub Receipt_RuleAfterTheItems_PrintsThemOnce()
+        Dim file As String = IO.Path.Combine(dir, "rules.template")
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(IO.Path.Combine(dir, "default.template")).Concat({"<START><H>C|———————————————|0|243</H></START>"}))
+        Dim one, three, ruleOne, ruleThree As Integer
+        Try
+            Ink(1, dark:=one) : Ink(3, dark:=three) : Ink(1, "rules", ruleOne) : Ink(3, "rules", ruleThree)
+        Finally
+            IO.File.Delete(file)
+        End Try
+        Assert.Equal(ruleOne - one, ruleThree - three)
     End Sub
 End Class
