@@ -130,6 +130,13 @@ Public Class MemberTests
         Assert.NotNull(Opened(Of Main)())
     End Sub
 
+    ' The lunar holidays are found from the text get_nl gives: 2020-01-25 is 正月初一, 2019-10-07 九月初九.
+    <Fact>
+    Public Sub LunarHolidays_FoundFromTheLunarDate()
+        Assert.Equal("春节", Pub_DT_GetNLHoliday(get_nl(#1/25/2020#)))
+        Assert.Equal("重阳节", Pub_DT_GetNLHoliday(get_nl(#10/7/2019#)))
+    End Sub
+
     <Fact>
     Public Sub MemberMaintenance_SearchAddEditDeleteExport_OpensSMSAndPoints()
         Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values ('金卡', 0.9, 0, 0, '0')"))
