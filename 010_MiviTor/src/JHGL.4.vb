@@ -76,7 +76,7 @@ Partial Public Class JHGL
             Exit Sub
         End If
 
-        If (IsNumeric(Stock) = False OrElse MIni_CheckInteger(Stock) = False) Then
+        If (IsNumeric(Stock) = False OrElse MIni_CheckInteger(Stock) = False OrElse CDec(Stock) <= 0) Then
             myMsgBoxInfo(nTop, nLeft, "进货数量不能为空，输入必须是大于零的整数，请重新输入。")
             Me.TextBox1.Text = ""
             Me.TextBox1.Focus()
