@@ -218,7 +218,7 @@ Partial Public Class PLDBDJ
     End Function
     ''' <summary>
     ''' True when the batch table goodStock_&lt;p&gt; still holds stock, judged by the summed
-    ''' InNumber text not being exactly "0". A query error shows a message and returns False, which
+    ''' InNumber text being neither empty (no rows) nor exactly "0". A query error shows a message and returns False, which
     ''' leaves the batch out of the list.
     ''' </summary>
     Private Function GetSumPICINumber(ByVal p As String) As Boolean
@@ -233,7 +233,7 @@ Partial Public Class PLDBDJ
             DS_TempID = FIni_DB_Select(stQueryString, stTempTable)
             If DS_TempID.Tables(stTempTable).Rows.Count > 0 Then
                 stMe = DS_TempID.Tables(stTempTable).Rows(0).Item(0).ToString.Trim
-                If String.Compare(stMe.Trim, "0") <> 0 Then
+                If stMe <> "" AndAlso String.Compare(stMe.Trim, "0") <> 0 Then
                     GetSumPICINumber = True
                 Else
                     GetSumPICINumber = False
