@@ -389,21 +389,19 @@ Public Class QXJFYGL
     Private Sub Label7_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label7.Paint
         Dim g As Graphics = e.Graphics
         Dim p As New Pen(Color.Red)
-        ' The frame follows e.ClipRectangle, the area being repainted. It lines up with the
-        ' label's edges only on a full repaint.
-        g.DrawRectangle(p, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+        g.DrawRectangle(p, 0, 0, Label7.ClientSize.Width - 1, Label7.ClientSize.Height - 1)
     End Sub
 
     Private Sub Label8_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label8.Paint
         Dim g As Graphics = e.Graphics
         Dim p As New Pen(Color.Red)
-        g.DrawRectangle(p, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+        g.DrawRectangle(p, 0, 0, Label8.ClientSize.Width - 1, Label8.ClientSize.Height - 1)
     End Sub
 
     Private Sub Label9_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label9.Paint
         Dim g As Graphics = e.Graphics
         Dim p As New Pen(Color.Red)
-        g.DrawRectangle(p, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+        g.DrawRectangle(p, 0, 0, Label9.ClientSize.Width - 1, Label9.ClientSize.Height - 1)
     End Sub
 
     ''' <summary>
