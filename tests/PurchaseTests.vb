@@ -136,6 +136,35 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub JHGL_PriceTypoNegativeCostZeroQuantity_GiveMessages_AddAndEdit()
+        Dim f As JHGL = OpenJHGL()
+        Ui.Fire(f, "Button3_Click")
+        Fill(f, "A001", "3", "50")
+        f.TextBox2.Text = "1OO"
+        Assert.Equal({"铭牌价不能为空，输入必须是数字，请重新输入。"}, Ui.Fire(f, "Button4_Click"))
+        Assert.Equal("", f.TextBox2.Text)
+        Fill(f, "A001", "3", "-5")
+        Assert.Equal("进货价不能负数，请重新输入。", Ui.Fire(f, "Button4_Click")(0))
+        Assert.Equal({"", "100"}, {f.TextBox3.Text, f.TextBox2.Text})
+        Fill(f, "A001", "0", "50")
+        Assert.Equal({"进货数量不能为空，输入必须是大于零的整数，请重新输入。"}, Ui.Fire(f, "Button4_Click"))
+        Assert.Equal(1, f.MySuperDataView1.GetRowsNumber)
+
+        ' The same while a line is edited: the typo gives its message, a zero quantity is refused.
+        Fill(f, "A001", "3", "50")
+        Ui.Fire(f, "Button4_Click")
+        Pick(f.MySuperDataView1, 0)
+        Ui.Fire(f, "Button5_Click")
+        f.TextBox2.Text = "1OO"
+        Assert.Equal({"铭牌价不能为空，输入必须是数字，请重新输入。"}, Ui.Fire(f, "Button6_Click"))
+        Pick(f.MySuperDataView1, 0)
+        Ui.Fire(f, "Button5_Click")
+        f.TextBox1.Text = "0"
+        Assert.Equal({"进货数量不能为空，输入必须是大于零的整数，请重新输入。"}, Ui.Fire(f, "Button6_Click"))
+        Assert.Equal("3", f.MySuperDataView1.setUnitValue_TextBox(8, 0))
+    End Sub
+
+    <Fact>
     Public Sub JHGL_EditDeleteCancelLine()
         Dim f As JHGL = TwoLines()
         Pick(f.MySuperDataView1, 0)
