@@ -107,6 +107,15 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub JHTJFX_BottomTen_FreeGoodsComeFirst()
+        Stock("B01", "G0", "A赠品", "上衣", 10, 5, 0, "甲厂")
+        Dim f As JHTJFX = Report(Of JHTJFX)("进货统计分析", Function(x) x.MySuperDataView1)
+        f.RadioButton2.Checked = True
+        Assert.Empty(Fire(f, "Button1_Click"))
+        Assert.Equal({"A赠品|0.00", "T恤|300.00", "衬衫|400.00", "长裤|450.00"}, Rows(f.MySuperDataView1, 3, 5))
+    End Sub
+
+    <Fact>
     Public Sub JHTJFX_Export_WritesTitleHeadAndEveryRow()
         Dim f As JHTJFX = Report(Of JHTJFX)("进货统计分析", Function(x) x.MySuperDataView1)
         Fire(f, "Button13_Click")
@@ -161,6 +170,16 @@ Public Class ReportTests
         Assert.Equal({last & "没有销售记录。"}, LastMonth(f, f.DateTimePicker1))
         Fire(f, "Button7_Click")
         Assert.NotNull(Opened(Of LRMX_LIST)())
+    End Sub
+
+    <Fact>
+    Public Sub JYLRFX_BottomTen_ZeroProfitComesFirst()
+        Stock("B01", "G4", "赠品", "上衣", 300, 1, 300, "甲厂")
+        Sell("000003", "G4", "赠品", "上衣", 300, 1, "甲厂")
+        Dim f As JYLRFX = Report(Of JYLRFX)("经营利润分析", Function(x) x.MySuperDataView1)
+        f.RadioButton2.Checked = True
+        Assert.Empty(Fire(f, "Button1_Click"))
+        Assert.Equal({"赠品", "T恤", "长裤", "衬衫"}, Rows(f.MySuperDataView1, 3))
     End Sub
 
     <Fact>
