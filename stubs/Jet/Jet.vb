@@ -144,6 +144,7 @@ Namespace Global.System.Data.OleDb
                     t = Regex.Replace(t, "#([^#]*)#", Function(x) "'" & If(CanonDate(x.Groups(1).Value), x.Groups(1).Value.Trim) & "'")
                     t = Regex.Replace(t, "\[([A-Za-z_]\w*)\.([A-Za-z_]\w*)\]", "$1.$2")
                     t = t.Replace("=<", "<=").Replace("=>", ">=")
+                    t = Regex.Replace(t, "\b(Month|Day)\s*\(\s*([\w.]+)\s*\)", Function(x) "CAST(strftime('%" & If(x.Groups(1).Value.ToLower = "month", "m", "d") & "', " & x.Groups(2).Value & ") AS INTEGER)", RegexOptions.IgnoreCase)
                     t = Regex.Replace(t, "\bautoincrement\s+primary\s+key", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase)
                     t = Regex.Replace(t, "\b(char|text)\s*\(\s*\d+\s*\)", "$0 COLLATE NOCASE", RegexOptions.IgnoreCase)
                     t = Regex.Replace(t, "\bMSysObjects\b", "(select name COLLATE NOCASE as name, 0 as Flags, 1 as Type from sqlite_master where type='table') as MSysObjects", RegexOptions.IgnoreCase)
