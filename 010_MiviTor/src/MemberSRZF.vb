@@ -19,8 +19,7 @@ Public Class MemberSRZF
 
     ''' <summary>
     ''' r is used as the arc's bounding size, not a radius: r = 20 gives arcs in a 19x19 box after
-    ''' the one-pixel shrink. Only the two top corners are arcs; the lower edge comes from the
-    ''' straight line plus CloseFigure.
+    ''' the one-pixel shrink.
     ''' </summary>
     Private Function GetRoundedRectPath(ByVal Rectangle As Rectangle, ByVal r As Integer) As GraphicsPath
         Dim diameter As Integer = r
@@ -32,8 +31,9 @@ Public Class MemberSRZF
         arc.X = Rectangle.Right - diameter
         path.AddArc(arc, 270, 90)
         arc.Y = Rectangle.Bottom - diameter
-        path.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        path.AddArc(arc, 0, 90)
         arc.X = Rectangle.Left
+        path.AddArc(arc, 90, 90)
         path.CloseFigure()
 
         Return path
