@@ -29,8 +29,9 @@ Public Class VIPXFTJ_GL
         CornerRect.X = Rectangle.Right - r        ' top-right corner
         GraphicPath.AddArc(CornerRect, 270, 90)
         CornerRect.Y = Rectangle.Bottom - r        ' bottom-right corner
-        GraphicPath.AddLine(Me.Width, Me.Left + Me.Width, 0, Me.Height)
+        GraphicPath.AddArc(CornerRect, 0, 90)
         CornerRect.X = Rectangle.Left            ' bottom-left corner
+        GraphicPath.AddArc(CornerRect, 90, 90)
         GraphicPath.CloseFigure()
         Return GraphicPath
     End Function
