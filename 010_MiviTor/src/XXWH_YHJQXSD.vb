@@ -49,8 +49,9 @@ Public Class XXWH_YHJQXSD
         x.X = Rectangle.Right - r '生成右上角椭圆上边的弧
         GraphicsPath.AddArc(x, 270, 90)
         x.Y = Rectangle.Bottom - r
-        GraphicsPath.AddLine(Width, Left + Width, 0, Height) '生成右边的直线
+        GraphicsPath.AddArc(x, 0, 90)
         x.X = Rectangle.Left
+        GraphicsPath.AddArc(x, 90, 90)
         GraphicsPath.CloseFigure() '闭合曲线头尾
         Return GraphicsPath
     End Function
