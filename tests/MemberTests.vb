@@ -109,6 +109,19 @@ Public Class MemberTests
     End Sub
 
     ' A modal form closed while its Load still shows a message stays open under Mono: DialogResult closes it.
+    ' A member kept without a birthday shows its own details when picked, not the previous member's.
+    <Fact>
+    Public Sub VIPOverview_MemberWithoutBirthday_ShowsItsDetails()
+        AddMember("00001", "张三", "13800000001", #1/1/1990#)
+        Assert.True(FIni_DB_Exece("insert into member_Info (memberID, memberName, memberLevelID, Mobile, grade, balance) values ('00002', '李四', 1, '13800000002', 0, 0)"))
+        Ui.Menu("VIP管理")
+        Dim f As VIPXFTJ = Opened(Of VIPXFTJ)()
+        Assert.Equal("13800000001", f.Label21.Text)
+        Pick(f.MySuperDataView1, 1)
+        Assert.Empty(Ui.Fire(f, "MySuperDataView1_Click"))
+        Assert.Equal({"13800000002", ""}, {f.Label21.Text, f.Label10.Text})
+    End Sub
+
     <Fact>
     Public Sub HolidayGreetings_ListsAllMembers_NoHoliday_SaysSo_ProgramGoesOn()
         AddMember("00001", "张三", "13800000001", #1/1/1990#)
@@ -188,12 +201,13 @@ Public Class MemberTests
         AddMember("00002", "李四", "1380000", Now.Date)
         AddMember("00003", "王五", "12000000000", Now.Date)
         AddMember("00004", "赵六", "13800000004", Now.Date.AddDays(-1))
+        AddMember("00005", "钱七", "13800000005", Now.Date.AddYears(-28))
         Dim text As String = "%name%生日快乐 " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim seen As New List(Of String), sent As String() = {}
         seen.AddRange(Ui.Menu("会员生日祝福短信", handle:=Function(f)
                                                       Dim z As MemberSRZF = TryCast(f, MemberSRZF)
                                                       If z Is Nothing Then Return True
-                                                      Assert.Equal(4, z.MySuperDataView1.GetRowsNumber)
+                                                      Assert.Equal(5, z.MySuperDataView1.GetRowsNumber)
                                                       Pick(z.MySuperDataView1, 1)
                                                       Ui.Fire(z, "MySuperDataView1_Click")
                                                       Assert.False(z.MySuperDataView1.CheckBoxCellValue(1, 1))
@@ -215,8 +229,9 @@ Public Class MemberTests
         Assert.Contains("系统没有设置艾克美用户名和密码，请先设置。", seen)
         Assert.Contains(New String("长"c, 70) & " 此条短信超长。", seen)
         Assert.Contains("[1380000]手机号不正确", seen)
-        Assert.Equal(2, sent.Length)
+        Assert.Equal(3, sent.Length)
         Assert.Contains(sent, Function(x) x.EndsWith(" 【成功】 13800000001 " & text.Replace("%name%", "张三")))
+        Assert.Contains(sent, Function(x) x.EndsWith(" 【成功】 13800000005 " & text.Replace("%name%", "钱七")))
         Assert.Contains(sent, Function(x) x.EndsWith(" 【失败】 12000000000 " & text.Replace("%name%", "王五")))
         Assert.Contains("13800000001", IO.File.ReadAllLines(IO.Path.Combine(Server.Server.DataDir, "outbox.txt")).First(Function(l) l.Contains(text.Substring(6))))
         Dim log As String() = IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "smslog", Now.ToString("yyyyMMdd") & ".log"))
@@ -249,6 +264,21 @@ Public Class MemberTests
         Assert.Contains("删除1个日志文件", Ui.Fire(f, "Button1_Click"))
         Assert.Equal({Now.ToString("yyyyMMdd") & ".log"}, f.ListBox1.Items.Cast(Of String).ToArray)
         Assert.Contains("没有可删除日志。", Ui.Fire(f, "Button1_Click"))
+    End Sub
+
+    ' A file in smslog whose name does not start with six digits is deleted by the three-month choice like any other old file.
+    <Fact>
+    Public Sub SMSLog_ThreeMonths_DeletesAFileNotNamedByDate()
+        Dim dir As String = IO.Path.Combine(Application.StartupPath, "smslog")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "readme.txt"), "说明" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(dir, Now.ToString("yyyyMMdd") & ".log"), "今天的短信" & vbCrLf)
+        Ui.Menu("历史短信记录")
+        Dim f As XXWH_SMSLOG = Opened(Of XXWH_SMSLOG)()
+        f.ComboBox2.SelectedItem = "保留三个月"
+        Assert.Contains("删除1个日志文件", Ui.Fire(f, "Button1_Click"))
+        Assert.Equal({Now.ToString("yyyyMMdd") & ".log"}, f.ListBox1.Items.Cast(Of String).ToArray)
     End Sub
 
     <Fact>
