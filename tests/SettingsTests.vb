@@ -236,6 +236,20 @@ Public Class SettingsTests
         Assert.Contains("没有可删除日志。", Fire(f, "Button1_Click_1"))
     End Sub
 
+    ' A file in log whose name does not start with six digits is deleted by the three-month choice like any other old file.
+    <Fact>
+    Public Sub Log_ThreeMonths_DeletesAFileNotNamedByDate()
+        Dim dir As String = IO.Path.Combine(Application.StartupPath, "log")
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+        FIni_WriteLog("登录测试" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "readme.txt"), "说明")
+        Ui.Menu("历史操作记录")
+        Dim f As LSCZJL = Opened(Of LSCZJL)()
+        f.ComboBox2.SelectedItem = "保留三个月"
+        Assert.Contains("删除1个日志文件", Fire(f, "Button1_Click_1"))
+        Assert.Equal({Now.ToString("yyyyMMdd") & ".log"}, f.ListBox1.Items.Cast(Of String).ToArray)
+    End Sub
+
     ' Main's 退出系统 with the SMS thread running and the backup folder dir (Nothing: the shipped one); act works inside SystemClose.
     Private Function Quit(ByVal dir As String, ByVal act As Action(Of Form)) As String()
         If dir IsNot Nothing Then FIni_DB_Exece("update System_Ini set Ini_DataBase_Path = ?", dir)
