@@ -211,6 +211,17 @@ Public Class ReportTests
         Assert.NotNull(Opened(Of XSTH_LIST)())
     End Sub
 
+    ' The bottom ten put a return worth 0 first, ahead of a larger one listed after it.
+    <Fact>
+    Public Sub THTJFX_BottomTen_ZeroAmountRanksFirst()
+        FIni_DB_Exece("insert into returnGoods_" & month & " ([OrderID],[GoodID],[GoodName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[OutNumber],[Unit],[Supplier],[Season],[Discount],[SellPrice],[AllSellPrice],[OutDateTime],[EmployeeName],[MemberID],[MemberPoint],[CashType],[Reason],[ReasonEName],[REGoodsFlg],[Remark]) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)",
+                      "000001", "G3", "T恤", "上衣", "Red", "红", "M", 50, 1, "件", "甲厂", "春", 0, 0, 0, Now.ToString("yyyy-MM-dd HH:mm:ss"), "admin", "", 0, "现金支付", "尺码不合", "admin", "1", "")
+        Dim f As THTJFX = Report(Of THTJFX)("退货统计分析", Function(x) x.MySuperDataView1)
+        f.RadioButton2.Checked = True
+        Assert.Empty(Fire(f, "Button1_Click"))
+        Assert.Equal({"1|T恤|0.00", "2|衬衫|100.00"}, Rows(f.MySuperDataView1, 0, 3, 5))
+    End Sub
+
     <Fact>
     Public Sub XSTH_LIST_ReturnsWithReasons_Export_NoReturnsMessage_Back()
         Dim l As XSTH_LIST = Report(Of XSTH_LIST)("销售退货明细", Function(x) x.MySuperDataView1)
@@ -221,6 +232,7 @@ Public Class ReportTests
         Assert.Equal({"1", "000001", "G1", "衬衫"}, s(2).Take(4).ToArray)
         Assert.Contains("尺码不合", s(2))
         Assert.Equal({last & "没有退货记录。"}, LastMonth(l, l.DateTimePicker1))
+        Assert.Equal(1, CInt(l.MySuperDataView1.GetRowsNumber))
         Fire(l, "Button3_Click")
         Assert.NotNull(Opened(Of THTJFX)())
     End Sub
