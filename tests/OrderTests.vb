@@ -158,6 +158,18 @@ Public Class OrderTests
         Assert.Equal({"2", "55.00", "30"}, {t.MySuperDataView1.setUnitValue_TextBox(9, 0), t.MySuperDataView1.setUnitValue_TextBox(8, 0), t.sPubOrderPrice.ToString})
     End Sub
 
+    ' A good whose batch table holds no row for it is refused with a message, not a crash.
+    <Fact>
+    Public Sub O5_SellOrder_NoRowInBatchTable_Refused()
+        FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?)", "G002", "长裤", "T1", "裤子", 5, 1, 100)
+        Order("A01", "G002", "0")
+        Dim f As XSDH = Open()
+        Pick(f.MySuperDataView1, 0)
+        Assert.Equal({"库存中此商品没有原售价记录，无法销售。"}, Fire(f, "Button2_Click"))
+        Assert.False(f.Panel10.Visible)
+        Assert.Equal("0", State("A01"))
+    End Sub
+
     <Fact>
     Public Sub O6_Export_WritesSheet()
         Order("A01", "G001", "0")
