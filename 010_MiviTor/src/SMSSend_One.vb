@@ -240,8 +240,15 @@ Public Class SMSSend_One
         'Define a pen  
         Dim myPen As New Pen(Color.Gray)
         '   Draw a rectangle.   
-        e.Graphics.DrawRectangle(myPen, e.ClipRectangle.X, e.ClipRectangle.Y, _
-                   e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        e.Graphics.DrawRectangle(myPen, 0, 0, _
+                   Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        myPen.Dispose()
+    End Sub
+
+    Private Sub SetCloseImage(ByVal stFile As String)
+        Dim oldImage As Image = PictureBox2.BackgroundImage
+        PictureBox2.BackgroundImage = Image.FromFile(stFile)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     '-------------------------------------------------
@@ -252,7 +259,7 @@ Public Class SMSSend_One
     Private Sub PictureBox2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' The relative path is resolved against the current working directory, which need not be
         ' the folder holding the program.
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
     End Sub
 
     '-------------------------------------------------
@@ -261,7 +268,7 @@ Public Class SMSSend_One
     '
     '------------------------------------------------
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
 
     '-------------------------------------------------
@@ -271,7 +278,7 @@ Public Class SMSSend_One
     '   说   明：
     '-------------------------------------------------
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
 
     '-------------------------------------------------
