@@ -178,7 +178,7 @@ Public Class MemberJRZF
     Private Sub MemberJRZF_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim grafic As Graphics = e.Graphics
         Using pen As New Pen(Color.Gray)
-            grafic.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+            grafic.DrawRectangle(pen, 0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
         End Using
     End Sub
 
