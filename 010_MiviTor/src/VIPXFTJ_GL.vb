@@ -244,7 +244,14 @@ Public Class VIPXFTJ_GL
         mouse_offset = New Point(e.X, e.Y)
     End Sub
     Private Sub VIPXFTJ_GL_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Gray), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 1)
+        Using pen As New Pen(Color.Gray)
+            e.Graphics.DrawRectangle(pen, 0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
+        End Using
+    End Sub
+    Private Sub SetCloseImage(ByVal stFile As String)
+        Dim oldImage As Image = PictureBox2.BackgroundImage
+        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(stFile)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     '==================================================================
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -253,13 +260,13 @@ Public Class VIPXFTJ_GL
         FIni_MiniFormClear()
     End Sub
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_Close3.gif")
+        SetCloseImage("./img/child_Close3.gif")
     End Sub
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_Close2.gif")
+        SetCloseImage("./img/child_Close2.gif")
     End Sub
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile("./img/child_close.gif")
+        SetCloseImage("./img/child_close.gif")
     End Sub
     '------------------------------------------------------------
     Private Function CheckSex(ByVal p As String) As Integer
