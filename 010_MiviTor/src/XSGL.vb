@@ -78,11 +78,10 @@ Partial Public Class XSGL
     ''' </summary>
     Private Sub PictureBox9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox9.Click
         If nFlg_B = 1 Then
-            ' Relative paths resolve against the current working directory, not the program
-            ' folder. A missing image throws here, before any flag or list changes.
-            SetBackImage(PictureBox4, "./img/label_ab.gif")
-            SetBackImage(PictureBox9, "./img/label_ba.gif")
-            SetBackImage(PictureBox10, "./img/label_cb.gif")
+            ' A missing image throws here, before any flag or list changes.
+            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
+            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_ba.gif")
+            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
 
             ' Exactly one flag is 0, marking the active tab. The other two are set to 1 so their
             ' tabs respond to clicks again.
@@ -101,9 +100,7 @@ Partial Public Class XSGL
             intNum = GetSellNum()
             Dim decOldSellPrice As Decimal
             decOldSellPrice = GetOldSellPrice()
-            ' Unlike Label9, the original price is not formatted, e.g. 3 items at 45.5 give "数量3个
-            ' 原价45.5元".
-            Label10.Text = "数量" & intNum & "个 原价" & decOldSellPrice & "元"
+            Label10.Text = "数量" & intNum & "个 原价" & decOldSellPrice.ToString("F2") & "元"
             TextBox1.Text = stMID_B
         End If
     End Sub
@@ -126,9 +123,9 @@ Partial Public Class XSGL
     ''' </summary>
     Private Sub PictureBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
         If nFlg_C = 1 Then
-            SetBackImage(PictureBox4, "./img/label_ab.gif")
-            SetBackImage(PictureBox9, "./img/label_bb.gif")
-            SetBackImage(PictureBox10, "./img/label_ca.gif")
+            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
+            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
+            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_ca.gif")
 
             nFlg_A = 1
             nFlg_B = 1
@@ -144,7 +141,7 @@ Partial Public Class XSGL
             intNum = GetSellNum()
             Dim decOldSellPrice As Decimal
             decOldSellPrice = GetOldSellPrice()
-            Label10.Text = "数量" & intNum & "个 原价" & decOldSellPrice & "元"
+            Label10.Text = "数量" & intNum & "个 原价" & decOldSellPrice.ToString("F2") & "元"
             TextBox1.Text = stMID_C
         End If
     End Sub
