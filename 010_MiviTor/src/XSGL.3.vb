@@ -912,7 +912,7 @@ Partial Public Class XSGL
         MySuperDataView1.setUnitValue_TextBox(11, tmp_int) = (pp1 * numa).ToString("F2")
         '  备注栏赠品与否，显示赠品 
 
-        If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8).ToString.Trim) = True Then
+        If IsDBNull(myDataSet.Tables(name).Rows(0).Item(8)) = True Then
             MySuperDataView1.setUnitValue_TextBox(12, tmp_int) = ""                            '积分          
             MySuperDataView1.setUnitValue_TextBox(13, tmp_int) = "●"
             MySuperDataView1.SetCellForeColor(13, tmp_int) = Color.Green
