@@ -197,7 +197,7 @@ Public Class XXWH_LBSZ_CMZGL
     Private Sub XXWH_LBSZ_CMZGL_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             ' This is a late-bound call on sender, which only compiles with Option Strict Off.
-            Dim p As Point = sender.findform.mouseposition
+            Dim p As Point = Me.Parent.PointToClient(MousePosition)
             p.Offset(0 - mouse_offset.X, 0 - mouse_offset.Y)
             sender.findform.location = p
             Me.Refresh() '强制重画整个界面
