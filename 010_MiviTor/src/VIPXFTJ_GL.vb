@@ -233,7 +233,7 @@ Public Class VIPXFTJ_GL
     Private Sub VIPXFTJ_GL_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         Dim P As Point
         If (e.Button = MouseButtons.Left) Or (e.Button = MouseButtons.Right) Then
-            P = sender.findform.mouseposition
+            P = Me.Parent.PointToClient(MousePosition)
             P.Offset(0 - mouse_offset.X, 0 - mouse_offset.Y)
             sender.findform.location = P
             Me.Refresh()
