@@ -303,7 +303,7 @@ Public Class XXWH_YHJQXSD
 
     Private Sub XXWH_YHJQXSD_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim mypostion As Point = sender.findform.mouseposition
+            Dim mypostion As Point = Me.Parent.PointToClient(MousePosition)
 
             mypostion.Offset(0 - mouse_offset.X, 0 - mouse_offset.Y)
             sender.findform.location = mypostion
