@@ -231,7 +231,7 @@ Public Class JHGL_SPXZ
         ' Dragging with either button moves the form so the grabbed point stays under the cursor.
         If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then
             Dim myOffSet As New Point
-            myOffSet = sender.findform.mouseposition
+            myOffSet = Me.Parent.PointToClient(MousePosition)
 
             myOffSet.Offset(0 - mouse_offset.X, 0 - mouse_offset.Y)
             sender.findform.location = myOffSet
