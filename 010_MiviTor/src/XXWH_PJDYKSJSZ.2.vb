@@ -53,8 +53,8 @@ Partial Public Class XXWH_PJDYKSJSZ
         End With
 
         With Panel16
-            .Top = (Me.Height - Panel13.Height) / 2
-            .Left = (Me.Width - Panel13.Width) / 2
+            .Top = (Me.Height - Panel16.Height) / 2
+            .Left = (Me.Width - Panel16.Width) / 2
             .Controls.Add(mylabel1)
             .Controls.Add(mylabel2)
             .Controls.Add(mylabel3)
@@ -77,7 +77,7 @@ Partial Public Class XXWH_PJDYKSJSZ
             Dim sql As String = "select [Template] from XPPrinter order by id"
             Data_Set = FIni_DB_Select(sql, Data_Sheet)
             If Data_Set.Tables(Data_Sheet).Rows.Count > 0 Then
-                If IsDBNull(Data_Set.Tables(Data_Sheet).Rows(0).Item(0).ToString.Trim) = True Then
+                If IsDBNull(Data_Set.Tables(Data_Sheet).Rows(0).Item(0)) = True Then
                     GetMyTemplate = ""
 
                 Else
