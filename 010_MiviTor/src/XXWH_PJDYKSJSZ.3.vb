@@ -247,8 +247,8 @@ Partial Public Class XXWH_PJDYKSJSZ
         ' This replaces the index set by the caller just before.
         ComboBox1.SelectedIndex = GetComboBox1SelectedIndex()
         With Panel10
-            .Top = ((Panel3.Height - Panel7.Height) / 2)
-            .Left = ((Panel3.Width - Panel7.Width) / 2)
+            .Top = ((Panel3.Height - Panel10.Height) / 2)
+            .Left = ((Panel3.Width - Panel10.Width) / 2)
             .Visible = True
         End With
         NumericUpDown1.Value = 1
