@@ -649,8 +649,8 @@ Partial Public Class XXWH_PJDYKSJSZ
             stTemplateName_Ini = ""
             TextBox8.Text = GetTemplateName()
             With Panel19
-                .Top = (Panel3.Height - Panel9.Height) / 2
-                .Left = ((Panel4.Width - Panel9.Width) / 2) + Panel4.Left
+                .Top = (Panel3.Height - Panel19.Height) / 2
+                .Left = ((Panel4.Width - Panel19.Width) / 2) + Panel4.Left
                 .Visible = True
             End With
             Dim iReturn As Integer
