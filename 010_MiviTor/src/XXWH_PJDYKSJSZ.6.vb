@@ -51,8 +51,8 @@ Partial Public Class XXWH_PJDYKSJSZ
                 With Panel19
                     ' The Double result is rounded on assignment, e.g. (401 - 200) / 2 = 100.5
                     ' gives 100.
-                    .Top = (Panel3.Height - Panel9.Height) / 2
-                    .Left = (Panel4.Width - Panel9.Width) / 2 + Panel4.Left
+                    .Top = (Panel3.Height - Panel19.Height) / 2
+                    .Left = (Panel4.Width - Panel19.Width) / 2 + Panel4.Left
                     .Visible = True
                 End With
 
@@ -309,7 +309,7 @@ Partial Public Class XXWH_PJDYKSJSZ
             ds = FIni_DB_Select(SQL, Matip)
             If ds.Tables(Matip).Rows.Count > 0 Then
 
-                If IsDBNull(ds.Tables(Matip).Rows(0).Item(0).ToString().Trim()) Then
+                If IsDBNull(ds.Tables(Matip).Rows(0).Item(0)) Then
                     y = 0
                 Else
                     SqlText = ds.Tables(Matip).Rows(0).Item(0).ToString().Trim()
@@ -326,7 +326,7 @@ Partial Public Class XXWH_PJDYKSJSZ
                     Case 1 : RadioButton2.Checked = True
                     Case 2 : RadioButton3.Checked = True
                 End Select
-                If IsDBNull(ds.Tables(Matip).Rows(0).Item(1).ToString().Trim()) Then
+                If IsDBNull(ds.Tables(Matip).Rows(0).Item(1)) Then
                     CheckBox2.Checked = False
                 Else
                     SqlText = ds.Tables(Matip).Rows(0).Item(1).ToString().Trim()
