@@ -126,6 +126,28 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub S2_Commands_RecomputeTheRunningTotal()
+        Dim f As XSGL = TwoLines(200, 100)
+        Scan(f, "S150")
+        Assert.Equal("250.00", f.Label9.Text)
+        Scan(f, "T0.8")
+        Assert.Equal("240.00", f.Label9.Text)
+    End Sub
+
+    <Fact>
+    Public Sub S6_SpecialPriceGood_OnSecondAndThirdSheet_AddsNothingToTheTotal()
+        Good("G1", 5, 100)
+        Assert.True(FIni_DB_Exece("update goodStock set Remark = ?", "特价"))
+        Dim f As XSGL = Till()
+        Fire(f, "PictureBox9_Click")
+        Scan(f, "G1")
+        Assert.Equal("0.00", f.Label9.Text)
+        Fire(f, "PictureBox10_Click")
+        Scan(f, "G1")
+        Assert.Equal("0.00", f.Label9.Text)
+    End Sub
+
+    <Fact>
     Public Sub S3_EditLine_ByButtonF2DoubleClick_SavesQuantityAndDiscount_BadQuantityRefused()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
@@ -359,6 +381,14 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub S9_BadVoucherText_ClearsTheVoucher_KeepsTheMember()
+        Dim f As XSGL = MemberCheckout()
+        PayType(f, 4)
+        Assert.Equal({"代金券输入不合法，请重新输入。"}, Msgs(Sub() f.TextBox11.Text = "C'1"))
+        Assert.Equal({"", "M001"}, {f.TextBox11.Text, f.TextBox1.Text})
+    End Sub
+
+    <Fact>
     Public Sub S9_BankCard_Sells_PaymentRights26To29AndReturnRight25Refused()
         Dim f As XSGL = MemberCheckout()
         PayType(f, 1)
@@ -434,6 +464,18 @@ Public Class TillTests
         Assert.False(f.Panel11.Visible)
         Key(f, Keys.F10)
         Assert.True(f.Panel11.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S8_SheetTabs_Switch_WhenStartedOutsideTheProgramFolder()
+        Good("G1", 5, 100)
+        Dim f As XSGL = Till()
+        Scan(f, "G1")
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
+        Fire(f, "PictureBox9_Click")
+        Fire(f, "PictureBox10_Click")
+        Fire(f, "PictureBox4_Click")
+        Assert.Equal({"100.00", "数量1个 原价100.00元"}, {f.Label9.Text, f.Label10.Text})
     End Sub
 
     <Fact>
