@@ -153,6 +153,30 @@ Public Class SettingsTests
         Assert.Equal("男", Rows("select Name from SizeGroup").Cast(Of DataRow).Single()(0))
     End Sub
 
+    <Fact>
+    Public Sub SizeGroups_EditThenClickAnotherRow_SavesTheEditedGroup()
+        FIni_DB_Exece("insert into SizeGroup (Name, Content) values (?, ?)", "童装", "110\120")
+        Ui.Menu("尺码组管理")
+        Dim f As XXWH_LBSZ_CMZGL = Opened(Of XXWH_LBSZ_CMZGL)()
+        Pick(f.MySuperDataView1, 1)
+        Fire(f, "Button10_Click")
+        Assert.Equal("童装", f.TextBox1.Text)
+        Pick(f.MySuperDataView1, 0)
+        f.TextBox1.Text = "儿童"
+        Assert.Contains("修改尺码组成功！请返回继续其他操作。", Fire(f, "Button33_Click"))
+        Assert.Equal({"常规", "儿童"}, Rows("select Name from SizeGroup order by ID").Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+    End Sub
+
+    <Fact>
+    Public Sub SizeGroups_DeleteTheLast_LeavesAnEmptyList()
+        Ui.Menu("尺码组管理")
+        Dim f As XXWH_LBSZ_CMZGL = Opened(Of XXWH_LBSZ_CMZGL)()
+        Pick(f.MySuperDataView1, 0)
+        Assert.Equal({"删除尺码组成功！请返回继续其他操作。"}, Fire(f, "Button20_Click"))
+        Assert.Equal({1, 0}, {f.MySuperDataView1.GetRowsNumber, Rows("select ID from SizeGroup").Count})
+        Assert.Equal("共0条", f.Label3.Text)
+    End Sub
+
     Private Function Users() As XXWH_YHJQXSD
         FIni_DB_Exece("insert into employee (employeeID, name, passWD, EmployeetypeID, popedom, mobile, address, pic_APP) values ('0002', '小王', '111111', 1, ?, '139', '', 'logo.gif')", "01000000000000000000001000000000")
         Ui.Menu("用户及权限设定")
