@@ -72,6 +72,19 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub Template_RowAtTopZero_SavedAsItsOwnGroup()
+        Dim f As XXWH_PJDYKSJSZ = Open()
+        Fire(f, "PictureBox4_Click")
+        Fire(f, "Button7_Click")
+        Fire(f, "Button10_Click")
+        Place(f, "PictureBox2_MouseUp", 0, 30).Top = 0
+        Place(f, "PictureBox2_MouseUp", 0, 70)
+        Assert.Equal({"当前模板(T0000)保存成功，"}, Fire(f, "PictureBox5_Click"))
+        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(dir, "T0000.template"))
+        Assert.Contains("|0</H></START>" & Chr(10) & "<START><H>D|", text)
+    End Sub
+
+    <Fact>
     Public Sub Template_SaveAs_Open_Delete()
         Dim f As XXWH_PJDYKSJSZ = Open()
         Fire(f, "PictureBox4_Click")
