@@ -526,6 +526,7 @@ Module Module_Ini
     ''' <remarks></remarks>
     Function FIni_DB_Select(ByVal stSql As String, ByVal stName As String, ByVal ParamArray pValues() As Object) As DataSet
         Dim ds As New DataSet
+        Dim myConnection As OleDbConnection = Nothing
         Try
             If stSql = Nothing And stName = Nothing Then
                 Return ds
@@ -533,7 +534,7 @@ Module Module_Ini
             Dim p As String
             p = "adasd.db"
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            Dim myConnection As OleDbConnection = New OleDbConnection((connectionString))
+            myConnection = New OleDbConnection((connectionString))
             myConnection.Open()
             Dim selectSql As String = stSql
             Dim dam As OleDbDataAdapter = New OleDbDataAdapter((selectSql), (myConnection))
@@ -547,6 +548,7 @@ Module Module_Ini
             dam.Dispose()
             Return ds
         Catch ex As Exception
+            If myConnection IsNot Nothing Then myConnection.Dispose()
             MsgBox("数据库操作出错~!", vbOKOnly, "提示")
             Return ds
         End Try
@@ -560,12 +562,13 @@ Module Module_Ini
     ''' <remarks></remarks>
     Function FIni_DB_Exece(ByVal stSql As String, ByVal ParamArray pValues() As Object) As Boolean
         Dim b As Boolean = False
+        Dim myConnection As OleDbConnection = Nothing
         Try
             If stSql = Nothing Then
                 Exit Function
             End If
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            Dim myConnection As OleDbConnection = New OleDbConnection((connectionString))
+            myConnection = New OleDbConnection((connectionString))
             myConnection.Open()
             Dim cmd As New OleDbCommand(stSql, myConnection)
             For Each v As Object In pValues
@@ -578,6 +581,7 @@ Module Module_Ini
             b = True
             Return b
         Catch ex As Exception
+            If myConnection IsNot Nothing Then myConnection.Dispose()
             myMsgBoxError(nTop, nLeft, "数据库操作出错~!")
             b = False
             Return b
@@ -1276,6 +1280,7 @@ Module Module_Ini
         Dim dataStream As Stream
         Dim buffer() As Byte
         Dim parameters As String
+        Dim myreponse As WebResponse = Nothing
         Try
             request = WebRequest.Create("http://www.vendor.example/lyb/netQueryLogin.php?action=save")
             request.Method = "POST"
@@ -1286,7 +1291,7 @@ Module Module_Ini
             dataStream = (request.GetRequestStream())
             dataStream.Write((buffer), 0, buffer.Length())
             dataStream.Close()
-            Dim myreponse As WebResponse = request.GetResponse()
+            myreponse = request.GetResponse()
 
             Dim reader As StreamReader
             dataStream = myreponse.GetResponseStream
@@ -1302,6 +1307,7 @@ Module Module_Ini
             dataStream.Close()
             myreponse.Close()
         Catch ex As Exception
+            If myreponse IsNot Nothing Then myreponse.Close()
             netQuery_Login = False
         End Try
     End Function
