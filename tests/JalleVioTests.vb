@@ -127,7 +127,8 @@ Public Class JalleVioTests
         Next
         Assert.Equal("2|2|1|1|1", String.Join("|", {"SaleID", "ProfitID", "returnID", "OrderBlockNum", "memberNumber"}.Select(AddressOf FIni_XML_Read)))
         Assert.Contains("<SaleMoney>200</SaleMoney>", Received("netQuerySysIni").Single)
-        Assert.Contains("<InStock>60.00</InStock>", Received("netQuerySysIni").Single)
+        ' Today's batch B1: 10 pieces at 60 each.
+        Assert.Contains("<InStock>600.00</InStock>", Received("netQuerySysIni").Single)
         Assert.Contains("name=shop&pw=123456&OrderID=000002&GoodID=G1&GoodName=衬衫", Received("netQuerysale").Single)
         Assert.Contains("OrderID=000003&GoodID=G1", Received("netQueryReturn").Single)
         Assert.Contains("Reason=尺码不合", Received("netQueryReturn").Single)
@@ -136,5 +137,24 @@ Public Class JalleVioTests
         Assert.Contains("<StockPrice>60</StockPrice>", Received("netQueryInStock").Single)
         Assert.Contains("<memberName>张三</memberName>", Received("netQueryMember").Single)
         Msgs(AddressOf f.Button2.PerformClick)
+    End Sub
+
+    <Fact>
+    Public Sub N6_LastSecondOfTheDayAndAnAmpersandAreSent()
+        ' A sale and a return made at 23:59:59 today; the goods name holds an ampersand.
+        Dim lastSecond As String = Now.ToString("yyyy-MM-dd 23:59:59")
+        MiviTor.Module_Ini.FIni_CreatTable_SellMonth(Ym)
+        FIni_DB_Exece("insert into sell_" & Ym & " (OrderID,GoodID,GoodName,TypeName,OutNumber,SellPrice,AllSellPrice,OutDateTime,EmployeeName) values ('000001','G1','衬衫&T恤','上衣',1,100,100,'" & lastSecond & "','admin')")
+        FIni_DB_Exece("insert into returnGoods_" & Ym & " (OrderID,GoodID,GoodName,OutNumber,SellPrice,AllSellPrice,OutDateTime,Reason) values ('000002','G1','衬衫',1,100,100,'" & lastSecond & "','尺码不合')")
+        Counters("SaleID", "0", "returnID", "0")
+        PubName = "shop"
+        PubPW = "123456"
+        JalleVio.Module_SQL.Query_Sale("0")
+        JalleVio.Module_SQL.Query_Return("0")
+        PubName = ""
+        PubPW = ""
+        Assert.Equal("1|1", String.Join("|", {"SaleID", "returnID"}.Select(AddressOf FIni_XML_Read)))
+        Assert.Contains("&GoodName=衬衫%26T恤&TypeName=上衣&", Received("netQuerysale").Single)
+        Assert.Contains("OrderID=000002&GoodID=G1", Received("netQueryReturn").Single)
     End Sub
 End Class
