@@ -1,7 +1,7 @@
 Imports Xunit
 Imports MiviTor
 
-' Screens that another screen shows as default instances (issue 18): each opens once, as an MDI child of
+' Screens that another screen shows as default instances: each opens once, as an MDI child of
 ' Main, closes through its own button, and the program goes on to another menu entry.
 Public Class ChildScreenTests
     Implements IDisposable

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports MiviTor
 
-' Members and SMS (issue 11): VIPXFTJ, VIPXFTJ_GL, MemberSRZF, MemberJRZF, SMSSend_One, XXWH_SMSLOG, XXWH_SMSMOBILENOTE, XXWH_OFFREPEAT,
+' Members and SMS: VIPXFTJ, VIPXFTJ_GL, MemberSRZF, MemberJRZF, SMSSend_One, XXWH_SMSLOG, XXWH_SMSMOBILENOTE, XXWH_OFFREPEAT,
 ' opened from Main's menu, against the stand-in server (started in this process once, as ServerTests does).
 Public Class MemberTests
     Implements IDisposable
