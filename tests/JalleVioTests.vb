@@ -49,7 +49,7 @@ Public Class JalleVioTests
     End Function
 
     <Fact>
-    Public Sub N1_Login()
+    Public Sub Login_RefusesBadInput_AcceptsTheAccount()
         Assert.Empty(Msgs(AddressOf f.Show))
         Assert.Equal({"用户名不能为空"}, Login("", "123456"))
         Assert.Equal({"用户名超长"}, Login("shop56789012", "123456"))
@@ -65,7 +65,7 @@ Public Class JalleVioTests
     End Sub
 
     <Fact>
-    Public Sub N2_N7_CloseRefusedUntilLogout()
+    Public Sub CloseRefusedUntilLogout()
         Msgs(AddressOf f.Show)
         Login("shop", "123456")
         Assert.Equal({"开启成功。"}, Msgs(AddressOf f.Button2.PerformClick))
@@ -81,7 +81,7 @@ Public Class JalleVioTests
     End Sub
 
     <Fact>
-    Public Sub N3_PublishStartResetsCountersAndStop()
+    Public Sub PublishStartResetsCountersAndStop()
         Counters("NowDate", "00", "SaleID", "5", "ProfitID", "4", "OrderBlockNum", "2", "returnID", "3", "memberNumber", "9")
         Msgs(AddressOf f.Show)
         Login("shop", "123456")
@@ -103,7 +103,7 @@ Public Class JalleVioTests
     End Sub
 
     <Fact>
-    Public Sub N5_PublishUploadsTheShopsRows()
+    Public Sub PublishUploadsTheShopsRows()
         ' The till's monthly sales table and a purchase batch table, as MiviTor creates them.
         MiviTor.Module_Ini.FIni_CreatTable_SellMonth(Ym)
         MiviTor.Module_Ini.FIni_CreatTable_PICI("B1")
@@ -140,7 +140,7 @@ Public Class JalleVioTests
     End Sub
 
     <Fact>
-    Public Sub N6_LastSecondOfTheDayAndAnAmpersandAreSent()
+    Public Sub LastSecondOfTheDayAndAnAmpersandAreSent()
         ' A sale and a return made at 23:59:59 today; the goods name holds an ampersand.
         Dim lastSecond As String = Now.ToString("yyyy-MM-dd 23:59:59")
         MiviTor.Module_Ini.FIni_CreatTable_SellMonth(Ym)

@@ -35,7 +35,7 @@ Public Class OrderTests
     End Function
 
     <Fact>
-    Public Sub O1_Opening_ListsPendingOrders()
+    Public Sub Opening_ListsPendingOrders()
         Order("A01", "G001", "0")
         Order("A02", "", "0")
         Order("A03", "G001", "1")
@@ -57,7 +57,7 @@ Public Class OrderTests
     End Function
 
     <Fact>
-    Public Sub O2_TakeOrder_GoodsAndMember_SavedPending()
+    Public Sub TakeOrder_GoodsAndMember_SavedPending()
         Dim f As XSDH = Open()
         Dim id As String = NewOrder(f)
         Assert.Equal(New String() {"100.00", "0.80", "160.00", "110.00", "张三", "红", "L"}, {f.Label13.Text, f.Label15.Text, f.Label17.Text, f.TextBox7.Text, f.TextBox10.Text, f.TextBox3.Text, f.TextBox4.Text})
@@ -69,7 +69,7 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub O2_TakeOrder_NoCustomerName_EndNotAfterStart_Refused()
+    Public Sub TakeOrder_NoCustomerName_EndNotAfterStart_Refused()
         Dim f As XSDH = Open()
         NewOrder(f)
         f.CheckBox1.Checked = True
@@ -88,7 +88,7 @@ Public Class OrderTests
     End Function
 
     <Fact>
-    Public Sub O3_Search_ByStateAndDates()
+    Public Sub Search_ByStateAndDates()
         Order("A01", "G001", "0")
         Order("A02", "G001", "0", -10)
         Order("A03", "G001", "1")
@@ -107,7 +107,7 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub O4_CancelOrder()
+    Public Sub CancelOrder()
         Order("A01", "G001", "0")
         Dim f As XSDH = Open()
         Pick(f.MySuperDataView1, 0)
@@ -120,7 +120,7 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub O5_SellOrder_TillOpensWithOrderAndDeposit()
+    Public Sub SellOrder_TillOpensWithOrderAndDeposit()
         Order("A01", "G001", "0")
         Dim f As XSDH = Open()
         Pick(f.MySuperDataView1, 0)
@@ -140,7 +140,7 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub O5_SellOrder_UnknownGoods_BadPrice_NoCode()
+    Public Sub SellOrder_UnknownGoods_BadPrice_NoCode()
         Order("A01", "G999", "0")
         Order("A02", "", "0")
         Dim f As XSDH = Open()
@@ -160,7 +160,7 @@ Public Class OrderTests
 
     ' A good whose batch table holds no row for it is refused with a message, not a crash.
     <Fact>
-    Public Sub O5_SellOrder_NoRowInBatchTable_Refused()
+    Public Sub SellOrder_NoRowInBatchTable_Refused()
         FIni_DB_Exece("insert into goodStock (GoodID, GoodName, BlockName, TypeName, InNumber, Discount, SellPrice) values (?, ?, ?, ?, ?, ?, ?)", "G002", "长裤", "T1", "裤子", 5, 1, 100)
         Order("A01", "G002", "0")
         Dim f As XSDH = Open()
@@ -171,7 +171,7 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub O6_Export_WritesSheet()
+    Public Sub Export_WritesSheet()
         Order("A01", "G001", "0")
         Dim file As String = IO.Path.Combine(Application.StartupPath, "excel", "顾客定货明细.txt")
         IO.File.Delete(file)

@@ -42,7 +42,7 @@ Public Class TillTests
     End Function
 
     <Fact>
-    Public Sub S1_ScanCode_AddsLine_RepeatAddsOne_ZeroStockAndBadCodes()
+    Public Sub ScanCode_AddsLine_RepeatAddsOne_ZeroStockAndBadCodes()
         Good("G1", 5)
         Good("G0", 0)
         Good(New String("G"c, 26), 5)
@@ -66,7 +66,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S1_ScannedGood_ShowsItsStoredDiscount()
+    Public Sub ScannedGood_ShowsItsStoredDiscount()
         Good("G1", 5, 90, 0.9D)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -105,7 +105,7 @@ Public Class TillTests
     End Function
 
     <Fact>
-    Public Sub S2_Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
+    Public Sub Commands_SetPriceDiscountQuantityTotal_WholeSaleDiscount_OverOneRefused()
         Dim f As XSGL = TwoLines(200, 100)
         Scan(f, "S150")
         Assert.Equal({"0.75", "150", "150.00"}, {Cell(f, 7, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
@@ -126,7 +126,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S2_Commands_RecomputeTheRunningTotal()
+    Public Sub Commands_RecomputeTheRunningTotal()
         Dim f As XSGL = TwoLines(200, 100)
         Scan(f, "S150")
         Assert.Equal("250.00", f.Label9.Text)
@@ -135,7 +135,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S6_SpecialPriceGood_OnSecondAndThirdSheet_AddsNothingToTheTotal()
+    Public Sub SpecialPriceGood_OnSecondAndThirdSheet_AddsNothingToTheTotal()
         Good("G1", 5, 100)
         Assert.True(FIni_DB_Exece("update goodStock set Remark = ?", "特价"))
         Dim f As XSGL = Till()
@@ -148,7 +148,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S3_EditLine_ByButtonF2DoubleClick_SavesQuantityAndDiscount_BadQuantityRefused()
+    Public Sub EditLine_ByButtonF2DoubleClick_SavesQuantityAndDiscount_BadQuantityRefused()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -176,7 +176,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S3_DoubleClickOnSecondSheet_EditsItsLine()
+    Public Sub DoubleClickOnSecondSheet_EditsItsLine()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Fire(f, "PictureBox9_Click")
@@ -188,7 +188,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S4_DeleteLine_ClearSale_ByButtonsAndKeys()
+    Public Sub DeleteLine_ClearSale_ByButtonsAndKeys()
         Good("G1", 5)
         Good("G2", 5)
         Dim f As XSGL = Till()
@@ -212,7 +212,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S5_NoBarcodeItem_ByButtonAndF6_AddsLine_BadQuantityRefused()
+    Public Sub NoBarcodeItem_ByButtonAndF6_AddsLine_BadQuantityRefused()
         Dim f As XSGL = Till()
         Key(f, Keys.F6)
         Assert.True(f.Panel9.Visible)
@@ -230,7 +230,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S5_NoBarcodeCancelled_NextScannedGoodKeepsItsPrice()
+    Public Sub NoBarcodeCancelled_NextScannedGoodKeepsItsPrice()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Fire(f, "Button2_Click")
@@ -242,7 +242,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S6_GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
+    Public Sub GiftAndSpecialPrice_ToggleByButtonsAndKeys_ExcludeEachOther()
         Dim f As XSGL = TwoLines(100, 80)
         Fire(f, "Button7_Click")
         Assert.Equal({"赠品", "0.00", "0.00"}, {Cell(f, 12, 0), Cell(f, 8, 0), Cell(f, 11, 0)})
@@ -261,7 +261,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S7_MemberCard_ShowsMember_AppliesLevelDiscount()
+    Public Sub MemberCard_ShowsMember_AppliesLevelDiscount()
         Good("G1", 5, 100)
         Member()
         Dim f As XSGL = Till()
@@ -284,7 +284,7 @@ Public Class TillTests
     Private ReadOnly Sell As String = "sell_" & Now.ToString("yyyyMM")
 
     <Fact>
-    Public Sub S9_CashSale_WritesSaleStockMoneyBox_ShortCashAndEmptySaleRefused()
+    Public Sub CashSale_WritesSaleStockMoneyBox_ShortCashAndEmptySaleRefused()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Assert.Equal({"您还没有添加销售商品。有销售记录才能进入结算功能。"}, Fire(f, "Button9_Click"))
@@ -307,7 +307,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S9_ListPriceTotal_KeepsFractions_NoDiscountShowsNone()
+    Public Sub ListPriceTotal_KeepsFractions_NoDiscountShowsNone()
         Good("G1", 5, 59.5D)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -332,7 +332,7 @@ Public Class TillTests
     End Function
 
     <Fact>
-    Public Sub S9_MemberCardPayment_TakesBalance_AddsPoints()
+    Public Sub MemberCardPayment_TakesBalance_AddsPoints()
         Dim f As XSGL = MemberCheckout()
         PayType(f, 2)
         Assert.True(f.Panel15.Visible)
@@ -348,7 +348,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S9_PointsPayment_SpendsPoints_CashRest_NoNewPoints()
+    Public Sub PointsPayment_SpendsPoints_CashRest_NoNewPoints()
         Dim f As XSGL = MemberCheckout()
         PayType(f, 3)
         Assert.True(f.Panel17.Visible)
@@ -363,7 +363,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S9_VoucherPayment_InactiveRefused_ActiveUsedUp()
+    Public Sub VoucherPayment_InactiveRefused_ActiveUsedUp()
         Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C1", 30, Now.AddYears(1), 1))
         Assert.True(FIni_DB_Exece("insert into Coupon (CouponID, Money, EndTime, OFlg) values (?,?,?,?)", "C2", 30, Now.AddYears(1), 0))
         Dim f As XSGL = MemberCheckout()
@@ -381,7 +381,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S9_BadVoucherText_ClearsTheVoucher_KeepsTheMember()
+    Public Sub BadVoucherText_ClearsTheVoucher_KeepsTheMember()
         Dim f As XSGL = MemberCheckout()
         PayType(f, 4)
         Assert.Equal({"代金券输入不合法，请重新输入。"}, Msgs(Sub() f.TextBox11.Text = "C'1"))
@@ -389,7 +389,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S9_BankCard_Sells_PaymentRights26To29AndReturnRight25Refused()
+    Public Sub BankCard_Sells_PaymentRights26To29AndReturnRight25Refused()
         Dim f As XSGL = MemberCheckout()
         PayType(f, 1)
         Assert.Contains("销售流水号000001销售完成。", Pay(f, "0.00"))
@@ -410,7 +410,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S10_Overpayment_IntoMemberAccount_OnceAndNoChange_NothingOverRefused()
+    Public Sub Overpayment_IntoMemberAccount_OnceAndNoChange_NothingOverRefused()
         Dim f As XSGL = MemberCheckout()
         f.TextBox8.Text = "80"
         Assert.Equal({"没有多余金额可充入会员账户。"}, Fire(f, "PictureBox19_Click"))
@@ -427,7 +427,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S11_SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox_NotTwice()
+    Public Sub SalesReturn_ByButtonAndF7_PutsGoodsBack_RefundsMoneyBox_NotTwice()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -456,7 +456,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S12_Button5AndF10_ShowPanel11()
+    Public Sub Button5AndF10_ShowPanel11()
         Dim f As XSGL = Till()
         Fire(f, "Button5_Click")
         Assert.True(f.Panel11.Visible)
@@ -467,7 +467,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S8_SheetTabs_Switch_WhenStartedOutsideTheProgramFolder()
+    Public Sub SheetTabs_Switch_WhenStartedOutsideTheProgramFolder()
         Good("G1", 5, 100)
         Dim f As XSGL = Till()
         Scan(f, "G1")
@@ -479,7 +479,7 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub S8_ThreeSalesSideBySide_KeepLinesAndMembers_SecondSells()
+    Public Sub ThreeSalesSideBySide_KeepLinesAndMembers_SecondSells()
         Good("G1", 5, 100)
         Good("G2", 5, 100)
         Member()
