@@ -11,11 +11,11 @@ Public Class Form1
     ''' </summary>
     Private Mutex_Sale As New System.Threading.Mutex()
     Private Mutex_Stock As New System.Threading.Mutex()
-    Private Muten_Profit As New System.Threading.Mutex()
-    Private Muten_InStock As New System.Threading.Mutex()
-    Private Muten_Return As New System.Threading.Mutex()
-    Private Muten_Member As New System.Threading.Mutex()
-    Private Muten_Ini As New System.Threading.Mutex()
+    Private Mutex_Profit As New System.Threading.Mutex()
+    Private Mutex_InStock As New System.Threading.Mutex()
+    Private Mutex_Return As New System.Threading.Mutex()
+    Private Mutex_Member As New System.Threading.Mutex()
+    Private Mutex_Ini As New System.Threading.Mutex()
     Private bMyThread As Boolean = True
     ''' <summary>
     ''' Flags start True, so the first worker pass sends every ticked category at once instead of
@@ -413,9 +413,9 @@ Public Class Form1
             If bIni_Flg Then
                 Create_IniXML()
                 netQuery_SsyIni()
-                Muten_Ini.WaitOne()
+                Mutex_Ini.WaitOne()
                 bIni_Flg = False
-                Muten_Ini.ReleaseMutex()
+                Mutex_Ini.ReleaseMutex()
             End If
 
 
@@ -460,9 +460,9 @@ Public Class Form1
 
                 Select_Profit(sProfitID)
 
-                Muten_Profit.WaitOne()
+                Mutex_Profit.WaitOne()
                 bProfit_Flg = False
-                Muten_Profit.ReleaseMutex()
+                Mutex_Profit.ReleaseMutex()
             End If
 
             System.Threading.Thread.Sleep(100)
@@ -487,9 +487,9 @@ Public Class Form1
                     End If
                 End If
 
-                Muten_InStock.WaitOne()
+                Mutex_InStock.WaitOne()
                 bInStock_Flg = False
-                Muten_InStock.ReleaseMutex()
+                Mutex_InStock.ReleaseMutex()
             End If
 
             System.Threading.Thread.Sleep(100)
@@ -503,9 +503,9 @@ Public Class Form1
                 Query_Return(sReturnID)
 
 
-                Muten_Return.WaitOne()
+                Mutex_Return.WaitOne()
                 bReturn_Flg = False
-                Muten_Return.ReleaseMutex()
+                Mutex_Return.ReleaseMutex()
             End If
             System.Threading.Thread.Sleep(100)
             If bMember_Flg And CheckBox6.Checked Then
@@ -524,9 +524,9 @@ Public Class Form1
                     ' against.
                     FIni_XML_Write("memberNumber", newMEm)
 
-                    Muten_Member.WaitOne()
+                    Mutex_Member.WaitOne()
                     bMember_Flg = False
-                    Muten_Member.ReleaseMutex()
+                    Mutex_Member.ReleaseMutex()
                 End If
             End If
             ' Passes are at least 1 minute apart, so a raised flag can wait up to a minute plus
@@ -550,35 +550,35 @@ Public Class Form1
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        Muten_Profit.WaitOne()
+        Mutex_Profit.WaitOne()
         bProfit_Flg = True
-        Muten_Profit.ReleaseMutex()
+        Mutex_Profit.ReleaseMutex()
     End Sub
 
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
-        Muten_InStock.WaitOne()
+        Mutex_InStock.WaitOne()
         bInStock_Flg = True
-        Muten_InStock.ReleaseMutex()
+        Mutex_InStock.ReleaseMutex()
     End Sub
 
     Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
-        Muten_Return.WaitOne()
+        Mutex_Return.WaitOne()
         bReturn_Flg = True
-        Muten_Return.ReleaseMutex()
+        Mutex_Return.ReleaseMutex()
     End Sub
 
     Private Sub Timer6_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer6.Tick
         If Now.ToString("HH").Trim() <> "12" Then
             Exit Sub
         End If
-        Muten_Member.WaitOne()
+        Mutex_Member.WaitOne()
         bMember_Flg = True
-        Muten_Member.ReleaseMutex()
+        Mutex_Member.ReleaseMutex()
     End Sub
 
     Private Sub Timer7_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer7.Tick
-        Muten_Ini.WaitOne()
+        Mutex_Ini.WaitOne()
         bIni_Flg = True
-        Muten_Ini.ReleaseMutex()
+        Mutex_Ini.ReleaseMutex()
     End Sub
 End Class
