@@ -1,5 +1,5 @@
 ' Stand-in for Microsoft Excel and its interop assembly Microsoft.Office.Interop.Excel (no Excel, no COM
-' here): only the Application members 010_MiviTor/src/Module_WriteEXCEL.vb uses. The one sheet keeps the
+' here): only the Application members src/MiviTor/Module_WriteEXCEL.vb uses. The one sheet keeps the
 ' cells it is given and, whenever a cell is set or the sheet renamed, writes itself as tab-separated text
 ' to excel\<sheet name>.txt beside the program, so an export can be read back.
 Imports System.IO

@@ -1,4 +1,4 @@
-/* Stand-in for NT77.dll, the driver of the NT77 USB/parallel dongle (010_MiviTor/src/DogAPI.vb).
+/* Stand-in for NT77.dll, the driver of the NT77 USB/parallel dongle (src/MiviTor/DogAPI.vb).
    No dongle is ever present: every call fails with a non-zero status and no key or ID is written. */
 #define NT_NOT_FOUND 1
 int NTFindFirst(const char *code) { return NT_NOT_FOUND; }
