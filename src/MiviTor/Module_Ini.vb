@@ -485,7 +485,7 @@ Module Module_Ini
         p = "adasd.db"
         Try
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            Dim myConnection As OleDbConnection = New OleDbConnection((connectionString))
+            Dim myConnection As OleDbConnection = New OleDbConnection(connectionString)
             myConnection.Open()
             myConnection.Close()
             myConnection.Dispose()
@@ -505,7 +505,7 @@ Module Module_Ini
             Dim systemDB As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
             Dim newDB As String = Application.StartupPath & "\db\opdb.dll.tem"
             Dim newsystemDB As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & newDB & ";Jet OLEDB:Engine Type=5" & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            jroEngine.CompactDatabase((systemDB), (newsystemDB))
+            jroEngine.CompactDatabase(systemDB, newsystemDB)
 
             If System.IO.File.Exists(newDB) Then
                 System.IO.File.Delete(Ini_DB_Path)
@@ -534,15 +534,15 @@ Module Module_Ini
             Dim p As String
             p = "adasd.db"
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            myConnection = New OleDbConnection((connectionString))
+            myConnection = New OleDbConnection(connectionString)
             myConnection.Open()
             Dim selectSql As String = stSql
-            Dim dam As OleDbDataAdapter = New OleDbDataAdapter((selectSql), (myConnection))
+            Dim dam As OleDbDataAdapter = New OleDbDataAdapter(selectSql, myConnection)
             For Each v As Object In pValues
                 dam.SelectCommand.Parameters.AddWithValue("?", v)
             Next
 
-            dam.Fill((ds), (stName))
+            dam.Fill(ds, stName)
             myConnection.Close()
             myConnection.Dispose()
             dam.Dispose()
@@ -568,7 +568,7 @@ Module Module_Ini
                 Exit Function
             End If
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Ini_DB_Path & ";Jet OLEDB:Database Password=" & Ini_DB_PW
-            myConnection = New OleDbConnection((connectionString))
+            myConnection = New OleDbConnection(connectionString)
             myConnection.Open()
             Dim cmd As New OleDbCommand(stSql, myConnection)
             For Each v As Object In pValues
@@ -598,14 +598,14 @@ Module Module_Ini
         sqlNs = "select Ini_SellRound, Ini_decimal  from System_Ini order by ID"
         n = "Ini_Data"
         Try
-            ds = FIni_DB_Select((sqlNs), (n))
-            If ds.Tables((n)).Rows.Count = 0 Then
+            ds = FIni_DB_Select(sqlNs, n)
+            If ds.Tables(n).Rows.Count = 0 Then
                 IniForm.Label1.Text = "初始化信息加载... ...失败"
                 myMsgBoxError(nTop, nLeft, "初始化信息加载！ 请查询相关帮助手册或联系客服人员寻求帮助。")
             Else
                 ' 四舍五入参数
-                Ini_RoundFlg = CInt(ds.Tables((n)).Rows(0)(0))
-                Ini_decimal = CInt(ds.Tables((n)).Rows(0)(1))
+                Ini_RoundFlg = CInt(ds.Tables(n).Rows(0)(0))
+                Ini_decimal = CInt(ds.Tables(n).Rows(0)(1))
             End If
             ds.Clear()
             ds.Dispose()
@@ -630,8 +630,8 @@ Module Module_Ini
         sqlNs = "select name from MSysObjects " & " where  Flags=0   AND   Type=1  and name='" & Replace(p, "'", "''") & "'"
         s = "Ini_Data"
         Try
-            ds = FIni_DB_Select((sqlNs), (s))
-            If ds.Tables((s)).Rows.Count <= 0 Then
+            ds = FIni_DB_Select(sqlNs, s)
+            If ds.Tables(s).Rows.Count <= 0 Then
                 n = False
             Else
                 n = True
@@ -1288,17 +1288,17 @@ Module Module_Ini
             buffer = System.Text.Encoding.UTF8.GetBytes(parameters)
             request.ContentType = "application/x-www-form-urlencoded"
             request.ContentLength = buffer.Length()
-            dataStream = (request.GetRequestStream())
-            dataStream.Write((buffer), 0, buffer.Length())
+            dataStream = request.GetRequestStream()
+            dataStream.Write(buffer, 0, buffer.Length())
             dataStream.Close()
             myreponse = request.GetResponse()
 
             Dim reader As StreamReader
             dataStream = myreponse.GetResponseStream
-            reader = New StreamReader((dataStream))
+            reader = New StreamReader(dataStream)
             '将处理的结果返回
             Dim s As String = reader.ReadToEnd()
-            If InStr((s), "ok") > 0 Then
+            If InStr(s, "ok") > 0 Then
                 netQuery_Login = True
             Else
                 netQuery_Login = False
