@@ -257,21 +257,15 @@ Public Class JHGL_SPXZ
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' These paths are relative to the current working directory, not Application.StartupPath
         ' as used in Load.
-        SetCloseImage("./img/child_Close3.gif")
-    End Sub
-
-    Private Sub SetCloseImage(ByVal path As String)
-        Dim old As Image = PictureBox2.BackgroundImage
-        PictureBox2.BackgroundImage = Image.FromFile(path)
-        If old IsNot Nothing Then old.Dispose()
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -187,21 +187,16 @@ Public Class MemberSRZF
         pen.Dispose()
     End Sub
 
-    Private Sub SetCloseImage(ByVal file As String)
-        Dim oldImage As Image = Me.PictureBox2.BackgroundImage
-        Me.PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(file)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        SetCloseImage("./img/child_Close3.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click

@@ -954,6 +954,15 @@ Module Module_Ini
     End Sub
 
 
+    ''' <summary>
+    ''' 更换图片框的背景图片，并释放原来的图片
+    ''' </summary>
+    Sub FIni_SetBackImage(ByVal pb As PictureBox, ByVal path As String)
+        Dim oldImage As Image = pb.BackgroundImage
+        pb.BackgroundImage = Image.FromFile(path)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+
     Sub FIni_MiniFormClear()
         If PubMiniForm IsNot Nothing Then
             PubMiniForm.Close()

@@ -245,12 +245,6 @@ Public Class SMSSend_One
         myPen.Dispose()
     End Sub
 
-    Private Sub SetCloseImage(ByVal stFile As String)
-        Dim oldImage As Image = PictureBox2.BackgroundImage
-        PictureBox2.BackgroundImage = Image.FromFile(stFile)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
-
     '-------------------------------------------------
     '   函数名:PictureBox2_MouseDown
     '   说   明： 窗体关闭图片处理
@@ -259,7 +253,7 @@ Public Class SMSSend_One
     Private Sub PictureBox2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' The relative path is resolved against the current working directory, which need not be
         ' the folder holding the program.
-        SetCloseImage("./img/child_Close3.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     '-------------------------------------------------
@@ -268,7 +262,7 @@ Public Class SMSSend_One
     '
     '------------------------------------------------
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     '-------------------------------------------------
@@ -278,7 +272,7 @@ Public Class SMSSend_One
     '   说   明：
     '-------------------------------------------------
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     '-------------------------------------------------

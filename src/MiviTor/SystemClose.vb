@@ -80,26 +80,19 @@ Public Class SystemClose
         End Using
     End Sub
 
-    Private Sub SetCloseImage(imagePath As String)
-        Dim newImage As Image = Image.FromFile(imagePath)
-        Dim oldImage As Image = PictureBox2.BackgroundImage
-        PictureBox2.BackgroundImage = newImage
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
-
 
     Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseDown
         ' Relative paths resolve against the current working directory. A missing file throws, and
         ' the button image stays unchanged.
-        SetCloseImage("./img/child_Close3.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
 

@@ -248,11 +248,6 @@ Public Class VIPXFTJ_GL
             e.Graphics.DrawRectangle(pen, 0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 1)
         End Using
     End Sub
-    Private Sub SetCloseImage(ByVal stFile As String)
-        Dim oldImage As Image = PictureBox2.BackgroundImage
-        PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(stFile)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
     '==================================================================
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         Close()
@@ -260,13 +255,13 @@ Public Class VIPXFTJ_GL
         FIni_MiniFormClear()
     End Sub
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        SetCloseImage("./img/child_Close3.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
     '------------------------------------------------------------
     Private Function CheckSex(ByVal p As String) As Integer

@@ -52,9 +52,9 @@ Partial Public Class XSGL
         ' flags to 1, so clicking PictureBox4 again while its grid is showing does nothing.
         If nFlg_A = 1 Then
             ' Image paths are built from Application.StartupPath, as in Form_Ini.
-            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_aa.gif")
-            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
-            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
+            FIni_SetBackImage(PictureBox4, Application.StartupPath + "/img/label_aa.gif")
+            FIni_SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
+            FIni_SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
             nFlg_B = 1
             nFlg_C = 1
             nFlg_A = 0
@@ -71,11 +71,6 @@ Partial Public Class XSGL
             ' Puts stMID_A back into TextBox1 whenever this grid becomes the visible one.
             TextBox1.Text = stMID_A
         End If
-    End Sub
-    Private Sub SetBackImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal path As String)
-        Dim oldImage As Image = pb.BackgroundImage
-        pb.BackgroundImage = Image.FromFile(path)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     Private Sub MyDataView2_Ini()
         ' The grid is added first and then given MySuperDataView1's exact bounds, so it lies over

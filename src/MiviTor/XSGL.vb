@@ -79,9 +79,9 @@ Partial Public Class XSGL
     Private Sub PictureBox9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox9.Click
         If nFlg_B = 1 Then
             ' A missing image throws here, before any flag or list changes.
-            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
-            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_ba.gif")
-            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
+            FIni_SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
+            FIni_SetBackImage(PictureBox9, Application.StartupPath + "/img/label_ba.gif")
+            FIni_SetBackImage(PictureBox10, Application.StartupPath + "/img/label_cb.gif")
 
             ' Exactly one flag is 0, marking the active tab. The other two are set to 1 so their
             ' tabs respond to clicks again.
@@ -123,9 +123,9 @@ Partial Public Class XSGL
     ''' </summary>
     Private Sub PictureBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
         If nFlg_C = 1 Then
-            SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
-            SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
-            SetBackImage(PictureBox10, Application.StartupPath + "/img/label_ca.gif")
+            FIni_SetBackImage(PictureBox4, Application.StartupPath + "/img/label_ab.gif")
+            FIni_SetBackImage(PictureBox9, Application.StartupPath + "/img/label_bb.gif")
+            FIni_SetBackImage(PictureBox10, Application.StartupPath + "/img/label_ca.gif")
 
             nFlg_A = 1
             nFlg_B = 1

@@ -227,21 +227,15 @@ Public Class XXWH_LBSZ_CMZGL
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' Image.FromFile resolves "./img" against the current working directory and throws if the
         ' file is absent.
-        SetCloseImage("./img/child_Close3.gif")
-    End Sub
-
-    Private Sub SetCloseImage(ByVal imgPath As String)
-        Dim oldImage As Image = Me.PictureBox2.BackgroundImage
-        Me.PictureBox2.BackgroundImage = Image.FromFile(imgPath)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click

@@ -259,15 +259,15 @@ Partial Public Class XXWH_LYCXXSD
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         ' The minimise image files are read from ./img under the current directory: _min3 when
         ' pressed, _min2 while hovering and _min after leaving.
-        Call SwapBackgroundImage(PictureBox1, "./img/child_min3.gif")
+        Call FIni_SetBackImage(PictureBox1, "./img/child_min3.gif")
     End Sub
 
     Private Sub PictureBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseLeave
-        Call SwapBackgroundImage(PictureBox1, "./img/child_min.gif")
+        Call FIni_SetBackImage(PictureBox1, "./img/child_min.gif")
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-        Call SwapBackgroundImage(PictureBox1, "./img/child_min2.gif")
+        Call FIni_SetBackImage(PictureBox1, "./img/child_min2.gif")
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -279,21 +279,15 @@ Partial Public Class XXWH_LYCXXSD
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         ' The close image files are read the same way: Close3 when pressed, close while hovering
         ' and Close2 after leaving.
-        Call SwapBackgroundImage(PictureBox2, "./img/child_Close3.gif")
+        Call FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        Call SwapBackgroundImage(PictureBox2, "./img/child_Close2.gif")
+        Call FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
-        Call SwapBackgroundImage(PictureBox2, "./img/child_close.gif")
-    End Sub
-
-    Private Sub SwapBackgroundImage(ByVal box As PictureBox, ByVal file As String)
-        Dim old As Image = box.BackgroundImage
-        box.BackgroundImage = Image.FromFile(file)
-        If old IsNot Nothing Then old.Dispose()
+        Call FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     ''' <summary>

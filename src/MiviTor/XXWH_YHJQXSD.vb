@@ -321,12 +321,6 @@ Public Class XXWH_YHJQXSD
         End Using
     End Sub
 
-    Private Sub SetCloseImage(ByVal stFile As String)
-        Dim oldImage As Image = PictureBox2.BackgroundImage
-        PictureBox2.BackgroundImage = Image.FromFile(stFile)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
-
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         Me.Close()
         Me.Dispose()
@@ -335,17 +329,17 @@ Public Class XXWH_YHJQXSD
     End Sub
 
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        SetCloseImage("./img/child_Close3.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close3.gif")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
         '   当鼠标离开控件的时候，恢复图片
-        SetCloseImage("./img/child_Close2.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_Close2.gif")
     End Sub
 
     Private Sub PictureBox2_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
         '   当鼠标进入控件的时候，改变图片
-        SetCloseImage("./img/child_close.gif")
+        FIni_SetBackImage(PictureBox2, "./img/child_close.gif")
     End Sub
 
     Private Sub Panel3_Paint(sender As Object, e As PaintEventArgs) Handles Panel3.Paint
