@@ -231,13 +231,16 @@ Public Class DeviceTests
     ' receipt of one item as to one of three.
     <Fact>
     Public Sub Receipt_RuleAfterTheItems_PrintsThemOnce()
-        Dim file As String = IO.Path.Combine(dir, "rules.template")
-        IO.File.WriteAllLines(file, IO.File.ReadAllLines(IO.Path.Combine(dir, "default.template")).Concat({"<START><H>C|———————————————|0|243</H></START>"}))
+        ' Both templates leave out the date-time row, whose seconds would change the ink between prints.
+        Dim plain As String() = IO.File.ReadAllLines(IO.Path.Combine(dir, "default.template")).Where(Function(l) Not l.Contains("<H>D|")).ToArray()
+        Dim file As String = IO.Path.Combine(dir, "rules.template"), base As String = IO.Path.Combine(dir, "plain.template")
+        IO.File.WriteAllLines(base, plain)
+        IO.File.WriteAllLines(file, plain.Concat({"<START><H>C|———————————————|0|243</H></START>"}))
         Dim one, three, ruleOne, ruleThree As Integer
         Try
-            Ink(1, dark:=one) : Ink(3, dark:=three) : Ink(1, "rules", ruleOne) : Ink(3, "rules", ruleThree)
+            Ink(1, "plain", one) : Ink(3, "plain", three) : Ink(1, "rules", ruleOne) : Ink(3, "rules", ruleThree)
         Finally
-            IO.File.Delete(file)
+            IO.File.Delete(file) : IO.File.Delete(base)
         End Try
         Assert.Equal(ruleOne - one, ruleThree - three)
     End Sub
