@@ -79,12 +79,14 @@ Namespace Global.System.Data.OleDb
             SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
         End Sub
 
-        ' Fills the named table (made even for no rows) with columns typed as Jet types them.
+        ' Fills the named table (made even for no rows, but, as on Jet, not when the query fails) with
+        ' columns typed as Jet types them.
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Dim dt As DataTable = If(dataSet.Tables.Contains(srcTable), dataSet.Tables(srcTable), dataSet.Tables.Add(srcTable))
+            Dim dt As DataTable
             Dim rows As New List(Of Object())
             Dim types() As Type
             Using cmd As SqliteCommand = SelectCommand.Make(), rd As SqliteDataReader = cmd.ExecuteReader()
+                dt = If(dataSet.Tables.Contains(srcTable), dataSet.Tables(srcTable), dataSet.Tables.Add(srcTable))
                 ReDim types(rd.FieldCount - 1)
                 For i As Integer = 0 To rd.FieldCount - 1
                     types(i) = JetSql.DeclType(rd.GetDataTypeName(i))
