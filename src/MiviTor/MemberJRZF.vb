@@ -145,7 +145,7 @@ Public Class MemberJRZF
         Try
             MemberJRZF_stJRM = Pub_DT_GetNLHoliday(get_nl(Now).Trim)
         Catch ex As Exception
-            ' get_nl's lunar table ends with 2020: later dates have no lunar holiday.
+            ' get_nl's lunar table ends with the lunar year 2100: later dates have no lunar holiday.
             MemberJRZF_stJRM = ""
         End Try
         If MemberJRZF_stJRM = "" Then

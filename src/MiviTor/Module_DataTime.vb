@@ -26,7 +26,7 @@ Module Module_DataTime
 
         Dim aChsWeekDay(7) As Object
         Dim lMonths(11) As Object
-        Dim g_lunarDays(99) As Object
+        Dim g_lunarDays(179) As Object
         Dim TianGan(9) As Object '  // 天干
         Dim DiZhi(11) As Object '  // 地支
         Dim ShuXiang(11) As Object ' // 十二生肖
@@ -245,6 +245,86 @@ Module Module_DataTime
         g_lunarDays(97) = 1323
         g_lunarDays(98) = 2707
         g_lunarDays(99) = 265877
+        g_lunarDays(100) = 1706
+        g_lunarDays(101) = 2773
+        g_lunarDays(102) = 133557
+        g_lunarDays(103) = 1206
+        g_lunarDays(104) = 398510
+        g_lunarDays(105) = 2638
+        g_lunarDays(106) = 3366
+        g_lunarDays(107) = 335142
+        g_lunarDays(108) = 3411
+        g_lunarDays(109) = 1450
+        g_lunarDays(110) = 200042
+        g_lunarDays(111) = 2413
+        g_lunarDays(112) = 723293
+        g_lunarDays(113) = 1197
+        g_lunarDays(114) = 2637
+        g_lunarDays(115) = 399947
+        g_lunarDays(116) = 3365
+        g_lunarDays(117) = 3410
+        g_lunarDays(118) = 334676
+        g_lunarDays(119) = 2906
+        g_lunarDays(120) = 1389
+        g_lunarDays(121) = 133467
+        g_lunarDays(122) = 1179
+        g_lunarDays(123) = 464023
+        g_lunarDays(124) = 2635
+        g_lunarDays(125) = 2725
+        g_lunarDays(126) = 333477
+        g_lunarDays(127) = 1746
+        g_lunarDays(128) = 2778
+        g_lunarDays(129) = 199350
+        g_lunarDays(130) = 2359
+        g_lunarDays(131) = 526639
+        g_lunarDays(132) = 1175
+        g_lunarDays(133) = 1611
+        g_lunarDays(134) = 396618
+        g_lunarDays(135) = 3749
+        g_lunarDays(136) = 1714
+        g_lunarDays(137) = 267628
+        g_lunarDays(138) = 2734
+        g_lunarDays(139) = 2350
+        g_lunarDays(140) = 203054
+        g_lunarDays(141) = 3222
+        g_lunarDays(142) = 465557
+        g_lunarDays(143) = 3402
+        g_lunarDays(144) = 3493
+        g_lunarDays(145) = 330581
+        g_lunarDays(146) = 1386
+        g_lunarDays(147) = 2669
+        g_lunarDays(148) = 264797
+        g_lunarDays(149) = 1325
+        g_lunarDays(150) = 529707
+        g_lunarDays(151) = 2709
+        g_lunarDays(152) = 2890
+        g_lunarDays(153) = 399018
+        g_lunarDays(154) = 2773
+        g_lunarDays(155) = 1370
+        g_lunarDays(156) = 267450
+        g_lunarDays(157) = 2651
+        g_lunarDays(158) = 1323
+        g_lunarDays(159) = 202023
+        g_lunarDays(160) = 1683
+        g_lunarDays(161) = 462419
+        g_lunarDays(162) = 1706
+        g_lunarDays(163) = 2773
+        g_lunarDays(164) = 330165
+        g_lunarDays(165) = 1206
+        g_lunarDays(166) = 2647
+        g_lunarDays(167) = 264782
+        g_lunarDays(168) = 3350
+        g_lunarDays(169) = 531750
+        g_lunarDays(170) = 3410
+        g_lunarDays(171) = 3498
+        g_lunarDays(172) = 396650
+        g_lunarDays(173) = 1389
+        g_lunarDays(174) = 1198
+        g_lunarDays(175) = 267421
+        g_lunarDays(176) = 2605
+        g_lunarDays(177) = 3349
+        g_lunarDays(178) = 138021
+        g_lunarDays(179) = 3410
 
         '//取得日期的值
         nYear = Year(curTime)
