@@ -143,11 +143,14 @@ Public Class MemberTests
         Assert.NotNull(Opened(Of Main)())
     End Sub
 
-    ' The lunar holidays are found from the text get_nl gives: 2020-01-25 is 正月初一, 2019-10-07 九月初九.
+    ' The lunar holidays are found from the text get_nl gives: 2020-01-25 is 正月初一, 2019-10-07 九月初九,
+    ' and past 2020 2026-02-17 正月初一 and 2026-10-18 九月初九.
     <Fact>
     Public Sub LunarHolidays_FoundFromTheLunarDate()
         Assert.Equal("春节", Pub_DT_GetNLHoliday(get_nl(#1/25/2020#)))
         Assert.Equal("重阳节", Pub_DT_GetNLHoliday(get_nl(#10/7/2019#)))
+        Assert.Equal("春节", Pub_DT_GetNLHoliday(get_nl(#2/17/2026#)))
+        Assert.Equal("重阳节", Pub_DT_GetNLHoliday(get_nl(#10/18/2026#)))
     End Sub
 
     <Fact>
@@ -175,13 +178,15 @@ Public Class MemberTests
         Assert.Contains("添加新会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
         Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002")))
         Assert.Equal(3, Opened(Of VIPXFTJ)().MySuperDataView1.GetRowsNumber)
-        ' edit the selected member
+        ' edit the selected member: its points, balance and join date stay
+        Assert.True(FIni_DB_Exece("update member_Info set grade = 50, balance = 20, InDataTime = '2020-01-02' where memberID = '00002'"))
         Pick(g.MySuperDataView1, 1)
         Ui.Fire(g, "Timer1_Tick")
         Ui.Fire(g, "Button4_Click")
         g.TextBox3.Text = "李四四"
         Assert.Contains("修改会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
-        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四'")))
+        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四' and grade = 50 and balance = 20")))
+        Assert.Equal(#1/2/2020#, CDate(Value("select InDataTime from member_Info where memberID = '00002'")))
         ' export, then delete the selected member
         Ui.Fire(g, "Button13_Click")
         Assert.Contains(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "excel")), Function(x) IO.File.ReadAllText(x).Contains("李四四"))
@@ -193,6 +198,9 @@ Public Class MemberTests
         Assert.Contains("13800000001", Opened(Of XXWH_SMSCENTER)().TextBox3.Text)
         Ui.Fire(g, "Button10_Click")
         Assert.NotNull(Opened(Of XXWH_VSWSD)())
+        ' with the members' table gone, the search for the next free ID ends with the error shown
+        Assert.True(FIni_DB_Exece("alter table member_Info rename to member_Gone"))
+        Assert.Contains("系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！", Ui.Fire(g, "Button3_Click"))
     End Sub
 
     <Fact>

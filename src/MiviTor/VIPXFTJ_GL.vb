@@ -446,6 +446,8 @@ Public Class VIPXFTJ_GL
             ds.Dispose()
         Catch ex As Exception
             myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
+            ' The ID that could not be checked is offered, so Button3's search for a free ID ends.
+            GetAutoMemberID = valuestr.PadLeft(5, "0"c)
         End Try
     End Function
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -546,7 +548,7 @@ Public Class VIPXFTJ_GL
         rowNum = MySuperDataView1.GetSelectRowNum
         Try
             IDStr = MySuperDataView1.GetSelectRowsData(1).ToString.Trim
-            Dim mysql As String = "update  member_Info set memberID='" & SqlStr(TextBox2.Text.Trim) & "', memberName='" & SqlStr(TextBox3.Text.Trim) & "', memberLevelID='" & SqlStr(valLevel) & "', Age='" & SqlStr(TextBox9.Text.Trim) & "', Sex='" & SqlStr(ComboBox3.Text.Trim) & "', Mobile='" & SqlStr(TextBox6.Text.Trim) & "', Tel='" & SqlStr(TextBox5.Text.Trim) & "', Email='" & SqlStr(TextBox7.Text.Trim) & "', ID_Card='" & SqlStr(TextBox11.Text.Trim) & "', Address='" & SqlStr(TextBox4.Text.Trim) & "', birthday='" & CStr(mydatetime) & "', grade=" & 0 & ", balance=" & 0 & ", InDataTime='" & todayDate.ToString("yyyy-MM-dd") & "', Discount=" & TextBox10.Text.Trim & " where memberID='" & SqlStr(IDStr) & "'"
+            Dim mysql As String = "update  member_Info set memberID='" & SqlStr(TextBox2.Text.Trim) & "', memberName='" & SqlStr(TextBox3.Text.Trim) & "', memberLevelID='" & SqlStr(valLevel) & "', Age='" & SqlStr(TextBox9.Text.Trim) & "', Sex='" & SqlStr(ComboBox3.Text.Trim) & "', Mobile='" & SqlStr(TextBox6.Text.Trim) & "', Tel='" & SqlStr(TextBox5.Text.Trim) & "', Email='" & SqlStr(TextBox7.Text.Trim) & "', ID_Card='" & SqlStr(TextBox11.Text.Trim) & "', Address='" & SqlStr(TextBox4.Text.Trim) & "', birthday='" & CStr(mydatetime) & "', Discount=" & TextBox10.Text.Trim & " where memberID='" & SqlStr(IDStr) & "'"
             FIni_DB_Exece(mysql)
             With MySuperDataView1
                 .setUnitValue_TextBox(1, rowNum) = TextBox2.Text.Trim
@@ -554,7 +556,6 @@ Public Class VIPXFTJ_GL
                 .setUnitValue_TextBox(3, rowNum) = ComboBox2.Text.Trim
                 .setUnitValue_TextBox(4, rowNum) = ComboBox3.Text.Trim
                 .setUnitValue_TextBox(5, rowNum) = TextBox6.Text.Trim
-                .setUnitValue_TextBox(6, rowNum) = Now().ToString("yyyy-MM-dd")
             End With
             myMsgBoxOK(nTop, nLeft, "修改会员成功！请返回继续其他操作。")
         Catch ex As Exception
