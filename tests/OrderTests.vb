@@ -58,8 +58,10 @@ Public Class OrderTests
 
     <Fact>
     Public Sub TakeOrder_GoodsAndMember_SavedPending()
+        Order("2026121510203099", "G001", "1")
         Dim f As XSDH = Open()
         Dim id As String = NewOrder(f)
+        Assert.Equal("2026121510203100", id)
         Assert.Equal(New String() {"100.00", "0.80", "160.00", "110.00", "张三", "红", "L"}, {f.Label13.Text, f.Label15.Text, f.Label17.Text, f.TextBox7.Text, f.TextBox10.Text, f.TextBox3.Text, f.TextBox4.Text})
         Assert.Equal({"订单号" & id & "定货成功。"}, Fire(f, "Button15_Click"))
         Assert.False(f.Panel4.Visible)

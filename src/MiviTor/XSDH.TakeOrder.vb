@@ -385,14 +385,15 @@ Partial Public Class XSDH
                     Dim NumT As String
                     Dim Num As Integer
                     NumT = GetID
-                    ' The last two characters must parse as an integer. If they don't, the
-                    ' conversion below throws and the Catch handles it.
+                    ' The ID must be digits. If it isn't, the conversions below throw and the
+                    ' Catch handles it.
                     NumT = Strings.Right(NumT, 2)
                     Num = NumT
                     Num = Num + 1
                     NumT = GetID
                     NumT = Strings.Left(NumT, NumT.Length - 2)
-                    GetID = NumT & Num.ToString.PadLeft(2, "0"c)
+                    ' 99 + 1 carries into the digits before, so the ID keeps its length and its place in max().
+                    GetID = CStr(CDec(NumT) * 100 + Num)
                 End If
             Else
                 GetID = Now.ToString("yyyyMMddhhmmss") & "01"
