@@ -278,6 +278,16 @@ Public Class ReportTests
         Fire(f, "Button10_Click")
         Assert.Equal("日常费用|【支出】|45.00|admin|电费", Rows(f.MySuperDataView1, 2, 3, 4, 5, 6)(0))
         Assert.Equal("-695.00", f.Label9.Text)
+        ' Made an income, the box takes back the 45 paid and adds 45; made an expense again, the reverse.
+        For Each x In {(1, "-605.00"), (0, "-695.00")}
+            Pick(f.MySuperDataView1, 0)
+            Fire(f, "MySuperDataView1_Click")
+            Fire(f, "Button9_Click")
+            f.ComboBox4.SelectedIndex = x.Item1
+            f.TextBox5.Text = "45"
+            Fire(f, "Button10_Click")
+            Assert.Equal(x.Item2, f.Label9.Text)
+        Next
         ' Delete the income: the box gives its 50 back.
         Pick(f.MySuperDataView1, 1)
         Fire(f, "Button13_Click")
@@ -317,7 +327,7 @@ Public Class ReportTests
         Assert.Contains("房租", f.ComboBox4.Items.Cast(Of String))
         Pick(f.MySuperDataView2, 1)
         Fire(f, "MySuperDataView2_Click")
-        Assert.Equal("房租", f.TextBox2.Text)
+        Assert.Equal({"房租", "500.00"}, {f.TextBox2.Text, f.TextBox3.Text})
         Fire(f, "Button1_Click")
         f.TextBox3.Text = "600"
         f.ComboBox2.SelectedIndex = 1

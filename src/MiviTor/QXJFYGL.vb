@@ -608,6 +608,7 @@ Public Class QXJFYGL
             Exit Sub
         End If
         TextBox2.Text = MySuperDataView2.GetSelectRowsData(2).Trim
+        TextBox3.Text = MySuperDataView2.GetSelectRowsData(4).Trim.TrimStart("+"c, "-"c)
         ' This mirrors the save mapping: 【收入】 selects index 1 (存入), which Button5 saves as
         ' Direction 0.
         If MySuperDataView2.GetSelectRowsData(3).Trim = "【收入】" Then
@@ -722,13 +723,15 @@ Public Class QXJFYGL
         Dim stSQL As String, nTB As String, str1 As String
 
         GetOldMoney = 0
-        stSQL = "select [Money] from Payment where ID=" & p
+        stSQL = "select [Money], [Direction] from Payment where ID=" & p
         nTB = "INFO"
         Try
             myrs1 = FIni_DB_Select(stSQL, nTB)
             If myrs1.Tables(nTB).Rows.Count > 0 Then
                 str1 = myrs1.Tables(nTB).Rows(0)(0).ToString.Trim
                 GetOldMoney = CDec(str1)
+                ' An expense (Direction 1) is returned negative, so the box takes back what the entry did.
+                If myrs1.Tables(nTB).Rows(0)(1).ToString.Trim = "1" Then GetOldMoney = -GetOldMoney
             End If
             myrs1.Clear()                           '释放内存
             myrs1.Dispose()
@@ -792,11 +795,12 @@ Public Class QXJFYGL
                         ", [Remark]='" & Replace(TextBox6.Text.Trim, "'", "''") & _
                         "' where ID=" & myFeesInfo(MySuperDataView1.GetSelectRowNum)
                 If CDbl(stTEXT) = 0 Then
-                    ' For an edit the old amount is backed out and the new one applied, e.g.
-                    ' income changed from 100 to 120 gives [Money]-100+120, a net +20.
-                    stSQL2 = "update MoneyBox set [Money]=[Money]-" & nOldMoney & "+" & nAmount
+                    ' For an edit the old entry is backed out with its own direction and the new
+                    ' one applied, e.g. income changed from 100 to 120 gives [Money]-(100)+120, a
+                    ' net +20, and an expense of 30 changed to an income of 30 [Money]-(-30)+30.
+                    stSQL2 = "update MoneyBox set [Money]=[Money]-(" & nOldMoney & ")+" & nAmount
                 Else                            '钱箱减去 1为支出
-                    stSQL2 = "update MoneyBox set [Money]=[Money]+" & nOldMoney & "-" & nAmount
+                    stSQL2 = "update MoneyBox set [Money]=[Money]-(" & nOldMoney & ")-" & nAmount
                 End If
             End If
             FIni_DB_Exece(stSQL)
