@@ -69,6 +69,12 @@ Public Class DeviceTests
         Assert.Contains("<H>C|———————————————|0|103</H>", text)
         Assert.Equal({"默认模板(T0000)设置成功。"}, Fire(f, "PictureBox6_Click"))
         Assert.Equal("T0000", Rows("select Template from XPPrinter")(0).Item(0))
+        ' An alignment clears the selection; the nudge buttons then do nothing.
+        Fire(f, "LabelTextClick", t)
+        Fire(f, "PictureBox12_Click")
+        For Each n As String In {"PictureBox14_Click", "PictureBox16_Click", "PictureBox17_Click", "PictureBox18_Click"}
+            Assert.Empty(Fire(f, n))
+        Next
     End Sub
 
     <Fact>

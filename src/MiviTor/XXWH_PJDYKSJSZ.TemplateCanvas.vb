@@ -417,6 +417,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     Private Sub PictureBox14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox14.Click
         ' Nudge left by the NumericUpDown4 step but never past 0. Example: Left 3 with step 5 ends
         ' at 0. TextBox1 is refreshed so the edit panel shows the new position.
+        If SelectControl Is Nothing Then Exit Sub
         If SelectControl.left <= 0 Then Exit Sub
         Dim distance As Integer = NumericUpDown4.Value
         If SelectControl.left < distance Then
@@ -430,6 +431,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     Private Sub PictureBox16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox16.Click
         ' Keeps the right edge within WidthLimit. Example: WidthLimit 600, Width 100, Left 495 and
         ' step 10 give Left 500.
+        If SelectControl Is Nothing Then Exit Sub
         If SelectControl.left >= WidthLimit - SelectControl.width Then Exit Sub
         Dim distance As Integer = NumericUpDown4.Value
         If SelectControl.left + distance + SelectControl.width > WidthLimit Then

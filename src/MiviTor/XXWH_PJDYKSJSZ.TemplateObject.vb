@@ -97,6 +97,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     ''' HeightLimit and never goes past 1460. From 1450 with a step of 20, Top becomes 1460.
     ''' </summary>
     Private Sub PictureBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
+        If SelectControl Is Nothing Then Exit Sub
         If SelectControl.top >= Me.HeightLimit Then
             Exit Sub
         End If
@@ -118,6 +119,7 @@ Partial Public Class XXWH_PJDYKSJSZ
     ''' 20.
     ''' </summary>
     Private Sub PictureBox18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox18.Click
+        If SelectControl Is Nothing Then Exit Sub
         If SelectControl.top <= 0 Then
             Exit Sub
         End If
