@@ -45,6 +45,19 @@ Public Class ServerTests
         Assert.DoesNotContain(text & "x", IO.File.ReadAllText(outbox))
     End Sub
 
+    ' MyMainThread's sales brief at 11 and 17 o'clock counts today's sales of the month's table, not earlier days'.
+    <Fact>
+    Public Sub SalesBrief_CountsTodaysSalesOnly()
+        TestDb.Fresh()
+        Dim ym As String = Now.ToString("yyyyMM"), f As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Module_Ini.FIni_CreatTable_SellMonth(ym)
+        For Each t As Date In {Now, Now.Date.AddSeconds(-1)}
+            Assert.True(FIni_DB_Exece("insert into sell_" & ym & " (OrderID, GoodID, OutNumber, SellPrice, OutDateTime) values ('000001', 'G1', 2, 100, ?)", t))
+        Next
+        GetType(ModuleThread).GetMethod("GetRBZS", f).Invoke(Nothing, Nothing)
+        Assert.Equal({2D, 100D}, {CDec(GetType(ModuleThread).GetField("ThreadNum", f).GetValue(Nothing)), CDec(GetType(ModuleThread).GetField("ThreadJE", f).GetValue(Nothing))})
+    End Sub
+
     <Fact>
     Public Sub NetQueryLogin_AcceptedOnlyForTheAccount()
         ' The program names the vendor's host: as with the start command's http_proxy, it reaches the stand-in.

@@ -54,13 +54,14 @@ Module ModuleThread
             Return
         End If
 
-        sq = "select sum(OutNumber), sum(SellPrice) from " & tbl
+        ' Only today's rows of the month's table make the daily brief.
+        sq = "select sum(OutNumber), sum(SellPrice) from " & tbl & " where OutDateTime >= ?"
 
 
         d = "PICI"
 
         Try
-            ds = FIni_DB_Select(sq, d)
+            ds = FIni_DB_Select(sq, d, Now.Date)
             If ds.Tables(d).Rows.Count > 0 Then
                 ThreadNum = ds.Tables(d).Rows(0).Item(0).ToString.Trim
                 ThreadJE = ds.Tables(d).Rows(0).Item(1).ToString.Trim
