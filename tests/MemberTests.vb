@@ -178,15 +178,15 @@ Public Class MemberTests
         Assert.Contains("添加新会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
         Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002")))
         Assert.Equal(3, Opened(Of VIPXFTJ)().MySuperDataView1.GetRowsNumber)
-        ' edit the selected member: its points, balance and join date stay
-        Assert.True(FIni_DB_Exece("update member_Info set grade = 50, balance = 20, InDataTime = '2020-01-02' where memberID = '00002'"))
+        ' edit the selected member: its points, balance, join date and birthday stay
+        Assert.True(FIni_DB_Exece("update member_Info set grade = 50, balance = 20, InDataTime = '2020-01-02', birthday = '1991-03-04' where memberID = '00002'"))
         Pick(g.MySuperDataView1, 1)
         Ui.Fire(g, "Timer1_Tick")
         Ui.Fire(g, "Button4_Click")
         g.TextBox3.Text = "李四四"
         Assert.Contains("修改会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
         Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四' and grade = 50 and balance = 20")))
-        Assert.Equal(#1/2/2020#, CDate(Value("select InDataTime from member_Info where memberID = '00002'")))
+        Assert.Equal({#1/2/2020#, #3/4/1991#}, {CDate(Value("select InDataTime from member_Info where memberID = '00002'")), CDate(Value("select birthday from member_Info where memberID = '00002'"))})
         ' export, then delete the selected member
         Ui.Fire(g, "Button13_Click")
         Assert.Contains(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "excel")), Function(x) IO.File.ReadAllText(x).Contains("李四四"))

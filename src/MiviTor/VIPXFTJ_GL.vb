@@ -329,6 +329,8 @@ Public Class VIPXFTJ_GL
                 TextBox6.Text = ds.Tables(cnStrDB).Rows(0).Item(5)
                 TextBox7.Text = ds.Tables(cnStrDB).Rows(0).Item(13)
                 TextBox8.Text = ds.Tables(cnStrDB).Rows(0).Item(9)
+                ' The picker that Button4's edit shows and saves starts from the stored birthday.
+                DateTimePicker1.Value = ds.Tables(cnStrDB).Rows(0).Item(9)
                 TextBox8.Visible = True
                 TextBox11.Text = ds.Tables(cnStrDB).Rows(0).Item(7)
                 ComboBox2.SelectedIndex = Checklevel(ds.Tables(cnStrDB).Rows(0).Item(2).ToString.Trim)
