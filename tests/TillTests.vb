@@ -84,10 +84,18 @@ Public Class TillTests
         Return Rows(sql)(0).ItemArray.Select(Function(o) CStr(o).Trim).ToArray
     End Function
 
-    ''' <summary>Selects line y of the grid of a sheet: MySuperDataView1 (the first), myDV2 or myDV3.</summary>
+    ''' <summary>The grid of a sheet: MySuperDataView1 (the first), myDV2 or myDV3.</summary>
+    Private Function Grid(ByVal f As XSGL, ByVal sheet As String) As MySuperDataView.MySuperDataView
+        Return CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), MySuperDataView.MySuperDataView)
+    End Function
+
+    ''' <summary>Selects line y of the grid of a sheet.</summary>
     Private Sub SelectRow(ByVal f As XSGL, ByVal y As Integer, Optional ByVal sheet As String = "MySuperDataView1")
-        Pick(CType(f.GetType.GetProperty(sheet, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control), y, 1)
+        Pick(Grid(f, sheet), y, 1)
     End Sub
+
+    ''' <summary>Each sheet's tab handler and grid.</summary>
+    Private ReadOnly Sheets As String(,) = {{"PictureBox4_Click", "MySuperDataView1"}, {"PictureBox9_Click", "myDV2"}, {"PictureBox10_Click", "myDV3"}}
 
     Private Function Key(ByVal f As XSGL, ByVal k As Keys) As String()
         Return Fire(f, "XSGL_KeyDown", e:=New KeyEventArgs(k))
@@ -304,6 +312,34 @@ Public Class TillTests
         Assert.Equal({"000001", "G1", "2", "200", "现金支付", ""}, Row("select OrderID, GoodID, OutNumber, ALLSellPrice, CashType, MemberID from " & Sell))
         Assert.Equal(3, CInt(Value("select InNumber from goodStock where GoodID = ?", "G1")))
         Assert.Equal(200D, CDec(Value("select Money from MoneyBox")))
+    End Sub
+
+    <Fact>
+    Public Sub CashSale_OnEachSheet_BadQuantityFailedInsertOrStockUpdate_NotReportedComplete()
+        Good("G1", 5, 100)
+        Assert.True(FIni_DB_Exece("create table " & Sell & " (OrderID char(6))"))   ' the sale rows' inserts fail
+        Dim f As XSGL = Till()
+        For k As Integer = 0 To 2
+            Fire(f, Sheets(k, 0))
+            Scan(f, "G1")
+            Dim g As MySuperDataView.MySuperDataView = Grid(f, Sheets(k, 1))
+            For Each quantity As String In {"x", "1"}
+                Fire(f, "Button9_Click")
+                g.setUnitValue_TextBox(9, 0) = quantity
+                Assert.DoesNotContain(Pay(f, "100.00"), Function(m) m.EndsWith("销售完成。"))
+                Assert.Equal(2, g.GetRowsNumber)
+                Assert.Equal({5D, 0D}, {CDec(Value("select InNumber from goodStock")), CDec(Value("select Money from MoneyBox"))})
+                g.setUnitValue_TextBox(9, 0) = "1"
+            Next
+        Next
+        Assert.True(FIni_DB_Exece("drop table " & Sell))
+        Assert.True(FIni_DB_Exece("create trigger NoStock before update on goodStock begin select raise(abort, 'no'); end"))
+        For k As Integer = 0 To 2
+            Fire(f, Sheets(k, 0))
+            Fire(f, "Button9_Click")
+            Assert.DoesNotContain(Pay(f, "100.00"), Function(m) m.EndsWith("销售完成。"))
+        Next
+        Assert.Equal(3, Rows("select * from " & Sell).Count)
     End Sub
 
     <Fact>

@@ -346,7 +346,7 @@ Partial Public Class XSGL
                        & "','" & Replace(Size, "'", "''") & "'," & OlddPrice.ToString("F2") & "," & OutNumber & ",'" & Replace(Unit.Trim(), "'", "''") & "','" & Replace(Supplier.Trim(), "'", "''") & "','" & Replace(Season.Trim(), "'", "''") _
                        & "'," & Discount.ToString("F2") & "," & SellPrice.ToString("F2") & "," & ALLSellPrice.ToString("F2") & ",'" & OutDateTime & "','" & Replace(EmployeeName.Trim(), "'", "''") _
                        & "'," & gradeTmp & ",'" & Replace(Notetext.Trim(), "'", "''") & "','" & Replace(CashMember.Trim(), "'", "''") & "','" & Replace(memberID.Trim(), "'", "''") & "','" & Replace(memName, "'", "''") & "')"
-                    FIni_DB_Exece(ResultSql)
+                    If Not FIni_DB_Exece(ResultSql) Then Throw New Exception(ResultSql)
                 Catch ex As Exception
                     myMsgBoxError(nTop, nLeft, "系统错误，第" & i & "条商品编码" & OrderID & "销售失败，请查找原因重试，或联系我们客服帮您解决此问题。")
                     res = False      '只要有一条发生错误的流水号销售，本次销售放生错误标志为真
@@ -363,14 +363,15 @@ Partial Public Class XSGL
                 Dim StringSql As String
                 ' The stock is reduced relative to the stored value instead of written as a fixed
                 ' number, so other sales of the same item are not overwritten. This runs after the
-                ' insert. If it throws, the sale row stays recorded while the stock is not
-                ' reduced, and res is left unchanged.
+                ' insert. If it fails, the sale row stays recorded while the stock is not
+                ' reduced, and the outer catch clears res.
                 StringSql = "update goodStock set InNumber = InNumber-" & OutNumber & " where GoodID='" & Replace(GoodId, "'", "''") & "'"
-                FIni_DB_Exece(StringSql)
+                If Not FIni_DB_Exece(StringSql) Then Throw New Exception(StringSql)
 
 #End Region
             Catch ex As Exception
                 myMsgBoxError(nTop, nLeft, "系统错误，请重试操作或联系我们的客服帮您解决此问题！")
+                res = False
                 Continue For
             End Try
         Next

@@ -96,7 +96,7 @@ Partial Public Class XSGL
                 o_s = myDV2.setUnitValue_TextBox(5, nTe).ToString.Trim
                 s = myDV2.setUnitValue_TextBox(6, nTe).ToString.Trim
                 ' With Option Strict Off a non-numeric cell throws here. The outer catch then
-                ' skips the row but leaves nTemFlg as it was.
+                ' skips the row and clears nTemFlg.
                 SellPrice = s
                 s = myDV2.setUnitValue_TextBox(9, nTe).ToString.Trim
                 nSellNum = s
@@ -137,7 +137,7 @@ Partial Public Class XSGL
 
                     '添加一个销售记录。
                     sss = "insert into " & p & "([OrderID],[GoodId],[GoodName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[OutNumber],[Unit],[Supplier],[Season],[Discount],[SellPrice],[ALLSellPrice],[OutDateTime],[EmployeeName],[MemberPoint], [Remark], [CashType], [MemberID], [memberName]) values ('" & i_s.Trim & "','" & e_s.Trim.Replace("'", "''") & "','" & f_s.Trim.Replace("'", "''") & "','" & s_s.Replace("'", "''") & "','" & sColor.Trim.Replace("'", "''") & "','" & j_s.Trim.Replace("'", "''") & "','" & o_s.Replace("'", "''") & "'," & SellPrice.ToString("F2") & "," & nSellNum & ",'" & k_s.Trim.Replace("'", "''") & "','" & m_s.Trim.Replace("'", "''") & "','" & l_s.Trim.Replace("'", "''") & "'," & rval.ToString("F2") & "," & t_s.ToString("F2") & "," & sSellPrice.ToString("F2") & ",'" & g_s & "','" & p_s.Trim.Replace("'", "''") & "'," & nThisJF & ",'" & na_s.Trim.Replace("'", "''") & "','" & q_s.Trim.Replace("'", "''") & "','" & sMemberID.Trim.Replace("'", "''") & "','" & sMemberName.Replace("'", "''") & "')"   ''若需要其他销售类型，在每笔交易时把交易类型加入标签[Season]中。
-                    FIni_DB_Exece(sss)
+                    If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
                 Catch ex As Exception
                     myMsgBoxError(nTop, nLeft, "系统错误，第" & nTe & "条商品编码" & i_s & "销售失败，请查找原因重试，或联系我们客服帮您解决此问题。")
@@ -151,14 +151,14 @@ Partial Public Class XSGL
                 TemP2 = TemP2 + sSellPrice
                 sPayMoney = sPayMoney + SellPrice * nSellNum
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
-                FIni_DB_Exece(sss)
+                If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
 
             Catch ex As Exception
-                ' This catch leaves nTemFlg unchanged. An error after the insert, such as in the
-                ' stock update, leaves the row written and counted, and the cash box is still
-                ' booked.
+                ' A bad cell or a failed stock update clears nTemFlg. After the insert, the row
+                ' stays written and counted.
                 myMsgBoxError(nTop, nLeft, "系统错误，请重试操作或联系我们的客服帮您解决此问题！")
+                nTemFlg = False
                 Continue For
             End Try
         Next
@@ -302,7 +302,7 @@ Partial Public Class XSGL
                 Try
                     '添加一个销售记录。
                     sss = "insert into " & p & "([OrderID],[GoodId],[GoodName],[TypeName],[ColorName],[ColorEName],[Size],[OldPrice],[OutNumber],[Unit],[Supplier],[Season],[Discount],[SellPrice],[ALLSellPrice],[OutDateTime],[EmployeeName],[MemberPoint], [Remark], [CashType], [MemberID], [memberName]) values ('" & i_s.Trim & "','" & e_s.Trim.Replace("'", "''") & "','" & f_s.Trim.Replace("'", "''") & "','" & s_s.Replace("'", "''") & "','" & sColor.Trim.Replace("'", "''") & "','" & j_s.Trim.Replace("'", "''") & "','" & o_s.Replace("'", "''") & "'," & SellPrice.ToString("F2") & "," & nSellNum & ",'" & k_s.Trim.Replace("'", "''") & "','" & m_s.Trim.Replace("'", "''") & "','" & l_s.Trim.Replace("'", "''") & "'," & rval.ToString("F2") & "," & t_s.ToString("F2") & "," & sSellPrice.ToString("F2") & ",'" & g_s & "','" & p_s.Trim.Replace("'", "''") & "'," & nThisJF & ",'" & na_s.Trim.Replace("'", "''") & "','" & q_s.Trim.Replace("'", "''") & "','" & sMemberID.Trim.Replace("'", "''") & "','" & sMemberName.Replace("'", "''") & "')"   ''若需要其他销售类型，在每笔交易时把交易类型加入标签[Season]中。
-                    FIni_DB_Exece(sss)
+                    If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
                 Catch ex As Exception
                     myMsgBoxError(nTop, nLeft, "系统错误，第" & nTe & "条商品编码" & i_s & "销售失败，请查找原因重试，或联系我们客服帮您解决此问题。")
@@ -314,11 +314,12 @@ Partial Public Class XSGL
                 TemP2 = TemP2 + sSellPrice
                 sPayMoney = sPayMoney + SellPrice * nSellNum
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
-                FIni_DB_Exece(sss)
+                If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
 
             Catch ex As Exception
                 myMsgBoxError(nTop, nLeft, "系统错误，请重试操作或联系我们的客服帮您解决此问题！")
+                nTemFlg = False
                 Continue For
             End Try
         Next
