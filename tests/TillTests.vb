@@ -229,8 +229,8 @@ Public Class TillTests
         Assert.True(f.Panel9.Visible)
         f.TextBox6.Text = "2.5"
         Assert.Single(Fire(f, "Button13_Click"), Function(m) m.EndsWith("销售数量必须是正整数，请重试。"))
-        f.TextBox6.Text = "2"
         f.TextBox7.Text = "30"
+        f.TextBox6.Text = "2"
         Assert.Empty(Fire(f, "Button13_Click"))
         Assert.Equal({"无码商品", "30.00", "2", "60.00"}, {Cell(f, 1, 0), Cell(f, 8, 0), Cell(f, 9, 0), Cell(f, 11, 0)})
         Assert.Equal("60.00", f.Label9.Text)

@@ -439,8 +439,8 @@ Partial Public Class XSGL
             .setUnitValue_TextBox(10, n) = Ini_UserName
             '合计
             s = Label42.Text.Trim
-            ' The total comes from Label42 as TextBox7_TextChanged last computed it. It is not
-            ' recomputed here from TextBox6 and TextBox7.
+            ' The total comes from Label42 as TextBox7_TextChanged last computed it from TextBox6
+            ' and TextBox7.
             df = CDec(s)
             .setUnitValue_TextBox(11, n) = df.ToString("F2")
             'Bz
@@ -611,10 +611,10 @@ Partial Public Class XSGL
         TextBox7.Text = ""
     End Sub
     ''' <summary>
-    ''' The total is recomputed only when the price box changes, using the current quantity.
+    ''' The total is recomputed whenever the price or the quantity box changes.
     ''' Example: 3.50 × 4 = 14.00. If either box is invalid, Label42 keeps its previous value.
     ''' </summary>
-    Private Sub TextBox7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox7.TextChanged
+    Private Sub TextBox7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox7.TextChanged, TextBox6.TextChanged
         Dim n As Integer, dn As Decimal
         Dim s As String
         '数量
