@@ -66,11 +66,15 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub ScannedGood_ShowsItsStoredDiscount()
+    Public Sub ScannedGood_ShowsItsStoredDiscount_FullPriceWhenNonMemberDiscountUnreadable()
         Good("G1", 5, 90, 0.9D)
+        Good("G2", 5, 100)
+        Assert.True(FIni_DB_Exece("update member_level set Discount = ?", DBNull.Value))
         Dim f As XSGL = Till()
         Scan(f, "G1")
         Assert.Equal("0.9", Cell(f, 7, 0))
+        Scan(f, "G2")
+        Assert.Equal("100.00", Cell(f, 8, 1))
     End Sub
 
     ''' <summary>Member M001 张三 of level 金卡 (discount 0.8, 10 yuan a point, 100 points a yuan).</summary>

@@ -362,7 +362,7 @@ Partial Public Class XSGL
 
         Catch s As Exception
             myMsgBoxError(nTop, nLeft, "系统错误，请重启系统或恢复数据库或联系我们的客服帮您解决！")
-            Exit Function
+            Return tempfloat
         End Try
 
         NoMemberDiscount = tempfloat
