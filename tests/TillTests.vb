@@ -179,6 +179,9 @@ Public Class TillTests
             Assert.Equal({"数量输入错误，输入必须是大于0的整数。"}, Fire(f, "Button11_Click"))
         Next
         Assert.Equal("1", Cell(f, 9, 0))
+        f.TextBox4.Text = ""
+        f.TextBox3.Text = "2"
+        Assert.Equal("200.00", f.Label31.Text)
         f.TextBox3.Text = "3"
         f.TextBox4.Text = "0.5"
         Assert.Single(Fire(f, "Button11_Click"), Function(m) m.EndsWith("商品销售信息修改成功。"))

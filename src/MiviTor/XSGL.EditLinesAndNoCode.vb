@@ -131,7 +131,7 @@ Partial Public Class XSGL
         s = TextBox3.Text.Trim()
         n = CInt(s)
         s = TextBox4.Text.Trim()
-        dn = CDec(s)
+        Decimal.TryParse(s, dn)
         s = TextBox5.Text.Trim()
         p = CDec(s)
         ' The total is the discounted price times the quantity, for example 17.00 × 3 = 51.00. An
