@@ -350,6 +350,29 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub MemberSale_OnEachSheet_OneRowFails_SoldRowsLeaveTheGridAndAreBooked_NoPoints()
+        Good("G1", 5, 100)
+        Good("G2", 5, 100)
+        Member()
+        Dim f As XSGL = Till()
+        For k As Integer = 0 To 2
+            Fire(f, Sheets(k, 0))
+            f.TextBox1.Text = "M001"
+            Scan(f, "G1")
+            Scan(f, "G2")
+        Next
+        Assert.True(FIni_DB_Exece("delete from goodStock where GoodID = ?", "G2"))   ' G2's stock lookup fails
+        For k As Integer = 0 To 2
+            Fire(f, Sheets(k, 0))
+            Fire(f, "Button9_Click")
+            Assert.DoesNotContain(Pay(f, "160.00"), Function(m) m.EndsWith("销售完成。"))
+            Dim g As MySuperDataView.MySuperDataView = Grid(f, Sheets(k, 1))
+            Assert.Equal({"2", "1", "G2"}, {CStr(g.GetRowsNumber), g.setUnitValue_TextBox(0, 0), g.setUnitValue_TextBox(1, 0)})
+            Assert.Equal({80D * (k + 1), 500D}, {CDec(Value("select Money from MoneyBox")), CDec(Value("select grade from member_Info"))})
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ListPriceTotal_KeepsFractions_NoDiscountShowsNone()
         Good("G1", 5, 59.5D)
         Dim f As XSGL = Till()

@@ -251,6 +251,7 @@ Partial Public Class XSGL
         Dim nOrderID As Integer = 0
         Dim alData As New ArrayList
         Dim res As Boolean = True         '错误标志.
+        Dim alSoldRows As New ArrayList   '已记入销售表的行.
         Dim allPrice As Decimal          '总价
 
 #Region "1. 得到本次销售流水号，按商品件数循环把销售数据插入销售表"
@@ -291,8 +292,8 @@ Partial Public Class XSGL
                 alData.Clear()
                 Dim GoodId As String = MySuperDataView1.setUnitValue_TextBox(1, i).ToString().Trim()
                 alData = GetOtherDataFromGoodStock(GoodId)  '第一条信息为颜色英文名，第二条为商品单位，第三条为商品供应商，第四条为商品季节
-                ' An empty list means the stock lookup failed. The row is skipped and res is
-                ' cleared, so the cash box is not booked and the view is kept.
+                ' An empty list means the stock lookup failed. The row is skipped and stays in
+                ' the view, and res is cleared, so the sale is not reported complete.
                 If alData.Count < 1 Then
                     myMsgBoxError(nTop, nLeft, "商品号" + GoodId + "库存记录错误，无法销售请更新此商品库存记录重新操作。")
                     res = False      '只要有一条发生错误的流水号销售，本次销售放生错误标志为真
@@ -352,11 +353,12 @@ Partial Public Class XSGL
                     res = False      '只要有一条发生错误的流水号销售，本次销售放生错误标志为真
                     Continue For
                 End Try
-                ' The totals only grow after a successful insert. allListMoney adds the original
-                ' unit price times the quantity of each row.
+                ' The totals only grow, and the row is noted as recorded, after a successful
+                ' insert. allListMoney adds the original unit price times the quantity of each row.
                 nSellNumAll += OutNumber  '全部商品合计
                 allSell += ALLSellPrice   '全部商品打过折的总价
                 allListMoney += OlddPrice * OutNumber  '全部商品定价价格.
+                alSoldRows.Add(i)
 #End Region
 
 #Region "5. 更新库存表库存数，减去已经卖掉的"  '这个语句必须用 -= 或 += OR=
@@ -378,14 +380,16 @@ Partial Public Class XSGL
 
 #End Region
 #Region "6. 更新个人积分数，给会员加分后咱们立即编辑此单，否则第二次编辑此单就会加分不对。咱们的修改单只修改商品信息，不改变会员积分，只用打印单重新打印，必须要客户全部按原单购买才可以。"
-        ' This is called once with the final gradeTmp, even when some rows failed.
-        Call AddMemberGrade(gradeTmp)   '修改个人积分
+        ' This is called once with the final gradeTmp, and only when every row went through.
+        If res Then Call AddMemberGrade(gradeTmp)   '修改个人积分
 #End Region
 
 #Region "7. 清除MyDateView控件所有行"
-        ' Takings are booked only when every row succeeded. Cash, card and member card payments
-        ' book the discounted total. Points and voucher payments book the amount in TextBox8. Any
-        ' other payment type books nothing and leaves the rows in the view.
+        ' When every row succeeded, cash, card and member card payments book the discounted
+        ' total and points and voucher payments the amount in TextBox8. Any other payment type
+        ' books nothing and leaves the rows in the view. When a row failed, the rows already
+        ' recorded leave the view, so they are not sold again, and cash, card and member card
+        ' payments book their total.
         If res And (String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0) Then
             Dim tprice As Decimal
             tprice = allSell
@@ -408,6 +412,14 @@ Partial Public Class XSGL
             End If
             myMsgBoxOK(nTop, nLeft, "销售流水号" + OrderID + "销售完成。")
             MySuperDataView1.ClearMydataview()
+        ElseIf Not res Then
+            If String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0 Then
+                If Not MoneyBox_Add(allSell) Then myMsgBoxError(0, 0, "系统错误，此笔销售金额未能正确记入钱箱，您可把销售金额" & allSell.ToString("F2") & "元，在钱箱管理窗口手动记入钱箱。")
+            End If
+            For i = alSoldRows.Count - 1 To 0 Step -1
+                MySuperDataView1.DeleteRows_X(alSoldRows(i))
+            Next
+            MySuperDataView1.reWrite()
         End If
 #End Region
 

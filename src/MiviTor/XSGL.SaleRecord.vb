@@ -42,6 +42,7 @@ Partial Public Class XSGL
         nGoodStockRecord = New ArrayList
         nAllSellNum = 0
         Dim nTemFlg As Boolean = True
+        Dim nSoldRows As New ArrayList
         sPayMoney = 0
         nDataGridRows = GetViewRowsNum()
         ' Fewer than 2 grid rows means nothing to sell. The loop below stops at row count − 2, so
@@ -145,11 +146,12 @@ Partial Public Class XSGL
                     Continue For
 
                 End Try
-                ' The totals and stock decrease only follow a successful insert. A failed insert
-                ' sets nTemFlg to False and skips both.
+                ' The totals, the note of the row as recorded and the stock decrease only follow a
+                ' successful insert. A failed insert sets nTemFlg to False and skips them.
                 nAllSellNum = nAllSellNum + nSellNum
                 TemP2 = TemP2 + sSellPrice
                 sPayMoney = sPayMoney + SellPrice * nSellNum
+                nSoldRows.Add(nTe)
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
                 If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
@@ -162,10 +164,11 @@ Partial Public Class XSGL
                 Continue For
             End Try
         Next
-        Call AddMemberGrade(nThisJF)   '修改个人积分
+        If nTemFlg = True Then Call AddMemberGrade(nThisJF)   '修改个人积分
 
-        ' The cash box is booked and the grid cleared only when every row went through. Otherwise
-        ' the grid keeps all rows, including those already written and taken from stock.
+        ' Points are added, the cash box booked and the grid cleared when every row went through.
+        ' Otherwise the rows already written leave the grid, so they are not sold again, and for
+        ' cash, bank card and member card their total is booked.
         If nTemFlg = True And (String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0) Then   ''改进为可循环体，一条记录出错，不影响其他记录的销售。
             If MoneyBox_Add(TemP2) = False Then myMsgBoxError(0, 0, "系统错误，此笔销售金额未能正确记入钱箱，您可把销售金额" & TemP2.ToString("F2") & "元，在钱箱管理窗口手动记入钱箱。")
 
@@ -185,6 +188,14 @@ Partial Public Class XSGL
 
             myMsgBoxOK(nTop, nLeft, "销售流水号" & i_s & "销售完成。")
             myDV2.ClearMydataview()
+        ElseIf nTemFlg = False Then
+            If String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0 Then
+                If MoneyBox_Add(TemP2) = False Then myMsgBoxError(0, 0, "系统错误，此笔销售金额未能正确记入钱箱，您可把销售金额" & TemP2.ToString("F2") & "元，在钱箱管理窗口手动记入钱箱。")
+            End If
+            For nTe = nSoldRows.Count - 1 To 0 Step -1
+                myDV2.DeleteRows_X(nSoldRows(nTe))
+            Next
+            myDV2.reWrite()
         End If
         ' The receipt prints whether or not the rows succeeded. It is passed sPayMoney − TemP2 as
         ' the gap between the column 6 and column 11 sums.
@@ -221,6 +232,7 @@ Partial Public Class XSGL
         nGoodStockRecord = New ArrayList
         nAllSellNum = 0
         Dim nTemFlg As Boolean = True
+        Dim nSoldRows As New ArrayList
         sPayMoney = 0
         nDataGridRows = GetViewRowsNum()
         If nDataGridRows < 2 Then Exit Sub
@@ -313,6 +325,7 @@ Partial Public Class XSGL
                 nAllSellNum = nAllSellNum + nSellNum
                 TemP2 = TemP2 + sSellPrice
                 sPayMoney = sPayMoney + SellPrice * nSellNum
+                nSoldRows.Add(nTe)
                 sss = "update goodStock set InNumber = InNumber-" & nSellNum & " where GoodID='" & e_s.Replace("'", "''") & "'"
                 If Not FIni_DB_Exece(sss) Then Throw New Exception(sss)
 
@@ -323,9 +336,9 @@ Partial Public Class XSGL
                 Continue For
             End Try
         Next
-        Call AddMemberGrade(nThisJF)   '修改个人积分
+        If nTemFlg = True Then Call AddMemberGrade(nThisJF)   '修改个人积分
 
-        ' Booking and clearing happen only when no row failed its insert or stock lookup.
+        ' As in the sibling routine, a failed row leaves only the unwritten rows in the grid.
         If nTemFlg = True And (String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0) Then   ''改进为可循环体，一条记录出错，不影响其他记录的销售。
             If MoneyBox_Add(TemP2) = False Then myMsgBoxError(0, 0, "系统错误，此笔销售金额未能正确记入钱箱，您可把销售金额" & TemP2.ToString("F2") & "元，在钱箱管理窗口手动记入钱箱。")
 
@@ -343,6 +356,14 @@ Partial Public Class XSGL
 
             myMsgBoxOK(nTop, nLeft, "销售流水号" & i_s & "销售完成。")
             myDV3.ClearMydataview()
+        ElseIf nTemFlg = False Then
+            If String.Compare(ComboBox1.Text.Trim, "现金支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "银行卡支付") = 0 Or String.Compare(ComboBox1.Text.Trim, "会员卡支付") = 0 Then
+                If MoneyBox_Add(TemP2) = False Then myMsgBoxError(0, 0, "系统错误，此笔销售金额未能正确记入钱箱，您可把销售金额" & TemP2.ToString("F2") & "元，在钱箱管理窗口手动记入钱箱。")
+            End If
+            For nTe = nSoldRows.Count - 1 To 0 Step -1
+                myDV3.DeleteRows_X(nSoldRows(nTe))
+            Next
+            myDV3.reWrite()
         End If
         If Ini_Printer_Flg = 0 Or Ini_Printer_Flg = 2 Then
             If Ini_PrintXiaoPiao(i_s, ArraySellGoodInfo, TemP2, sPayMoney, sPayMoney - TemP2, nAllSellNum, TextBox8.Text.Trim, Label62.Text.Trim, TextBox1.Text.Trim, Label15.Text.Trim, Label72.Text.Trim) = False Then
