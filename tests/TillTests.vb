@@ -373,6 +373,27 @@ Public Class TillTests
     End Sub
 
     <Fact>
+    Public Sub MemberSale_OnEachSheet_GiftInTheMiddle_NoRowEarnsPoints()
+        For Each code As String In {"G1", "G2", "G3"}
+            Good(code, 5, 100)
+        Next
+        Member()
+        Dim f As XSGL = Till()
+        For k As Integer = 0 To 2
+            Fire(f, Sheets(k, 0))
+            f.TextBox1.Text = "M001"
+            For Each code As String In {"G1", "G2", "G3"}
+                Scan(f, code)
+            Next
+            SelectRow(f, 1, Sheets(k, 1))
+            Fire(f, "Button7_Click")
+            Fire(f, "Button9_Click")
+            Assert.Contains("销售流水号00000" & k + 1 & "销售完成。", Pay(f, "160.00"))
+        Next
+        Assert.Equal({"9", "0", "500"}, Row("select count(*), max(MemberPoint), (select grade from member_Info) from " & Sell))
+    End Sub
+
+    <Fact>
     Public Sub ListPriceTotal_KeepsFractions_NoDiscountShowsNone()
         Good("G1", 5, 59.5D)
         Dim f As XSGL = Till()

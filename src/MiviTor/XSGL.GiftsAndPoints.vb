@@ -283,6 +283,10 @@ Partial Public Class XSGL
             ' 268.50 becomes 268, and 268 \ 100 gives 2 points. An nGrade of 0 throws here.
             gradeTmp = Convert.ToInt64(allPrice) \ nGrade '此次销售增加的积分数.
         End If
+        ' A gift or special-price line anywhere in the sale earns no points for the whole sale.
+        For i = 0 To RowsCount - 2
+            If InStr(MySuperDataView1.setUnitValue_TextBox(12, i), "赠品") > 0 Or InStr(MySuperDataView1.setUnitValue_TextBox(12, i), "特价") > 0 Then gradeTmp = 0
+        Next
 #End Region
         Dim alPrintData As New ArrayList       '保存打印小票数据.
         ' The last view row is never sold, so the loop stops one row early.
@@ -330,9 +334,9 @@ Partial Public Class XSGL
 
 #End Region
 
-                ' This zeroing applies to the whole sale, not just this row. It affects the points
-                ' written for this row and for all later rows, and the final call to
-                ' AddMemberGrade. Rows inserted before it keep the earlier value in MemberPoint.
+                ' This zeroing applies to the whole sale, not just this row. Gift and special-price
+                ' lines were found before the loop and the payment type is the same for every row,
+                ' so every row's MemberPoint and the final AddMemberGrade get the same value.
                 If InStr(Notetext, "赠品") > 0 Or InStr(Notetext, "特价") > 0 _
                     Or String.Compare(CashMember, "积分支付") = 0 Or String.Compare(CashMember, "代金券支付") = 0 Then
                     gradeTmp = 0    '积分支付及代金支付不能得到积分.-

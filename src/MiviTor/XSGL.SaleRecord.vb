@@ -77,6 +77,10 @@ Partial Public Class XSGL
         ArraySellGoodInfo = New ArrayList
         Dim nTe As Integer = 0
         Dim OneStruct_PrintData As Module_Str.Ini_Struct_PrintData
+        ' A gift or special-price line anywhere in the sale earns no points for the whole sale.
+        For nTe = 0 To nDataGridRows - 2
+            If InStr(myDV2.setUnitValue_TextBox(12, nTe), "赠品") > 0 Or InStr(myDV2.setUnitValue_TextBox(12, nTe), "特价") > 0 Then nThisJF = 0
+        Next
         For nTe = 0 To nDataGridRows - 2
             Try
                 nGoodStockRecord.Clear()
@@ -130,9 +134,8 @@ Partial Public Class XSGL
                 ' still printed.
                 ArraySellGoodInfo.Add(OneStruct_PrintData)
 
-                ' Once a gift or special-price remark appears, or the payment type is points or
-                ' voucher, nThisJF stays 0 for every later row. Rows already written keep the full
-                ' figure.
+                ' Gift and special-price remarks were found before the loop and the payment type is
+                ' the same for every row, so every row gets the same nThisJF.
                 If InStr(na_s, "赠品") > 0 Or InStr(na_s, "特价") > 0 Or String.Compare(q_s, "积分支付") = 0 Or String.Compare(q_s, "代金券支付") = 0 Then nThisJF = 0
                 Try
 
@@ -262,6 +265,10 @@ Partial Public Class XSGL
         ArraySellGoodInfo = New ArrayList
         Dim nTe As Integer = 0
         Dim OneStruct_PrintData As Module_Str.Ini_Struct_PrintData
+        ' A gift or special-price line anywhere in the sale earns no points for the whole sale.
+        For nTe = 0 To nDataGridRows - 2
+            If InStr(myDV3.setUnitValue_TextBox(12, nTe), "赠品") > 0 Or InStr(myDV3.setUnitValue_TextBox(12, nTe), "特价") > 0 Then nThisJF = 0
+        Next
         For nTe = 0 To nDataGridRows - 2
             Try
                 nGoodStockRecord.Clear()
@@ -309,7 +316,7 @@ Partial Public Class XSGL
                 OneStruct_PrintData.stCurrentPrice = (t_s * nSellNum).ToString("F2")
                 ArraySellGoodInfo.Add(OneStruct_PrintData)
 
-                ' Once this sets nThisJF to 0, it stays 0 for the remaining rows.
+                ' Every row gets the same nThisJF, as in the sibling routine.
                 If InStr(na_s, "赠品") > 0 Or InStr(na_s, "特价") > 0 Or String.Compare(q_s, "积分支付") = 0 Or String.Compare(q_s, "代金券支付") = 0 Then nThisJF = 0
                 Try
                     '添加一个销售记录。
