@@ -156,6 +156,7 @@ Public Class MemberTests
     <Fact>
     Public Sub MemberMaintenance_SearchAddEditDeleteExport_OpensSMSAndPoints()
         Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values ('金卡', 0.9, 0, 0, '0')"))
+        Assert.True(FIni_DB_Exece("insert into member_level (memberLevelName, Discount, Grade_rule, Grade_Return, Return_Flg) values ('银卡', 0.95, 0, 0, '0')"))
         AddMember("00001", "张三", "13800000001", #1/1/1990#, 2)
         Ui.Menu("VIP管理")
         Ui.Menu("会员资料")
@@ -178,14 +179,14 @@ Public Class MemberTests
         Assert.Contains("添加新会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
         Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberName = ? and Mobile = ?", "李四", "13800000002")))
         Assert.Equal(3, Opened(Of VIPXFTJ)().MySuperDataView1.GetRowsNumber)
-        ' edit the selected member: its points, balance, join date and birthday stay
-        Assert.True(FIni_DB_Exece("update member_Info set grade = 50, balance = 20, InDataTime = '2020-01-02', birthday = '1991-03-04' where memberID = '00002'"))
+        ' edit the selected member: its level, points, balance, join date and birthday stay
+        Assert.True(FIni_DB_Exece("update member_Info set memberLevelID = 3, grade = 50, balance = 20, InDataTime = '2020-01-02', birthday = '1991-03-04' where memberID = '00002'"))
         Pick(g.MySuperDataView1, 1)
         Ui.Fire(g, "Timer1_Tick")
         Ui.Fire(g, "Button4_Click")
         g.TextBox3.Text = "李四四"
         Assert.Contains("修改会员成功！请返回继续其他操作。", Ui.Fire(g, "Button5_Click"))
-        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四' and grade = 50 and balance = 20")))
+        Assert.Equal(1, CInt(Value("select count(*) from member_Info where memberID = '00002' and memberName = '李四四' and memberLevelID = 3 and grade = 50 and balance = 20")))
         Assert.Equal({#1/2/2020#, #3/4/1991#}, {CDate(Value("select InDataTime from member_Info where memberID = '00002'")), CDate(Value("select birthday from member_Info where memberID = '00002'"))})
         ' export, then delete the selected member
         Ui.Fire(g, "Button13_Click")

@@ -276,8 +276,9 @@ Public Class TillTests
     End Sub
 
     <Fact>
-    Public Sub MemberCard_ShowsMember_AppliesLevelDiscount()
+    Public Sub MemberCard_ShowsMember_AppliesLevelDiscount_UnknownOrBadCardSellsWithoutMember()
         Good("G1", 5, 100)
+        Good("G2", 5, 100)
         Member()
         Dim f As XSGL = Till()
         f.TextBox1.Text = "M001"
@@ -289,6 +290,16 @@ Public Class TillTests
         Assert.False(f.Label14.Visible)
         Scan(f, "G1")
         Assert.Equal("2", Cell(f, 9, 0))
+        Fire(f, "Button9_Click")
+        Assert.Contains("销售流水号000001销售完成。", Pay(f, "160.00"))
+        ' A card number that the lookup refuses leaves no member on the sale either.
+        f.TextBox1.Text = "M001"
+        f.TextBox1.Text = "M001'"
+        Scan(f, "G2")
+        Fire(f, "Button9_Click")
+        Assert.Equal("非会员", f.Label74.Text)
+        Assert.Contains("销售流水号000002销售完成。", Pay(f, "100.00"))
+        Assert.Equal({"", "0"}, Row("select max(MemberID), max(MemberPoint) from " & Sell))
     End Sub
 
     Private Function Pay(ByVal f As XSGL, ByVal amount As String) As String()

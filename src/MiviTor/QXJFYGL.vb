@@ -146,7 +146,7 @@ Public Class QXJFYGL
         End Try
         With ComboBox1
             .DropDownStyle = ComboBoxStyle.DropDownList
-            .SelectedIndex = 0
+            If .Items.Count > 0 Then .SelectedIndex = 0
             .Enabled = False
         End With
     End Sub

@@ -274,17 +274,8 @@ Public Class VIPXFTJ_GL
     End Function
     '------------------------------------------------------------
     Private Function Checklevel(ByVal p As String) As Integer
-        Checklevel = 0
-        Select Case p
-            Case "非会员"
-                Checklevel = 0
-            Case "普通级"
-                Checklevel = 0
-            Case "高级"
-                Checklevel = 1
-            Case "尊贵级"
-                Checklevel = 2
-        End Select
+        ' The level's place among ComboBox2's names (member_level's, 非会员 left out), or -1.
+        Checklevel = ComboBox2.FindStringExact(p)
     End Function
     '------------------------------------------------------------
     Private Sub ReLeftForm()

@@ -141,9 +141,9 @@ Partial Public Class XSGL
         GetMemberGrade = ""
         Dim sDs As DataSet
         Dim stabl, stringSql As String
-        ' When the member box fails CheckStr, the rule for '非会员' is used instead of the member's
-        ' own level.
-        If Not CheckStr(TextBox1.Text.Trim(), 9) Then
+        ' When the member box fails CheckStr or holds no member's card, the rule for '非会员' is used
+        ' instead of the member's own level.
+        If Not CheckStr(TextBox1.Text.Trim(), 9) Or pubMemberID = "" Then
             stringSql = "select  Grade_rule from  member_level  where  memberLevelName='非会员'"
         Else
             stringSql = "select a.Grade_rule from  member_Info, member_level as a where member_Info.memberLevelID = a.memberLevelID and  memberID='" & Replace(p, "'", "''") & "'" '获取他的会员等级  共二个表查询 制作 join语句

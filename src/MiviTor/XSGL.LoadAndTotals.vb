@@ -433,12 +433,17 @@ Partial Public Class XSGL
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
 
-        ' A lookup runs on every text change. When MIni_CheckStr rejects the text, only the labels
-        ' are hidden, while pubMemberID and pubMemDiscount keep their last values.
+        ' A lookup runs on every text change. When MIni_CheckStr rejects the text, the sale goes on
+        ' without a member, as when the lookup finds none.
         If MIni_CheckStr(TextBox1.Text.Trim(), 10) = True Then
             SelectMemberInfo(TextBox1.Text.Trim())
         Else
+            pubMemberID = ""
+            pubMemName = ""
+            pubMemType = ""
+            pubMemDiscount = NoMemberDiscount()
             noShowMemberInfo()
+            Me.PictureBox19.Visible = False
         End If
 
     End Sub
