@@ -337,10 +337,13 @@ Public Class ReportTests
         Fire(f, "Button4_Click")
         Assert.Equal({"0001|日常费用"}, Rows(f.MySuperDataView2, 1, 2))
         Assert.Equal(1, TestDb.Rows("select ID from FeesType").Count)
-        ' With no expense type left, the screen still opens.
+        ' With no expense type left, the screen still opens and an entry can be started.
         Assert.True(FIni_DB_Exece("delete from FeesType"))
         Ui.Menu("销售统计分析")
         Ui.Menu("钱箱及费用管理")
-        Assert.Empty(Opened(Of QXJFYGL)().ComboBox1.Items)
+        f = Opened(Of QXJFYGL)()
+        Assert.Empty(f.ComboBox1.Items)
+        Fire(f, "Button2_Click")
+        Assert.True(f.Button10.Enabled)
     End Sub
 End Class

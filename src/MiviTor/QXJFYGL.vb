@@ -653,7 +653,7 @@ Public Class QXJFYGL
         Me.Label18.Enabled = True
         Me.TextBox5.Enabled = True
         Me.TextBox6.Enabled = True
-        Me.ComboBox4.SelectedIndex = 0
+        If Me.ComboBox4.Items.Count > 0 Then Me.ComboBox4.SelectedIndex = 0
         Me.TextBox6.Text = ""
         ' The entry's InTime is taken from Now when saving, not from this picker.
         Me.DateTimePicker1.Value = Now
